@@ -1,0 +1,55 @@
+Partial Class Home
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents HelpMenu As ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ArrangeIconsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WindowsMenu As ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileVerticalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TileHorizontalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AltroLinea2 As ToolStripSeparator
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents ViewMenu As ToolStripMenuItem
+    Friend WithEvents ToolBarToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StatusBarToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsMenu As ToolStripMenuItem
+    Friend WithEvents PlannerButton As ToolStripButton
+    Friend WithEvents CalendarioLinea1 As ToolStripSeparator
+    Friend WithEvents GestioneVenditeLinea2 As ToolStripSeparator
+    Friend WithEvents NewsToolStrip As ToolStripButton
+    Friend WithEvents GestioneVenditeLinea1 As ToolStripSeparator
+    Friend WithEvents MagazzinoToolStrip As ToolStripButton
+    Friend WithEvents ProdottiLinea2 As ToolStripSeparator
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents StatisticheToolStrip As ToolStripButton
+    Friend WithEvents IxneToLinea2 As ToolStripSeparator
+    Friend WithEvents ToolStripLabel4 As ToolStripLabel
+    Friend WithEvents ToolStripLabel5 As ToolStripLabel
+    Friend WithEvents TrattamentiLinea1 As ToolStripSeparator
+    Friend WithEvents TrattamentiLinea2 As ToolStripSeparator
+    Friend WithEvents ToolStripLabel6 As ToolStripLabel
+    Friend WithEvents ProdottiLinea1 As ToolStripSeparator
+    Friend WithEvents ListaProdottiToolStrip As ToolStripButton
+    Friend WithEvents AltroLabel As ToolStripLabel
+    Friend WithEvents AltroLinea1 As ToolStripSeparator
+    Friend WithEvents ToolStripLabel2 As ToolStripLabel
+    Friend WithEvents CalendarioLinea2 As ToolStripSeparator
+    Friend WithEvents ReminderToolStrip As ToolStripButton
+    Friend WithEvents ChiusuraButton As ToolStripSplitButton
+    Friend WithEvents SituazioneGiornalieraToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ReportMensileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PulsantiPrincipToolStrip As ToolStripMenuItem
+    Friend WithEvents AssistenzaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UtentInfoLabel As ToolStripStatusLabel
+    Friend WithEvents ApriAvvioRapidoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ListaAcquistiButton As ToolStripButton
+    Friend WithEvents FatturazioneButton As ToolStripButton
+    Friend WithEvents NuovaVenditaButton As ToolStripButton
+End Class

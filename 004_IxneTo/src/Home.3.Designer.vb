@@ -1,0 +1,49 @@
+Partial Class Home
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ListaPagamentiButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ClientiToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FornitoriToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TrattamentiToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PromoToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UtenteToolStripMenuItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents OperatoriLiena1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OperatoriLiena2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CabineButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents HttpwwwsylalorcomnoispahtmlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents socialToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents socialToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents SocialGalleryTool As System.Windows.Forms.ToolStripButton
+    Friend WithEvents socialCommunityTool As System.Windows.Forms.ToolStripButton
+    Friend WithEvents socialToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents StampaAppButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrimaNotaLabel As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents QuadraturaButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MovimentiButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrimaNotaSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrimaNota2Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CrescitaLabel As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents CrescitaSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SMSCOMPBUTTON As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CrescitaSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RiepilogoButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MarketingButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PresentaAmicoButton As ToolStripButton
+    Friend WithEvents VideoHelpToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ComeFunzionaIxneToToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GestioneVenditeToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents TrattamentiToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ProdottiToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents RisorseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IxneToToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImpostazioniToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents RichiediPasswordAllaperturaDiIxneToToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ChiudiIlProgrammaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContattaciToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ScriviciSuFacebookToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents AiutaciAMigliorareToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents VisualizzaIModuliAggiuntiviToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents PuntiButton As ToolStripButton
+    Friend WithEvents MacchinariButton As ToolStripButton
+End Class

@@ -1,0 +1,57 @@
+Partial Class Movimenti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents DateTimePicker2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents AggiungiIncassoButton As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents StampaButton As System.Windows.Forms.Button
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents BtnExport As System.Windows.Forms.Button
+    Friend WithEvents BluExportBtn As System.Windows.Forms.Button
+    Friend WithEvents FiltriButton As System.Windows.Forms.Button
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ImportazioneLabel As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents DESCRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ASCRadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents SaldiLabel As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents nRigheLabel As Label
+    Friend WithEvents costiaddGroupBox As GroupBox
+    Friend WithEvents descrizioneText As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents pianocontiText As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents bancaCheckBox As CheckBox
+    Friend WithEvents cassacheck As CheckBox
+    Friend WithEvents nFattGroupBox As GroupBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents exportDetailsButton As Button
+    Friend WithEvents minMaxGroupBox As GroupBox
+    Friend WithEvents maxTextBox As TextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents minTextBox As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents nRicMaxTextBox As TextBox
+    Friend WithEvents nRicMinTextBox As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Service1 As CalvoDor.Service
+    Friend WithEvents resetFilterButton As Button
+End Class

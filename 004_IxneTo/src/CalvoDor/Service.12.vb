@@ -469,6 +469,20 @@ Partial Public Class Service
         ' other stateless call of the same operation.
         Me.RunQueryPersAsync(pss, qry, Nothing)
     End Sub
+
+    Public Overloads Sub RunQueryPersAsync(pss As String, qry As String, userState As Object)
+        If (Me.RunQueryPersOperationCompleted Is Nothing) Then
+            Me.RunQueryPersOperationCompleted = AddressOf Me.OnRunQueryPersOperationCompleted
+        End If
+        Me.InvokeAsync("RunQueryPers", New Object() {pss, qry}, Me.RunQueryPersOperationCompleted, userState)
+    End Sub
+
+    Private Sub OnRunQueryPersOperationCompleted(arg As Object)
+        If (Not (Me.RunQueryPersCompletedEvent) Is Nothing) Then
+            Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg, System.Web.Services.Protocols.InvokeCompletedEventArgs)
+            RaiseEvent RunQueryPersCompleted(Me, New System.ComponentModel.AsyncCompletedEventArgs(invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+        End If
+    End Sub
 End Class
 
 End Namespace

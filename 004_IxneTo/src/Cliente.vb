@@ -612,7 +612,7 @@ Public Class Cliente
                 cmdins.Parameters.AddWithValue("@idCampagna", Me.idCampagna)
                 cmdins.Parameters.AddWithValue("@barcode", Me.barcode)
 
-                Dim ProfileImgByte As Byte() = CType(converter.ConvertTo(pic, GetType(Byte())), Byte())
+                Dim ProfileImgByte As Byte() = If(pic Is Nothing, New Byte() {}, CType(converter.ConvertTo(pic, GetType(Byte())), Byte()))
                 cmdins.Parameters.AddWithValue("@pic", ProfileImgByte)
                 cmdins.Parameters.AddWithValue("@altezza", Me.altezza)
                 cmdins.Parameters.AddWithValue("@comeConosciuto", Me.comeConosciuto)
@@ -1017,7 +1017,7 @@ WHERE ID=@Param16"
 
             End With
 
-            Dim ProfileImgByte As Byte() = CType(converter.ConvertTo(pic, GetType(Byte())), Byte())
+            Dim ProfileImgByte As Byte() = If(pic Is Nothing, New Byte() {}, CType(converter.ConvertTo(pic, GetType(Byte())), Byte()))
             cmup.Parameters.AddWithValue("@pic", ProfileImgByte)
 
             Dim upd As New dbInterface.dbInterface

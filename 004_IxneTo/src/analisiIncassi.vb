@@ -1,5 +1,4 @@
 Imports SourceGrid
-Imports SourceGrid.Cells
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class analisiIncassi

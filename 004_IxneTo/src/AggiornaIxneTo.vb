@@ -35,7 +35,7 @@ Public Class AggiornaIxneTo
 
 
         If Not Environment.Is64BitOperatingSystem Then
-            Source = "https://www.software-updates.example/update/ixneto/ixneto%20-%20setup(x86).exe"
+            Source = My.Settings.UrlSetupX86
         End If
 
 

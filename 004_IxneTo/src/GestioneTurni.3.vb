@@ -168,6 +168,63 @@ Partial Public Class GestioneTurni
         Return True
     End Function
 
+    ''' <summary>
+    ''' Checks the seven weekday rows as addVarTurno checks one day: times within opening hours,
+    ''' ordered slots in five-minute steps, and no today-or-later appointment left outside the
+    ''' part-time slots or on a rest day.
+    ''' </summary>
+    Private Function controlli() As Boolean
+        Dim giorni() As String = {"Lunedì", "Martedì", "Mercoledì", "Giovedì", "Venerdì", "Sabato", "Domenica"}
+        Dim da() As DateTimePicker = {da1, da2, da3, da4, da5, da6, da7}
+        Dim a() As DateTimePicker = {a1, a2, a3, a4, a5, a6, a7}
+        Dim daR() As DateTimePicker = {da11, da22, da33, da44, da55, da66, da77}
+        Dim aR() As DateTimePicker = {a11, a22, a33, a44, a55, a66, a77}
+        Dim rientro() As CheckBox = {CheckBox1, CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7}
+        Dim partTime() As RadioButton = {PartTime1Radio, PartTime2Radio, PartTime3Radio, PartTime4Radio, PartTime5Radio, PartTime6Radio, PartTime7Radio}
+        Dim riposo() As RadioButton = {Rip1, Rip2, Rip3, RIp4, Rip5, Rip6, Rip7}
+        Dim ora = Function(d As DateTimePicker) New DateTime(2016, 1, 1, d.Value.Hour, d.Value.Minute, 0)
+        For i As Integer = 0 To 6
+            If partTime(i).Checked Then
+                If Not checkOrarioTurno(da(i)) OrElse Not checkOrarioTurno(a(i)) Then Return False
+                If rientro(i).Checked Then
+                    If Not checkOrarioTurno(daR(i)) OrElse Not checkOrarioTurno(aR(i)) Then Return False
+                    If daR(i).Value > aR(i).Value Then
+                        MsgBox("Errore nell'intervallo del rientro di " & giorni(i), vbExclamation)
+                        Return False
+                    End If
+                    If ora(da(i)) >= ora(daR(i)) Or ora(da(i)) >= ora(aR(i)) Or ora(a(i)) >= ora(daR(i)) Or ora(a(i)) >= ora(aR(i)) Then
+                        MsgBox("Il primo intervallo deve essere maggiore del secondo", vbExclamation)
+                        Return False
+                    End If
+                End If
+            End If
+            If da(i).Value > a(i).Value Then
+                MsgBox("Errore nell'intervallo del turno di " & giorni(i), vbExclamation)
+                Return False
+            End If
+            If da(i).Value.Minute Mod 5 <> 0 Or daR(i).Value.Minute Mod 5 <> 0 Or a(i).Value.Minute Mod 5 <> 0 Or aR(i).Value.Minute Mod 5 <> 0 Then
+                MsgBox("I minuti degli intervalli devono essere multipli di 5!", vbExclamation)
+                Return False
+            End If
+            Dim checkApp As String = ""
+            Dim orario As String = da(i).Value.ToString("HH:mm") & " - " & a(i).Value.ToString("HH:mm")
+            If partTime(i).Checked AndAlso rientro(i).Checked Then
+                checkApp = checkAppIntervalloTurno(da(i).Value, a(i).Value, i + 1, daR(i).Value, aR(i).Value)
+                orario &= " / " & daR(i).Value.ToString("HH:mm") & " - " & aR(i).Value.ToString("HH:mm")
+            ElseIf partTime(i).Checked Then
+                checkApp = checkAppIntervalloTurno(da(i).Value, a(i).Value, i + 1)
+            ElseIf riposo(i).Checked Then
+                checkApp = checkAppIntervalloTurnoRiposo(i + 1)
+                orario = "Riposo"
+            End If
+            If checkApp <> "" Then
+                MsgBox("Non è possibile validare il seguente turno di " & giorni(i) & ": " & orario & " poichè risultano appuntamenti odierni o futuri in quell'orario, spostarli o eliminarli" & vbNewLine & checkApp, vbExclamation)
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles saveButton.Click
         ' Index 0 is never accepted as an operator.
         If ComboBox1.SelectedIndex <= 0 Then

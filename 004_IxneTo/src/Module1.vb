@@ -139,7 +139,7 @@ Module Module1
         If Not System.IO.File.Exists(FileNewDB) Then
             If IsConnectionAvailable() Then
                 Dim w As New Net.WebClient
-                w.DownloadFile("http://www.updates.example/update/IxneTo/IxneTo.zip", FileNewDB)
+                w.DownloadFile(My.Settings.UrlDatabaseVuoto, FileNewDB)
             Else
                 MsgBox("Per procedere con l'aggiornamento reinstallare il software oppure connettersi ad internet!", 48)
                 stoprunning = True
@@ -762,7 +762,7 @@ Module Module1
 
 
     Public Sub UpdateSQLServer()
-        Dim updateqeryserver = New Net.WebClient().DownloadString("http://www.updates.example/update/ixneto/sqlupdate.txt")
+        Dim updateqeryserver = New Net.WebClient().DownloadString(My.Settings.UrlQueryServer)
         EseguiQueryUpdateSQL(updateqeryserver)
 
 

@@ -69,7 +69,7 @@ Module ModuloAccesso
         Try
             Using client = New WebClient()
                 ' Opening the stream is enough. Any failure, including no network, returns False.
-                Using stream = client.OpenRead("https://google.com/generate_204")
+                Using stream = client.OpenRead(My.Settings.UrlVerificaConnessione)
                     Return True
                 End Using
             End Using

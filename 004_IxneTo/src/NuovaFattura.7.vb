@@ -158,7 +158,7 @@ Partial Public Class NuovaFattura
                     If t.scontoMax = 100 Then
                         ' The category table is loaded once and then reused from the shared field.
                         If IsNothing(_dtCategoriePublic) Then
-                            _dtCategoriePublic = New CategoriaTrattamento().DT
+                            _dtCategoriePublic = New CategoriaTrattamento().DT("")
                         End If
                         Dim dr() As DataRow = _dtCategoriePublic.Select("ID='" & t.Categoria & "'")
 

@@ -369,7 +369,7 @@ Partial Public Class NuovoCliente
             DataGridView1.Rows.RemoveAt(e.RowIndex)
         End If
     End Sub
-    Private Sub celluliteSiRadioButton_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub celluliteSiRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles celluliteSiRadioButton.CheckedChanged
         celluliteComboBox.Enabled = celluliteSiRadioButton.Checked
         If Not celluliteSiRadioButton.Checked Then
             celluliteComboBox.SelectedIndex = 0
@@ -436,6 +436,17 @@ Partial Public Class NuovoCliente
         ' iPhone).
         Cliente.sendLinkApp(TelefonoText.Text, sender)
     End Sub
+
+    ''' <summary>
+    ''' The privacy form goes to the customer-facing monitor: the first screen that is not the
+    ''' primary one, or the primary one when there is a single screen.
+    ''' </summary>
+    Friend Shared Function trovaSecondoSchermo() As Screen
+        For Each s As Screen In Screen.AllScreens
+            If Not s.Primary Then Return s
+        Next
+        Return Screen.PrimaryScreen
+    End Function
 
     <DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

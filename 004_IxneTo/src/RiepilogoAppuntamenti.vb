@@ -372,6 +372,21 @@ Public Class RiepilogoAppuntamenti
         ApriForm(RiepilogoAppSetting, Home)
     End Sub
 
+    ''' <summary>
+    ''' The mail body: the ticked appointments of dgv, one per line as in the SMS, addressed to the
+    ''' client and dated data.
+    ''' </summary>
+    Private Function EmailRiepilogoCliente(dgv As DataGridView, nome As String, cognome As String, data As String) As String
+        Dim sb As New StringBuilder
+        sb.Append("<p>Gentile " & nome & " " & cognome & ",</p><p>ecco il riepilogo dei suoi appuntamenti al " & data & ":</p><p>")
+        For Each row As DataGridViewRow In dgv.Rows
+            If row.Cells("Check").Value = False Then Continue For
+            sb.Append(row.Cells("Trattamento").FormattedValue & " - " & row.Cells("Orario").FormattedValue & "<br>")
+        Next
+        sb.Append("</p><p>Cordiali saluti.</p><p><strong>" & ModuloImpostazioni.NomeCliente & "</strong></p>")
+        Return sb.ToString
+    End Function
+
 #Region "SMS"
 
 

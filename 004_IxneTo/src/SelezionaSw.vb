@@ -36,7 +36,7 @@ Public Class SelezionaSw
             Update.SW.ID = 12
             Update.SW.NomeSoft = "IxneTo(Toilettatura)"
         End If
-        Contratto.Show()
+        Contratto.ShowDialog()
         Close()
 
 

@@ -258,13 +258,13 @@ Partial Public Class SituazioneVendite
                 End If
             End If
 
-        ElseIf e.ColumnIndex = DataGridView1.Columns("stornaBtn").Index Then
+        ElseIf e.ColumnIndex = DataGridView3.Columns("stornaBtn").Index Then
             ' A reversal is refused for a fully paid sale and for a sale with no deposit.
-            If DataGridView1.Rows(e.RowIndex).Cells("Saldo").Value = 0 Then
+            If DataGridView3.Rows(e.RowIndex).Cells("Saldo").Value = 0 Then
                 MsgBox("Non è possibile eseguire lo storno di un acquisto completamente saldato", 48)
                 Exit Sub
             End If
-            If DataGridView1.Rows(e.RowIndex).Cells("Versato").Value <= 0 Then
+            If DataGridView3.Rows(e.RowIndex).Cells("Versato").Value <= 0 Then
                 MsgBox("Attenzione: non è possibile eseguire lo storno in quanto non è stato rilevato nessun acconto per l'acquisto. Eseguire l'eliminazione dell'acquisto in gestione incassi.", MessageBoxButtons.OK)
             Else
 
@@ -273,7 +273,7 @@ Partial Public Class SituazioneVendite
                 If rispMSG <> MsgBoxResult.Yes Then
                     Exit Sub
                 Else
-                    ProcediConLoStorno(DataGridView1.Rows(e.RowIndex).Cells("ID").Value, DataGridView1.Rows(e.RowIndex).Cells("Versato").Value)
+                    ProcediConLoStorno(DataGridView3.Rows(e.RowIndex).Cells("ID").Value, DataGridView3.Rows(e.RowIndex).Cells("Versato").Value)
                 End If
 
             End If
@@ -306,11 +306,11 @@ Partial Public Class SituazioneVendite
                     GiacenzaCliente.GroupBox2.Text = My.Resources.situazionevendite_23
                 End If
             Else
-                If DataGridView1.RowCount = 0 Then
+                If DataGridView3.RowCount = 0 Then
                     Exit Sub
                 Else
                     ApriForm(GiacenzaCliente, Home)
-                    SituazioneCliente.AppuntamentiAcquisto(GiacenzaCliente.DataGridView1, DataGridView1("ID", e.RowIndex).Value, False, False, False)
+                    SituazioneCliente.AppuntamentiAcquisto(GiacenzaCliente.DataGridView1, DataGridView3("ID", e.RowIndex).Value, False, False, False)
                 End If
             End If
             GiacenzaCliente.DataGridView3.ClearSelection()
@@ -319,7 +319,7 @@ Partial Public Class SituazioneVendite
             If IsNothing(_DtAcqPublic) Then
                 _DtAcqPublic = New Acq().ReturnDTTot("")
             End If
-            Dim ddd As Integer = DataGridView1("ID", e.RowIndex).Value
+            Dim ddd As Integer = DataGridView3("ID", e.RowIndex).Value
 
             ' This selects the sale and its linked rows that are not deleted. The first one
             ' supplies the client.

@@ -46,7 +46,7 @@ Module SkebbySend
         Dim returnArray As New Dictionary(Of String, String)
 
         'Costruisco URL 
-        Dim sendUrl As String = "https://gateway.skebby.it/api/send/smseasy/advanced/http.php"
+        Dim sendUrl As String = My.Settings.UrlSkebby
 
 
         'Costruisco POST DATA
@@ -183,7 +183,7 @@ Module SkebbySend
         ' Use a dictionary to get a key => value serialization of response URL.
         ' return["status"] from $returnArray instead of $returnArray[0] from string response.
         Dim returnArray As New Dictionary(Of String, String)
-        Dim sendUrl As String = "https://gateway.skebby.it/api/send/smseasy/advanced/http.php"
+        Dim sendUrl As String = My.Settings.UrlSkebby
         Dim getMethod As String = "get_credit"
 
         ' build message data
@@ -258,7 +258,7 @@ Module SkebbySend
     ''' </summary>
     Public Function ClearTelForSend(tel() As String) As Object
 
-        Dim retNumberArray(tel.Length) As String
+        Dim retNumberArray(tel.Length - 1) As String
         Dim i As Integer = 0
 
         For Each v In tel

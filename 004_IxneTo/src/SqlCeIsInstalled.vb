@@ -25,10 +25,10 @@ Module SqlCeIsInstalled
 
         If Environment.Is64BitOperatingSystem Then
             ' Scarica il runtime di SQL Server CE in versione x64
-            client.DownloadFile("https://www.downloads.example/update/SQL%20Server%20CE/SSCERuntime_x64-ITA.exe", tempFile)
+            client.DownloadFile(My.Settings.UrlSqlCeX64, tempFile)
         Else
             ' Scarica il runtime di SQL Server CE in versione x86
-            client.DownloadFile("https://www.downloads.example/update/SQL%20Server%20CE/SSCERuntime_x86-ITA.exe", tempFile)
+            client.DownloadFile(My.Settings.UrlSqlCeX86, tempFile)
         End If
 
 

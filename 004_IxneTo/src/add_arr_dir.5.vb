@@ -39,6 +39,7 @@ Partial Class add_arr_dir
         End If
         'inserisco la promo nella box promo e i prodoti coinvolti
         Dim proColl As New Collection
+        Dim promoColl As New Collection
         Dim testoPromo As String = ""
 
         For Each rw As DataGridViewRow In DataGridView1.Rows

@@ -42,6 +42,13 @@ Public Class gdpr_form
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes the filled form on the Desktop under the name that Button2_Click then opens.
+    ''' </summary>
+    Private Sub scriviModuloGDPR(rtf As String)
+        IO.File.WriteAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "gdpr-" & Now.ToShortDateString.Replace("\", "-").Replace("/", "-") & " " & Now.ToShortTimeString.Replace(":", ".") & ".rtf"), rtf)
+    End Sub
+
     Function returnGDPRstring() As String
         Dim dt As DataTable
         Dim cmd As New SqlCeCommand("select testo from gdpr", New SqlCeConnection(Conn.ConnectionString))

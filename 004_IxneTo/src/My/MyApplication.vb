@@ -56,7 +56,7 @@ Namespace My
                     If IsConnectionAvailable() Then
 
                         Dim MyWebReque2 As New WebClient()
-                        MyWebReque2.DownloadFile("http://updates.example/update/IxneTo/IxneTo.zip",
+                        MyWebReque2.DownloadFile(My.Settings.UrlDatabaseVuoto,
                                                  IxneTo_path_temp)
                     Else
                         MsgBox("Per procedere con l'aggiornamento reinstallare il software oppure connettersi ad internet!", vbExclamation)
@@ -104,6 +104,13 @@ Namespace My
                     End If
                 End If
 
+                ' First start for this account: the edition, then the licence contract; the start
+                ' goes on only once the contract is accepted.
+                If Not e.Cancel AndAlso Not New ChiaveReg().ChiaveExist() Then
+                    SelezionaSw.ShowDialog()
+                    e.Cancel = Not New ChiaveReg().ChiaveExist()
+                End If
+
             End If
 
         End Sub
@@ -126,9 +133,9 @@ Namespace My
             Dim MyWebReque2 As New WebClient()
             Dim setupPath As String = Path.GetTempFileName & ".exe"
             If Environment.Is64BitOperatingSystem Then
-                MyWebReque2.DownloadFile("http://updates.example/update/SQL%20Server%20CE/SSCERuntime_x64-ITA.exe", setupPath)
+                MyWebReque2.DownloadFile(My.Settings.UrlSqlCeX64, setupPath)
             Else
-                MyWebReque2.DownloadFile("http://updates.example/update/SQL%20Server%20CE/SSCERuntime_x86-ITA.exe", setupPath)
+                MyWebReque2.DownloadFile(My.Settings.UrlSqlCeX86, setupPath)
             End If
 
             Process.Start(setupPath)

@@ -43,6 +43,69 @@ Namespace My
                 Return CType(Me("IxneTo_CalvoDor_Service"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/generate_204")>  _
+        Public ReadOnly Property UrlVerificaConnessione() As String
+            Get
+                Return CType(Me("UrlVerificaConnessione"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/api/send/smseasy/advanced/http.php")>  _
+        Public ReadOnly Property UrlSkebby() As String
+            Get
+                Return CType(Me("UrlSkebby"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/update/IxneTo/IxneTo.zip")>  _
+        Public ReadOnly Property UrlDatabaseVuoto() As String
+            Get
+                Return CType(Me("UrlDatabaseVuoto"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/update/ixneto/sqlupdate.txt")>  _
+        Public ReadOnly Property UrlQueryServer() As String
+            Get
+                Return CType(Me("UrlQueryServer"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/update/SQL%20Server%20CE/SSCERuntime_x64-ITA.exe")>  _
+        Public ReadOnly Property UrlSqlCeX64() As String
+            Get
+                Return CType(Me("UrlSqlCeX64"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/update/SQL%20Server%20CE/SSCERuntime_x86-ITA.exe")>  _
+        Public ReadOnly Property UrlSqlCeX86() As String
+            Get
+                Return CType(Me("UrlSqlCeX86"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/update/ixneto/ixneto%20-%20setup(x86).exe")>  _
+        Public ReadOnly Property UrlSetupX86() As String
+            Get
+                Return CType(Me("UrlSetupX86"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

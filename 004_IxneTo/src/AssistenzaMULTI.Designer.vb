@@ -1,0 +1,42 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class AssistenzaMULTI
+    Inherits Assistenza
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form.
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla all'interno dell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.Label1.Text = "Subject:"
+        Me.Label2.Text = "Description:"
+        Me.Label3.Text = "Business name:"
+        Me.Label4.Text = "Phone:"
+        Me.Label5.Text = "Email:"
+        Me.InviaButton.Text = "Send"
+        Me.AnnullaButton.Text = "Cancel"
+        '
+        'AssistenzaMULTI
+        '
+        Me.Name = "AssistenzaMULTI"
+        Me.Text = "Support"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

@@ -1,0 +1,33 @@
+''' <summary>
+''' Printable forms for one client: the informed consent and the privacy notice (GDPR). Callers load
+''' Cliente, and its Centro, right after opening the form.
+''' </summary>
+Public Class GeneraModulistica
+    Friend Cliente As New Cliente
+
+    Private Sub GeneraModulistica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ConsensoButton.Visible = LockPremium.gdprConFirma
+    End Sub
+
+    ''' <summary>
+    ''' Shown comes after the caller has loaded the client; an open form is activated again.
+    ''' </summary>
+    Private Sub MostraCliente() Handles Me.Shown, Me.Activated
+        ClienteLabel.Text = "Cliente: " & Cliente.Cognome & " " & Cliente.Nome
+    End Sub
+
+    Private Sub ConsensoButton_Click(sender As Object, e As EventArgs) Handles ConsensoButton.Click
+        Dim frm As New ConsensoInformato With {._cl = Cliente}
+        frm.Show()
+    End Sub
+
+    Private Sub PrivacyButton_Click(sender As Object, e As EventArgs) Handles PrivacyButton.Click
+        Dim frm As New gdpr_form
+        frm._cliente = Cliente
+        ApriForm(frm, Home)
+    End Sub
+
+    Private Sub AnnullaButton_Click(sender As Object, e As EventArgs) Handles AnnullaButton.Click
+        Close()
+    End Sub
+End Class

@@ -26,7 +26,7 @@ Public Class AggiornaIxneTo
             Exit Sub
         End If
 
-        Source = s.LeggiUltimoLinkDownloadSoftware(Update.SW.ID)
+        Source = s.LeggiUltimoLinkDownloadSoftware(IxneTo.Update.SW.ID)
 
         If ModuloAccesso.LockPremium.IxneTo_USB Then
             Dim arry() = Split(Source, ".exe")

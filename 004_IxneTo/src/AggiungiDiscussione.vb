@@ -49,7 +49,7 @@ Public Class AggiungiDiscussione
             End If
             ' SelectedValue is a string such as "3", because the category table's ID column is
             ' untyped. The language is sent as the enum value plus one.
-            WebService._WebS.SocialScriviArgomentoPrimoLivello(MexTextBox.Text.Replace("'", "''"), OggTextBox.Text.Replace("'", "''"), CStr(ComboBox1.SelectedValue), aacit, CStr(MultiLangModule.LinguaSelezionata + 1), CStr(Update.SW.ID))
+            WebService._WebS.SocialScriviArgomentoPrimoLivello(MexTextBox.Text.Replace("'", "''"), OggTextBox.Text.Replace("'", "''"), CStr(ComboBox1.SelectedValue), aacit, CStr(MultiLangModule.LinguaSelezionata + 1), CStr(IxneTo.Update.SW.ID))
             Me.Close()
             ' The Community list is reloaded only if that form is open, so it shows the new topic.
             If FunzioniFormMDI.VerificaFormAperto("Community") = True Then

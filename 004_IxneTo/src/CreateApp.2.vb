@@ -3,7 +3,6 @@ Option Compare Text
 Partial Public Class CreateApp
     Inherits System.Windows.Forms.Form
 
-    Public Property Param() As ParamAppInGrid
     Private Sub AddClienteButton_Click(sender As Object, e As EventArgs) Handles AddClienteButton.Click
         ' A second click closes the quick-add window when it is already open. TopMost is cleared
         ' so the popup can come in front of this form.
@@ -21,7 +20,7 @@ Partial Public Class CreateApp
 
             ' Trial limit: without the cabin module, more than 45 visible master appointments (ID
             ' = idApp) that have a cabin block any new cabin.
-            If LockPremium.moduloGestioneCabine = False And variabiliTrial.trialActive Then
+            If LockPremium.moduloGestioneCabine = False And GestioneTrial.variabiliTrial.trialActive Then
 
                 Dim dra As DataRow()
                 If IsNothing(_dtAppPublic) Then

@@ -368,7 +368,7 @@ Partial Public Class CreateApp
         If IsNothing(TrattamentoCombo.SelectedIndex) Then Exit Sub
         If IsNumeric(TrattamentoCombo.SelectedValue) Then
             ' Animals are loaded only for the grooming build.
-            If Update.SW.Destination = Software.DestinatarioSoftware.Toilettatura Then
+            If IxneTo.Update.SW.Destination = Software.DestinatarioSoftware.Toilettatura Then
                 caricaAnimaliInCombo(animalComboBox, TrattamentoCombo.SelectedValue)
             End If
         End If

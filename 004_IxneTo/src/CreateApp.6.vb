@@ -10,7 +10,7 @@ Partial Public Class CreateApp
 #End Region
 #Region "Properites"
 
-    Property Param As ParamAppInGrid
+    Property Param As New ParamAppInGrid
 
 #End Region
 #Region "Funzioni Riciclate"

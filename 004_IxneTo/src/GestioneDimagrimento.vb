@@ -274,7 +274,7 @@ Public Class GestioneDimagrimento
                     If LockPremium.Logo Then
 
                         ' RESIZE LOGO
-                        Dim resizeImg = ResizeImage(Logo, New Size(60, 60), True)
+                        Dim resizeImg = ResizeImage(ModuloImpostazioni.Logo, New Size(60, 60), True)
 
                         ' add the image to the spreadsheet
                         Dim pic As ExcelPicture = sheet.Drawings.AddPicture("Logo", resizeImg)

@@ -11,7 +11,7 @@ Partial Class Home
     Friend WithEvents OperatoriLiena1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents OperatoriLiena2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents CabineButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents HttpwwwsylalorcomnoispahtmlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HttpwwwqscesoftwarecomnoispahtmlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents socialToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents socialToolStripLabel3 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents SocialGalleryTool As System.Windows.Forms.ToolStripButton

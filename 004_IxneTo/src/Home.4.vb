@@ -449,7 +449,7 @@ Partial Public Class Home
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Runs on a worker thread. When it completes, BackgroundWorker2 sends the birthday
         ' greetings.
-        ControlloCredito()
+        InvioSMSCompleanni.ControlloCredito()
         BackgroundWorker1.ReportProgress(100)
     End Sub
 

@@ -13,8 +13,6 @@ Partial Public Class Home
     Private m_ChildFormNumber As Integer
     '****Deklarohen variablat booleane per backup****
 
-    Protected Const passOnline As String = "YOUR_ONLINE_PASSWORD"
-
     '***************PROMEMORIA TELEFONI AUTOMATICO****
     Dim _dtTemp As DataTable
 

@@ -92,7 +92,7 @@ Partial Public Class Impostazioni
         FiltroCatCheck.Checked = cattrattfilter
         ScaricoCaricoCheck.Checked = CarScarAutomatico
 
-        AvvioRapidoCheck.Checked = AvvioRapido
+        AvvioRapidoCheck.Checked = ModuloImpostazioni.AvvioRapido
 
         GroupBox13.Visible = LockPremium.StampaScontrinoFiscale
 

@@ -121,7 +121,7 @@ Partial Public Class Impostazioni
             Else : COM = ""
             End If
 
-            AvvioRapido = AvvioRapidoCheck.Checked
+            ModuloImpostazioni.AvvioRapido = AvvioRapidoCheck.Checked
             CarScarAutomatico = ScaricoCaricoCheck.Checked
             ' The checkbox means the short intro, so SkipIntro is its negation.
             SkipIntro = Not (IxneToBreveCheck.Checked)

@@ -57,7 +57,7 @@ Module InvioSMSReminder
 
                 dtapp.ImportRow(r)
                 Dim d As DateTime = r("Data")
-                dtapp.Rows(i)("DataReal") = New DateTime(d.Year, d.Month, d.Day, r("Ora"), BoolToMinInizio(r), 0)
+                dtapp.Rows(i)("DataReal") = New DateTime(d.Year, d.Month, d.Day, r("Ora"), Planner.BoolToMinInizio(r), 0)
 
                 ' In daily mode every row is marked to send, so the check in the next loop never
                 ' skips here.
@@ -108,7 +108,7 @@ Module InvioSMSReminder
                         If ra("idApp") = ra("ID") Then 'se ho individuato un nuovo appuntamento per questo cliente
                             'metto l'ora seguita da zero
                             Dim hora As String = CInt(ra("Ora")).ToString("00")
-                            Dim minuto As String = BoolToMinInizio(ra)
+                            Dim minuto As String = Planner.BoolToMinInizio(ra)
                             Dim dataapp As Date = CDate(ra("Data"))
                             Dim fullora = New Date(dataapp.Year, dataapp.Month, dataapp.Day, hora, minuto, 0)
                             listaOrdinata.Rows.Add(ra("ID"), fullora)
@@ -473,7 +473,7 @@ Module InvioSMSReminder
             For Each r In dsapp.Rows
                 dtapp.ImportRow(r)
                 Dim d As DateTime = r("Data")
-                dtapp.Rows(i)("DataReal") = New DateTime(d.Year, d.Month, d.Day, r("Ora"), BoolToMinInizio(r), 0)
+                dtapp.Rows(i)("DataReal") = New DateTime(d.Year, d.Month, d.Day, r("Ora"), Planner.BoolToMinInizio(r), 0)
 
                 ' Appointments that have already started are excluded, so a client with none left
                 ' is still processed, with empty lists.
@@ -528,7 +528,7 @@ Module InvioSMSReminder
                         If ra("Cliente") = r("ID") Then
                             Dim d As DateTime = CDate(ra("Data"))
                             Dim hora As String = CInt(ra("Ora")).ToString("00")
-                            Dim minuto As String = BoolToMinInizio(ra)
+                            Dim minuto As String = Planner.BoolToMinInizio(ra)
 
                             Dim Tratt As String = ""
                             If IsNothing(dtPublic._DtTrattPublic) Then dtPublic._DtTrattPublic = New Trattamento With {

@@ -1,22 +1,26 @@
+-- IxneTo.sdf: the tables of the program and the rows it needs to start (SQLite).
+-- Column types carry the SQL Server Compact names; money and numeric add REAL so that SQLite keeps
+-- their fractions in arithmetic. Identity keys are INTEGER PRIMARY KEY AUTOINCREMENT, text compares
+-- without regard to case, bits hold 0/1 and dates the text yyyy-MM-dd HH:mm:ss.
 CREATE TABLE Acq (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   Data datetime NOT NULL,
-  Totale money NOT NULL,
+  Totale money REAL NOT NULL,
   Sconto int NOT NULL,
-  Versato money NOT NULL,
+  Versato money REAL NOT NULL,
   Pagato bit NOT NULL,
   ID_Cliente int NOT NULL,
   Pagamento nvarchar(100) COLLATE NOCASE NOT NULL,
-  IVA numeric(5,2) NOT NULL,
+  IVA numeric REAL(5,2) NOT NULL,
   Provvisorio bit NOT NULL,
   nRicevuta nvarchar(50) COLLATE NOCASE,
   DEL bit DEFAULT 0 NOT NULL,
   MagAgg bit,
   idAcq nvarchar(50) COLLATE NOCASE DEFAULT '',
   SoloPN bit,
-  valueAmicizia money,
+  valueAmicizia money REAL,
   idRegalato int,
-  fintoTot money,
+  fintoTot money REAL,
   totalBors bit,
   centro int,
   idOp int,
@@ -41,8 +45,8 @@ CREATE TABLE Acquisti (
   ID_Promo int NOT NULL,
   Prodotto bit NOT NULL,
   ID_Acq int NOT NULL,
-  Prezzo money,
-  PercIva numeric(5,2),
+  Prezzo money REAL,
+  PercIva numeric REAL(5,2),
   sconto int NOT NULL,
   idOp int NOT NULL,
   idAcquisto int NOT NULL
@@ -131,13 +135,13 @@ CREATE TABLE AvvisoCliente (
 CREATE TABLE Borsellino (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   idCliente int NOT NULL,
-  amount money NOT NULL,
+  amount money REAL NOT NULL,
   Note nvarchar(4000) COLLATE NOCASE DEFAULT '' NOT NULL,
   data datetime,
-  [value] money,
+  [value] money REAL,
   pagamento nvarchar(100) COLLATE NOCASE,
   centro int,
-  valPagato money,
+  valPagato money REAL,
   clcheregala int,
   borsPadre nvarchar(50) COLLATE NOCASE,
   idProBono int,
@@ -199,7 +203,7 @@ CREATE TABLE Cliente (
   Centro int NOT NULL,
   PIVA nvarchar(20) COLLATE NOCASE NOT NULL,
   DEL bit NOT NULL,
-  Punti numeric(18,2),
+  Punti numeric REAL(18,2),
   InvioDefault int,
   DataInserimento datetime,
   Premio bit,
@@ -214,7 +218,7 @@ CREATE TABLE Cliente (
   semaforo int,
   ultimoAzzPunti datetime,
   barcode nvarchar(100) COLLATE NOCASE,
-  altezza numeric(18,2),
+  altezza numeric REAL(18,2),
   comeConosciuto nvarchar(255) COLLATE NOCASE,
   fumatrice bit,
   operazioniRecenti nvarchar(4000) COLLATE NOCASE,
@@ -298,7 +302,7 @@ CREATE TABLE Coupon (
   dal datetime,
   al datetime,
   daStampare bit NOT NULL,
-  spesaMinima money,
+  spesaMinima money REAL,
   utilizzabileUnaVolta bit,
   DEL bit DEFAULT 0 NOT NULL,
   centro int NOT NULL
@@ -307,15 +311,15 @@ CREATE TABLE Dimagrimento (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   data datetime NOT NULL,
   idCliente int NOT NULL,
-  peso numeric(18,2),
-  giroCollo numeric(18,2),
-  giroSeno numeric(18,2),
-  giroVita numeric(18,2),
-  giroAddome numeric(18,2),
-  giroFianchi numeric(18,2),
-  giroPolsi numeric(18,2),
-  giroCoscia numeric(18,2),
-  giroCaviglie numeric(18,2)
+  peso numeric REAL(18,2),
+  giroCollo numeric REAL(18,2),
+  giroSeno numeric REAL(18,2),
+  giroVita numeric REAL(18,2),
+  giroAddome numeric REAL(18,2),
+  giroFianchi numeric REAL(18,2),
+  giroPolsi numeric REAL(18,2),
+  giroCoscia numeric REAL(18,2),
+  giroCaviglie numeric REAL(18,2)
 );
 CREATE TABLE Fattura (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -324,11 +328,11 @@ CREATE TABLE Fattura (
   Numero nvarchar(50) COLLATE NOCASE NOT NULL,
   Data datetime NOT NULL,
   Anno int NOT NULL,
-  TotaleFattura money NOT NULL,
+  TotaleFattura money REAL NOT NULL,
   Cliente bit NOT NULL,
   Centro int NOT NULL,
   PDF image,
-  ImpostaIVA money,
+  ImpostaIVA money REAL,
   Scontrino bit NOT NULL,
   DEL bit DEFAULT 0 NOT NULL
 );
@@ -416,7 +420,7 @@ CREATE TABLE Impostazioni (
   ColorTheme int,
   Apertura int,
   Chiusura int,
-  IVA numeric(5,2),
+  IVA numeric REAL(5,2),
   SimboloValuta nvarchar(10) COLLATE NOCASE,
   InvioDefault int,
   MessaggioDefault nvarchar(4000) COLLATE NOCASE,
@@ -433,7 +437,7 @@ CREATE TABLE Impostazioni (
   OggMailMarketing nvarchar(255) COLLATE NOCASE,
   PortaAmicoEnabled bit,
   DisStampFisc bit,
-  GuadagnaPunti numeric(18,2),
+  GuadagnaPunti numeric REAL(18,2),
   GuadagnaPremio int,
   PuntiAttivo bit,
   Periodicità bit,
@@ -585,7 +589,7 @@ CREATE TABLE Impostazioni (
 );
 CREATE TABLE impostazioni_aliquote (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
-  aliquota numeric(5,2) NOT NULL,
+  aliquota numeric REAL(5,2) NOT NULL,
   reparto int NOT NULL
 );
 CREATE TABLE impostazioni_colonne (
@@ -594,14 +598,14 @@ CREATE TABLE impostazioni_colonne (
 CREATE TABLE incentivi (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   tipo int NOT NULL,
-  incentivo numeric(18,2) NOT NULL,
+  incentivo numeric REAL(18,2) NOT NULL,
   idOgg int NOT NULL
 );
 CREATE TABLE incentiviMov (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
-  totale money NOT NULL,
+  totale money REAL NOT NULL,
   percentuale int NOT NULL,
-  val money NOT NULL,
+  val money REAL NOT NULL,
   idAcq int NOT NULL,
   liquidato bit NOT NULL,
   idOp int NOT NULL,
@@ -613,20 +617,20 @@ CREATE TABLE liquidazioni (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   idUt int NOT NULL,
   data datetime NOT NULL,
-  totale money NOT NULL
+  totale money REAL NOT NULL
 );
 CREATE TABLE log_probono (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   inOut int NOT NULL,
   idCliente int,
-  [value] money NOT NULL,
+  [value] money REAL NOT NULL,
   data datetime NOT NULL,
   note nvarchar(4000) COLLATE NOCASE
 );
 CREATE TABLE logBorsellino (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   tipo int NOT NULL,
-  amount money NOT NULL,
+  amount money REAL NOT NULL,
   testo nvarchar(4000) COLLATE NOCASE,
   idBorsellino int NOT NULL,
   centro int NOT NULL
@@ -660,16 +664,16 @@ CREATE TABLE Movimento (
   Data datetime NOT NULL,
   Movimento int NOT NULL,
   Operazione nvarchar(4000) COLLATE NOCASE NOT NULL,
-  Entrata money NOT NULL,
-  Uscita money NOT NULL,
-  Saldo money NOT NULL,
+  Entrata money REAL NOT NULL,
+  Uscita money REAL NOT NULL,
+  Saldo money REAL NOT NULL,
   idIncasso int NOT NULL,
   CoB int NOT NULL,
-  sCassa money NOT NULL,
-  sBanca money NOT NULL,
-  sTotale money NOT NULL,
+  sCassa money REAL NOT NULL,
+  sBanca money REAL NOT NULL,
+  sTotale money REAL NOT NULL,
   cf int,
-  Prenotazioni money NOT NULL,
+  Prenotazioni money REAL NOT NULL,
   nRic nvarchar(50) COLLATE NOCASE,
   Cliente nvarchar(255) COLLATE NOCASE,
   idBors int,
@@ -684,11 +688,11 @@ CREATE TABLE MovMag (
   Causale nvarchar(255) COLLATE NOCASE,
   Q int NOT NULL,
   Prodotto int NOT NULL,
-  prezzo money
+  prezzo money REAL
 );
 CREATE TABLE movPunti (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
-  punti numeric(18,2) NOT NULL,
+  punti numeric REAL(18,2) NOT NULL,
   data datetime NOT NULL,
   cliente int NOT NULL,
   idAcq nvarchar(50) COLLATE NOCASE
@@ -724,7 +728,7 @@ CREATE TABLE PianoDeiConti (
   Tipo int NOT NULL,
   DEL bit NOT NULL,
   LANG int NOT NULL,
-  Saldo money NOT NULL,
+  Saldo money REAL NOT NULL,
   Modificabile bit NOT NULL,
   AttPass int,
   CoB int,
@@ -743,13 +747,13 @@ CREATE TABLE preventivi (
   cliente int NOT NULL,
   nPreventivo nvarchar(50) COLLATE NOCASE NOT NULL,
   note nvarchar(4000) COLLATE NOCASE DEFAULT '' NOT NULL,
-  tot money NOT NULL,
-  sconto money NOT NULL
+  tot money REAL NOT NULL,
+  sconto money REAL NOT NULL
 );
 CREATE TABLE preventivi_elemento (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   testo nvarchar(4000) COLLATE NOCASE NOT NULL,
-  importo money NOT NULL,
+  importo money REAL NOT NULL,
   id_prev int NOT NULL
 );
 CREATE TABLE prodottiConsigliati (
@@ -767,15 +771,15 @@ CREATE TABLE Prodotto (
   Codice nvarchar(50) COLLATE NOCASE,
   Descrizione nvarchar(255) COLLATE NOCASE NOT NULL,
   ID_Fornitore int,
-  Prezzo money NOT NULL,
+  Prezzo money REAL NOT NULL,
   Quantità int DEFAULT 0 NOT NULL,
   UM nvarchar(20) COLLATE NOCASE,
-  PrezzoVendita money,
+  PrezzoVendita money REAL,
   Minimo int,
   Utilizzo bit,
   Centro int NOT NULL,
   DEL bit DEFAULT 0 NOT NULL,
-  aliquota numeric(5,2),
+  aliquota numeric REAL(5,2),
   codbarre nvarchar(100) COLLATE NOCASE,
   scontomax int DEFAULT 100,
   messMag nvarchar(4000) COLLATE NOCASE,
@@ -794,7 +798,7 @@ CREATE TABLE Promo (
   Descrizione nvarchar(4000) COLLATE NOCASE NOT NULL,
   Validità1 datetime NOT NULL,
   Validità2 datetime NOT NULL,
-  Prezzo money NOT NULL,
+  Prezzo money REAL NOT NULL,
   Centro int NOT NULL,
   DEL bit NOT NULL,
   SempreValida bit NOT NULL,
@@ -835,7 +839,7 @@ CREATE TABLE scontoCliente (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
   idCliente int NOT NULL,
   trattamento int NOT NULL,
-  prezzo money NOT NULL
+  prezzo money REAL NOT NULL
 );
 CREATE TABLE sfumaturaCapelli (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -860,7 +864,7 @@ CREATE TABLE Trattamento (
   Nome nvarchar(255) COLLATE NOCASE NOT NULL,
   Categoria int NOT NULL,
   Durata int NOT NULL,
-  Prezzo money NOT NULL,
+  Prezzo money REAL NOT NULL,
   ItemPrenotabili int NOT NULL,
   Centro int NOT NULL,
   DEL bit NOT NULL,
@@ -934,6 +938,8 @@ CREATE TABLE version (
   v nvarchar(50) COLLATE NOCASE NOT NULL
 );
 
+-- Rows for the first start: version, centre 1, the administrator (admin/admin), settings of centre 1,
+-- the base accounts, the single rows that the code only updates, treatments after the demo range (1860).
 INSERT INTO version (v) VALUES ('1.0.0.0');
 INSERT INTO Centro (ID, CodiceCentro, Indirizzo, Provincia, Città, CAP, Civico, Telefono1, Telefono2, Email, DEL, Paese) VALUES (1, 'SEDE', '', '', '', '', '', '', '', '', 0, '');
 INSERT INTO Utenti (ID, Nome, Cognome, DataNascita, Sesso, Cellulare, Telefono, Email, Indirizzo, Città, Provincia, CAP, Username, Pass, Note, CategoriaAccount, CodiceCentro, DEL, visFriendPay, hide) VALUES (1, 'Admin', '', '1900-01-01 00:00:00', 'M', '', '', '', '', '', '', '', 'admin', 'admin', '', 2, 1, 0, 0, 0);

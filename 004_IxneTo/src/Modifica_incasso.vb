@@ -484,7 +484,7 @@ Public Class Modifica_incasso
 
         If ModuloAccesso.LockPremium.moduloRivenditore Then
             If ModuloImpostazioni._rivEmail <> String.Empty Then
-                assString = My.Resources.modificaincasso_09.Replace("info@prinoro-software.com", ModuloImpostazioni._rivEmail)
+                assString = My.Resources.modificaincasso_09.Replace("info@vendor.example", ModuloImpostazioni._rivEmail)
             End If
         End If
 

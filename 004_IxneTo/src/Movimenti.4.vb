@@ -104,7 +104,7 @@ Partial Public Class Movimenti
                         iTopMargin = e.MarginBounds.Top
                         For Each GridCol As DataGridViewColumn In DataGrid1.Columns
                             If (GridCol.Visible) And GridCol.Name <> "DEL" Then
-                                e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray),
+                                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.LightGray),
                                     New Rectangle(CInt(arrColumnLefts(iCount)), iTopMargin,
                                     CInt(arrColumnWidths(iCount)), iHeaderHeight))
 
@@ -134,7 +134,7 @@ Partial Public Class Movimenti
                             If (Cel.Visible) And DataGrid1.Columns(Cel.ColumnIndex).Name <> "DEL" Then
 
                                 'Per far vedere i valori nulli ci vuole il Formatted Value
-                                e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.White),
+                                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.White),
                                     New Rectangle(CInt(arrColumnLefts(iCount)), CInt(iTopMargin),
                                     CInt(arrColumnWidths(iCount)), iCellHeight))
 

@@ -397,7 +397,7 @@ Partial Public Class NuovaFattura
 
                 'aggiunge logo opzionalmente
                 If LockPremium.Logo Then
-                    Dim img As Image = FunzioniFormMDI.ResizeImage(Logo, New System.Drawing.Size(100, 100), True)
+                    Dim img As Image = FunzioniFormMDI.ResizeImage(ModuloImpostazioni.Logo, New System.Drawing.Size(100, 100), True)
                     Dim pic As ExcelPicture = .Drawings.AddPicture("logo", img)
                     ' Zero offsets anchor the logo at the top-left cell. This happens after the
                     ' row inserts, so the row shifts do not move it.

@@ -18,7 +18,7 @@ Partial Public Class Planner
     ''' Builds the distinct list of clients with an appointment on the picked day. VisualizzaVendita
     ''' later reuses this list, so this step must run first for the same date.
     ''' </summary>
-    Private Sub BackgroundWorker3_DoWork()
+    Private Sub BackgroundWorker3_DoWork() Handles BackgroundWorker3.DoWork
 
         collClientiGiorn = New Collection
 
@@ -297,7 +297,7 @@ Partial Public Class Planner
     Friend Function InserisciAcquistiNelDT(ByVal dt) As DataTable
         Dim c As New DataColumn("Acquisto")
         dt.Columns.Add(c)
-        Dim dtApp As Data.DataTable
+        Dim dtApp As DataTable
         Dim txt As String = " " & My.Resources.situazionevendite_04
         If IsNothing(dtPublic._DtAcquistiPublic) Then dtPublic._DtAcquistiPublic = New Acquisto().ReturnDTTot("main")
         dtApp = dtPublic._DtAcquistiPublic

@@ -19,15 +19,15 @@ Partial Public Class Planner
         ApriForm(analisiAndamentoApp, Home)
     End Sub
 
-    Private Sub FerieButton_Click(sender As Object, e As EventArgs)
+    Private Sub FerieButton_Click(sender As Object, e As EventArgs) Handles FerieButton.Click
         ApriForm(GestioneFerie, Home)
     End Sub
 
-    Private Sub TurniButton_Click(sender As Object, e As EventArgs)
+    Private Sub TurniButton_Click(sender As Object, e As EventArgs) Handles TurniButton.Click
         ApriForm(GestioneTurni, Home)
     End Sub
 
-    Private Sub CabineButton_Click(sender As Object, e As EventArgs)
+    Private Sub CabineButton_Click(sender As Object, e As EventArgs) Handles CabineButton.Click
         ApriForm(GestioneCabine, Home)
     End Sub
 

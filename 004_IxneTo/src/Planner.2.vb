@@ -135,7 +135,7 @@ Partial Public Class Planner
         _fLoad = True
     End Sub
 
-    Private Sub CategoriaTrattCombo_SelectionChangeCommitted()
+    Private Sub CategoriaTrattCombo_SelectionChangeCommitted() Handles CategoriaTrattCombo.SelectionChangeCommitted
 
         ' A selected value of 0 means no category filter. Any other value is passed on as the
         ' category to filter by.
@@ -147,23 +147,23 @@ Partial Public Class Planner
 
     End Sub
 
-    Private Sub TomorrowButton_Click(sender As Object, e As EventArgs)
+    Private Sub TomorrowButton_Click(sender As Object, e As EventArgs) Handles TomorrowButton.Click
         ' The flag is cleared before Value changes, because the change raises the picker's
         ' ValueChanged event.
         _totalReset = False
         DateTimePicker1.Value = DateAdd(DateInterval.Day, 1, DateTimePicker1.Value)
     End Sub
 
-    Private Sub YesterdayButton_Click(sender As Object, e As EventArgs)
+    Private Sub YesterdayButton_Click(sender As Object, e As EventArgs) Handles YesterdayButton.Click
         _totalReset = False
         DateTimePicker1.Value = DateAdd(DateInterval.Day, -1, DateTimePicker1.Value)
     End Sub
 
-    Private Sub ImpostazioniButton_Click(sender As Object, e As EventArgs)
+    Private Sub ImpostazioniButton_Click(sender As Object, e As EventArgs) Handles ImpostazioniButton.Click
         ApriForm(Impostazioni_avanzate, Home)
     End Sub
 
-    Private Sub DettaglioPage_Enter(sender As Object, e As EventArgs)
+    Private Sub DettaglioPage_Enter(sender As Object, e As EventArgs) Handles DettaglioPage.Enter
         Me.Cursor = Cursors.WaitCursor
         Me.Grid2.Rows.Clear()
         Me.Grid2.Columns.Clear()
@@ -171,7 +171,7 @@ Partial Public Class Planner
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub CabinaPage_Enter(sender As Object, e As EventArgs)
+    Private Sub CabinaPage_Enter(sender As Object, e As EventArgs) Handles CabinePage.Enter
         Me.Cursor = Cursors.WaitCursor
         Me.Grid3.Rows.Clear()
         Me.Grid3.Columns.Clear()
@@ -183,7 +183,7 @@ Partial Public Class Planner
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub TrattamentoPage_Enter(sender As Object, e As EventArgs)
+    Private Sub TrattamentoPage_Enter(sender As Object, e As EventArgs) Handles TrattamentiPage.Enter
 
         Me.Cursor = Cursors.WaitCursor
         Me.Grid4.Rows.Clear()
@@ -211,7 +211,7 @@ Partial Public Class Planner
 
     End Sub
 
-    Private Sub AlternativeView_Enter(sender As Object, e As EventArgs)
+    Private Sub AlternativeView_Enter(sender As Object, e As EventArgs) Handles PrincipalePAge.Enter
 
         ' The first entry is skipped because Planner_Load has already built Grid5 for the current
         ' date. The counter stops at 1, so every later entry clears and rebuilds the grid.

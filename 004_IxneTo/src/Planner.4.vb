@@ -207,13 +207,13 @@ Partial Public Class Planner
         Next
         Grid1.ResumeLayout()
     End Sub
-    Private Sub updateSize()
+    Private Sub updateSize() Handles larghezzacolonneButton.Click
         MsgBox(My.Resources.planner_23, vbInformation)
         ScriviColonne()
     End Sub
 
     'FUNZIONI AUSILIARIE aggiunte in v1.0.0.1
-    Friend Sub MonthCalendar1_DateChanged()
+    Friend Sub MonthCalendar1_DateChanged() Handles DateTimePicker1.ValueChanged
         _totalReset = False
         'prima cosa devo eliminare tutto (se si può fare alla fine sarebbe meglio) 
         'ciò che è inserito in memoria tranne appuntamenti x cliente e orari di lavoro

@@ -212,7 +212,7 @@ Partial Public Class Planner
                     ' appointment dropped on 15:30 ends at 16:30. Without a matching row, the
                     ' treatment's Durata gives the end.
                     If rows.Length > 0 Then
-                        Dim nOrario As String = ReturnFineApp(rows(0), dtPublic._dtAppPublic, True)
+                        Dim nOrario As String = ReturnFineApp(rows(0), dt, True)
                         Dim dtStart As New DateTime(currentDay.Year, currentDay.Month, currentDay.Day, nOrario.Split("-")(0).Split(":")(0), nOrario.Split("-")(0).Split(":")(1), 0)
                         Dim appDtStart As New DateTime(currentDay.Year, currentDay.Month, currentDay.Day, AppuntamentoDaSpostare.Ora, BoolToMinInizio(rows(0)), 0)
                         Dim Diff As Integer = DateDiff(DateInterval.Minute, appDtStart, dtStart)

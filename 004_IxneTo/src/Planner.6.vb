@@ -19,7 +19,7 @@ Partial Public Class Planner
     ''' holidays, shifts and lunch breaks. Last, it hides the operators who may not perform the
     ''' treatment.
     ''' </summary>
-    Friend Sub SearchFreeSpaceForApp()
+    Friend Sub SearchFreeSpaceForApp() Handles TrattamentoCombo.SelectionChangeCommitted
 
 
         If Not _fLoad Then Exit Sub

@@ -243,7 +243,7 @@ Partial Public Class Planner
     End Sub
 
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Impostazioni_avanzate.Button1.Visible = True
         Impostazioni_avanzate.Panel1.Visible = True
         Impostazioni_avanzate.WebBrowser1.Visible = False
@@ -251,7 +251,7 @@ Partial Public Class Planner
 
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Impostazioni_avanzate.Text = My.Resources.Resources.planner_55
         Impostazioni_avanzate.Panel2.Visible = True
         ApriForm(Impostazioni_avanzate, Home)

@@ -220,7 +220,7 @@ Partial Public Class Planner
         End Try
     End Sub
 
-    Private Sub RegistraIncassoSingolo(ByVal appuntamentodaspostare2 As Appuntamento, Optional ByVal insoluti As Boolean = False)
+    Friend Sub RegistraIncassoSingolo(ByVal appuntamentodaspostare2 As Appuntamento, Optional ByVal insoluti As Boolean = False)
         ' Any open NuovaFattura is closed, so the form starts fresh for this appointment.
         VerificaEChiudiFormAperto("NuovaFattura")
         With NuovaFattura
@@ -243,7 +243,7 @@ Partial Public Class Planner
         End With
     End Sub
 
-    Private Sub ChiDevePagareTabPage_Enter()
+    Private Sub ChiDevePagareTabPage_Enter() Handles ChiDevePagareTabPage.Enter
         If Not DateTimePicker1.Value.Date = Today.Date Then
             ' oneMessage blocks a nested call while the message box is open or the tab is being
             ' switched. It is cleared straight after, so the warning appears again on the next
@@ -281,7 +281,7 @@ Partial Public Class Planner
     ''' <summary>
     ''' This runs on the UI thread, so the grid is bound and styled here rather than in DoWork.
     ''' </summary>
-    Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         ProgressBar1.Visible = False
         DataGridView1.DataSource = dtChiDevePagare
         If DataGridView1.Columns.Count = 0 Then Exit Sub
@@ -319,7 +319,7 @@ Partial Public Class Planner
         Next
     End Sub
 
-    Private Sub BackgroundWorker3_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker3_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
         ProgressBar2.Visible = False
         Dim pagamento As String = My.Resources.planner_61
         DataGridView3.DataSource = dtChiDevePagareParz
@@ -365,7 +365,7 @@ Partial Public Class Planner
         End If
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork()
+    Private Sub BackgroundWorker2_DoWork() Handles BackgroundWorker2.DoWork
         collClientiGiorn = New Collection
 
         Dim dtTutti As DataTable = Appuntamento.DataTableDay(DateTimePicker1.Value.Date, "")

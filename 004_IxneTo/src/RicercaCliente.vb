@@ -523,7 +523,7 @@ Public Class RicercaCliente
 
                     ' Column B is passed as the name, column A as the surname and column C as the
                     ' phone.
-                    Dim _newcliente = New Cliente(Trim(ws.Cells(i, 2).Value.ToString), Trim(ws.Cells(i, 1).Value.ToString), New Date(1900, 1, 1), "", sesso, "", "", "", Trim(ws.Cells(i, 3).Value.ToString), "", "", "", "", "", "", "", "", "", "", CentroUtente, 0)
+                    Dim _newcliente = New Cliente(Trim(ws.Cells(i, 2).Value.ToString), Trim(ws.Cells(i, 1).Value.ToString), New Date(1900, 1, 1), "", sesso, "", "", "", Trim(ws.Cells(i, 3).Value.ToString), "", "", "", "", "", "", "", "", "", CentroUtente, 0)
                     ' Clients already present are not added again; they are only counted.
                     If Not _newcliente.Exist Then ''se non esiste proseguo l'import
                         _newcliente.addnewcliente(False)

@@ -30,11 +30,11 @@ Public Class SelezionaSw
         ' Edition ID and name change only for hairdresser or pet grooming; for beauty centre and
         ' spa, Update.SW keeps its current values.
         If Dest = Software.DestinatarioSoftware.Parrucchieri Then
-            Update.SW.ID = 10
-            Update.SW.NomeSoft = "IxneTo(Parrucchieri)"
+            IxneTo.Update.SW.ID = 10
+            IxneTo.Update.SW.NomeSoft = "IxneTo(Parrucchieri)"
         ElseIf Dest = Software.DestinatarioSoftware.Toilettatura Then
-            Update.SW.ID = 12
-            Update.SW.NomeSoft = "IxneTo(Toilettatura)"
+            IxneTo.Update.SW.ID = 12
+            IxneTo.Update.SW.NomeSoft = "IxneTo(Toilettatura)"
         End If
         Contratto.ShowDialog()
         Close()

@@ -128,10 +128,10 @@ Public Class Timbratura
         If ForView AndAlso Not IsNothing(rit) Then
             For Each Timb As Timbratura In rit
                 If Not IsNothing(Timb.StartTime) Then
-                    Timb.StartTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.StartTime)
+                    Timb.StartTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.StartTime.Value)
                 End If
                 If Not IsNothing(Timb.EndTime) Then
-                    Timb.EndTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.EndTime)
+                    Timb.EndTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.EndTime.Value)
                 End If
             Next
         End If
@@ -157,10 +157,10 @@ Public Class Timbratura
         If ForView AndAlso Not IsNothing(rit) Then
             For Each Timb As Timbratura In rit
                 If Not IsNothing(Timb.StartTime) Then
-                    Timb.StartTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.StartTime)
+                    Timb.StartTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.StartTime.Value)
                 End If
                 If Not IsNothing(Timb.EndTime) Then
-                    Timb.EndTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.EndTime)
+                    Timb.EndTime = DateAdd(DateInterval.Minute, Timb.Delay * -1, Timb.EndTime.Value)
                 End If
             Next
         End If

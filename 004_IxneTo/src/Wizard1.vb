@@ -112,7 +112,7 @@ Public Class Wizard1
             End If
         End If
         ' Trial Version
-        If variabiliTrial.trialActive Then
+        If GestioneTrial.variabiliTrial.trialActive Then
             ' Once _counterLogin reaches 22 in trial mode, the operator-with-login type is
             ' switched off.
             If _counterLogin >= 22 Then

@@ -447,10 +447,10 @@ Public Class addFiches
         Dim CustomSize1 As Printing.PaperSize = New Printing.PaperSize("A6", 313, 583)
 
         printDoc1.PrinterSettings.DefaultPageSettings.PaperSize = CustomSize1
-        printDoc1.PrinterSettings.DefaultPageSettings.Margins = New Drawing.Printing.Margins(5, 5, 5, 5)
+        printDoc1.PrinterSettings.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins(5, 5, 5, 5)
 
         printDoc1.DefaultPageSettings.PaperSize = CustomSize1
-        printDoc1.DefaultPageSettings.Margins = New Drawing.Printing.Margins(5, 5, 5, 5)
+        printDoc1.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins(5, 5, 5, 5)
 
         ' The range is taken after any column removal, so it covers the header row and only the
         ' columns that remain.

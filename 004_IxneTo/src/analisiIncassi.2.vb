@@ -168,7 +168,7 @@ Partial Public Class analisiIncassi
 
         ' Boolean values concatenate as "False". Only visible, non-deleted, non-Super treatments
         ' for the current version and language are listed.
-        Dim rowstratt() As DataRow = dtPublic._DtTrattPublic.Select("DEL='" & False & "' AND hide='" & False & "' AND Super='" & False & "' AND Version='" & CInt(Update.SW.Destination) & "' AND LANG='" & CInt(LinguaSelezionata) & "'")
+        Dim rowstratt() As DataRow = dtPublic._DtTrattPublic.Select("DEL='" & False & "' AND hide='" & False & "' AND Super='" & False & "' AND Version='" & CInt(IxneTo.Update.SW.Destination) & "' AND LANG='" & CInt(LinguaSelezionata) & "'")
 
         For Each riga As DataRow In rowstratt
             dt.Rows.Add(riga("ID"), riga("Nome"), returntotaleTrattamento(riga("ID")))

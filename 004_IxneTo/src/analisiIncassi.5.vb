@@ -98,7 +98,7 @@ Partial Public Class analisiIncassi
                     True))
 
             'solo toeletta 
-            If Update.SW.Destination = Software.DestinatarioSoftware.Toilettatura Then
+            If IxneTo.Update.SW.Destination = Software.DestinatarioSoftware.Toilettatura Then
                 ' For grooming, the animal name is shown with its owner. If the animal is not
                 ' found, the owner still appears after an empty name.
                 If IsNothing(_dtAnimaliPublic) Then _dtAnimaliPublic = New animale().returndt("")

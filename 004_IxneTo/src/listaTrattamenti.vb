@@ -361,7 +361,7 @@ Public Class ListaTrattamenti
 
                             If GridCol.Visible And GridCol.Name <> "DEL" And GridCol.HeaderText <> "" Then
 
-                                e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray), New Rectangle(arrColumnLefts(iCount), iTopMargin, arrColumnWidths(iCount), iHeaderHeight))
+                                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.LightGray), New Rectangle(arrColumnLefts(iCount), iTopMargin, arrColumnWidths(iCount), iHeaderHeight))
 
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(arrColumnLefts(iCount), iTopMargin, arrColumnWidths(iCount), iHeaderHeight))
 
@@ -381,7 +381,7 @@ Public Class ListaTrattamenti
                     For Each gridCell As DataGridViewCell In gridRow.Cells
                         If Not gridCell.Value Is Nothing Then
                             If gridCell.Visible And DataGridView1.Columns(gridCell.ColumnIndex).Name <> "DEL" And DataGridView1.Columns(gridCell.ColumnIndex).HeaderText <> "" Then
-                                e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.White), New Rectangle(arrColumnLefts(iCount), CType(iTopMargin, Integer), arrColumnWidths(iCount), CType(iCellHeight, Integer)))
+                                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.White), New Rectangle(arrColumnLefts(iCount), CType(iTopMargin, Integer), arrColumnWidths(iCount), CType(iCellHeight, Integer)))
 
                                 e.Graphics.DrawString(gridCell.FormattedValue.ToString(), gridCell.InheritedStyle.Font, New SolidBrush(gridCell.InheritedStyle.ForeColor), New RectangleF(arrColumnLefts(iCount), CType(iTopMargin, Integer), arrColumnWidths(iCount), CType(iCellHeight, Integer)), strFormat)
 

@@ -510,7 +510,7 @@ Public Class regalaBorsellino
                     If LockPremium.Logo Then
                         ' The logo goes at the top-left cell, which is why the header shifts to
                         ' column 2 when a logo is enabled.
-                        Dim img = ResizeImage(Logo, New Size(100, 100), True)
+                        Dim img = ResizeImage(ModuloImpostazioni.Logo, New Size(100, 100), True)
                         Dim pic = tableExcel.Drawings.AddPicture("logo", img)
                         pic.SetPosition(0, 0, 0, 0)
                     End If

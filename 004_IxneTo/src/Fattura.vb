@@ -296,7 +296,7 @@ Public Class Fattura
     ''' </summary>
     Public Function VisualizzaFattureInDSAnno(ByVal Anno As String, ByVal Cliente As Boolean) As DataSet
         Dim SqlCmd As New SqlServerCe.SqlCeCommand("SELECT Fattura.ID, CONVERT(int,Fattura.Numero) AS Numero, Fattura.Data, Cliente.Nome + ' ' + Cliente.Cognome AS Cliente, Fattura.ModalitàPagamento, Fattura.TotaleFattura, Fattura.ImpostaIVA FROM Fattura INNER JOIN Cliente ON " &
-                                                    "Fattura.ID_Cliente = Cliente.ID WHERE (DATEPART(year, Fattura.Data) = @Anno) AND (Cliente= @Cliente) AND (Fattura.Centro=@Centro) AND (Fattura.Scontrino='False') AND (DEL = 'False')", New SqlServerCe.SqlCeConnection(Conn.ConnectionString))
+                                                    "Fattura.ID_Cliente = Cliente.ID WHERE (DATEPART(year, Fattura.Data) = @Anno) AND (Cliente= @Cliente) AND (Fattura.Centro=@Centro) AND (Fattura.Scontrino='False') AND (Fattura.DEL = 'False')", New SqlServerCe.SqlCeConnection(Conn.ConnectionString))
         SqlCmd.Parameters.AddWithValue("@Centro", Centro.ID)
         SqlCmd.Parameters.AddWithValue("@Anno", Anno)
         SqlCmd.Parameters.AddWithValue("@Cliente", Cliente)

@@ -48,7 +48,7 @@ Public Class GestioneDimagrimento
             .Columns("idCliente").Visible = False
             .Columns("ID").Visible = False
 
-            .Columns("Peso").HeaderText = "Peso"
+            .Columns("peso").HeaderText = "Peso"
             .Columns("giroCollo").HeaderText = "Giro collo"
 
             ' Under Option Compare Text this match ignores case. Only "F" gives the female header

@@ -76,7 +76,7 @@ Partial Public Class add_arr_dir
             End If
 
             For Each row As DataGridViewRow In DataGridView1.Rows
-                If row.Cells("id").Value = item("idOgg") AndAlso row.Cells("idPromo").Value = item("idPromo") Then
+                If row.Cells("ID").Value = item("idOgg") AndAlso row.Cells("idpromo").Value = item("idPromo") Then
                     DirectCast(row.Cells("Check"), DataGridViewCheckBoxCell).Value = True
                     row.Cells("qta").Value = item("qta")
                     ' CLng matches the Long ValueType of the op combo column.

@@ -361,10 +361,10 @@ Partial Public Class add_arr_dir
 
             'sconto dopo totale prezzo
             If e.ColumnIndex = DataGridView1.Columns("Sconto").Index = True Or e.ColumnIndex = DataGridView1.Columns("costo").Index = True Or e.ColumnIndex = DataGridView1.Columns("Check").Index = True Then
-                If DataGridView1("idPromo", e.RowIndex).Value > 0 Then
+                If DataGridView1("idpromo", e.RowIndex).Value > 0 Then
 
                     For Each row As DataGridViewRow In DataGridView1.Rows
-                        If row.Cells("idPromo").Value = DataGridView1("idPromo", e.RowIndex).Value Then
+                        If row.Cells("idpromo").Value = DataGridView1("idpromo", e.RowIndex).Value Then
                             ' Sconto is copied only into linked rows that already have a discount;
                             ' costo is copied into every row of the same offer, the edited row
                             ' included.
@@ -378,7 +378,7 @@ Partial Public Class add_arr_dir
                     Next
 
                     For Each row As DataGridViewRow In DataGridView3.Rows
-                        If row.Cells("idPromo").Value = DataGridView1("idPromo", e.RowIndex).Value Then
+                        If row.Cells("idpromo").Value = DataGridView1("idpromo", e.RowIndex).Value Then
                             If row.Cells("Sconto").Value > 0 Then
                                 row.Cells("Sconto").Value = DataGridView1("Sconto", e.RowIndex).Value
                             End If
@@ -469,10 +469,10 @@ Partial Public Class add_arr_dir
 
 
             If e.ColumnIndex = DataGridView3.Columns("Sconto").Index = True Or e.ColumnIndex = DataGridView3.Columns("costo").Index = True Or e.ColumnIndex = DataGridView3.Columns("Check").Index = True Then
-                If DataGridView3("idPromo", e.RowIndex).Value > 0 Then
+                If DataGridView3("idpromo", e.RowIndex).Value > 0 Then
 
                     For Each row As DataGridViewRow In DataGridView1.Rows
-                        If row.Cells("idPromo").Value = DataGridView3("idPromo", e.RowIndex).Value Then
+                        If row.Cells("idpromo").Value = DataGridView3("idpromo", e.RowIndex).Value Then
                             If row.Cells("Sconto").Value > 0 Then
                                 row.Cells("Sconto").Value = DataGridView3("Sconto", e.RowIndex).Value
                             End If
@@ -483,7 +483,7 @@ Partial Public Class add_arr_dir
                     Next
 
                     For Each row As DataGridViewRow In DataGridView3.Rows
-                        If row.Cells("idPromo").Value = DataGridView3("idPromo", e.RowIndex).Value Then
+                        If row.Cells("idpromo").Value = DataGridView3("idpromo", e.RowIndex).Value Then
                             If row.Cells("Sconto").Value > 0 Then
                                 row.Cells("Sconto").Value = DataGridView3("Sconto", e.RowIndex).Value
                             End If

@@ -169,11 +169,11 @@ Partial Public Class add_arr_dir
         dtprodotti.Columns.Add("qta", GetType(Integer))
         For Each riga As DataGridViewRow In DataGridView3.Rows
             If riga.Cells("Check").Value Then
-                If riga.Cells("idPromo").Value > 0 Then
-                    If StampaAppuntamenti.IsInCollection(IDPromoRegistrate, riga.Cells("idPromo").Value) = False Then
-                        IDPromoRegistrate.Add(riga.Cells("idPromo").Value)
+                If riga.Cells("idpromo").Value > 0 Then
+                    If StampaAppuntamenti.IsInCollection(IDPromoRegistrate, riga.Cells("idpromo").Value) = False Then
+                        IDPromoRegistrate.Add(riga.Cells("idpromo").Value)
                         Dim promo As New IxneTo.Promo
-                        Dim dsPromo As DataTable = promo.ProdottiCollegati(riga.Cells("idPromo").Value)
+                        Dim dsPromo As DataTable = promo.ProdottiCollegati(riga.Cells("idpromo").Value)
                         For Each riggapromo As DataRow In dsPromo.Rows
                             ' Only items flagged as products are kept. Treatments in a promo do
                             ' not affect stock.
@@ -183,18 +183,18 @@ Partial Public Class add_arr_dir
                         Next
                     End If
                 Else
-                    dtprodotti.Rows.Add(riga.Cells("id").Value, riga.Cells("idPromo").Value, riga.Cells("qta").Value)
+                    dtprodotti.Rows.Add(riga.Cells("ID").Value, riga.Cells("idpromo").Value, riga.Cells("qta").Value)
                 End If
             End If
         Next
         ' Treatment rows only matter here when they belong to a promo, since a promo may bundle
         ' products with treatments.
         For Each riga As DataGridViewRow In DataGridView1.Rows
-            If riga.Cells("Check").Value AndAlso riga.Cells("idPromo").Value > 0 Then
-                If StampaAppuntamenti.IsInCollection(IDPromoRegistrate, riga.Cells("idPromo").Value) = False Then
-                    IDPromoRegistrate.Add(riga.Cells("idPromo").Value)
+            If riga.Cells("Check").Value AndAlso riga.Cells("idpromo").Value > 0 Then
+                If StampaAppuntamenti.IsInCollection(IDPromoRegistrate, riga.Cells("idpromo").Value) = False Then
+                    IDPromoRegistrate.Add(riga.Cells("idpromo").Value)
                     Dim promo As New IxneTo.Promo
-                    Dim dsPromo As DataTable = promo.ProdottiCollegati(riga.Cells("idPromo").Value)
+                    Dim dsPromo As DataTable = promo.ProdottiCollegati(riga.Cells("idpromo").Value)
                     For Each riggapromo As DataRow In dsPromo.Rows
                         If riggapromo("Prodotto") Then
                             dtprodotti.Rows.Add(riggapromo("ID_Oggetto"), riggapromo("ID_Promo"), riggapromo("Qta"))

@@ -450,7 +450,7 @@ Partial Class add_arr_dir
                         Continue For
                     End If
 
-                    dtMov.Rows.Add(rw.Cells("id").Value, rw.Cells("Trattamento").FormattedValue, rw.Cells("idpromo").Value, rw.Cells("prezzo").Value, rw.Cells("qta").Value, False, rw.Cells("op").Value)
+                    dtMov.Rows.Add(rw.Cells("ID").Value, rw.Cells("Trattamento").FormattedValue, rw.Cells("idpromo").Value, rw.Cells("prezzo").Value, rw.Cells("qta").Value, False, rw.Cells("op").Value)
                 Next
 
                 For Each rw As DataGridViewRow In DataGridView3.Rows
@@ -459,7 +459,7 @@ Partial Class add_arr_dir
                     End If
 
                     ' Products carry operator 0, since the product grid's op column is not read.
-                    dtMov.Rows.Add(rw.Cells("id").Value, rw.Cells("Prodotto").FormattedValue, rw.Cells("idpromo").Value, rw.Cells("prezzo").Value, rw.Cells("qta").Value, True, 0)
+                    dtMov.Rows.Add(rw.Cells("ID").Value, rw.Cells("Prodotto").FormattedValue, rw.Cells("idpromo").Value, rw.Cells("prezzo").Value, rw.Cells("qta").Value, True, 0)
                 Next
 
                 For Each rw As DataRow In dtMov.Rows

@@ -266,13 +266,13 @@ Partial Public Class GestioneTurni
             Dim s As MsgBoxResult = MsgBox("Sei sicuro di voler eliminare la timbratura?", vbQuestion + vbYesNo)
             If s <> vbYes Then Exit Sub
 
-            Timbratura.Delete(timbratureDataGridView.Item("id", e.RowIndex).Value)
+            Timbratura.Delete(timbratureDataGridView.Item("ID", e.RowIndex).Value)
             LoadTimbratureDay(timbratureDateTimePicker.Value.Date)
 
         ElseIf e.ColumnIndex = timbratureDataGridView.Columns("edit").Index Then
 
             Dim frm As New editTimbratura
-            frm.id = timbratureDataGridView.Item("id", e.RowIndex).Value
+            frm.id = timbratureDataGridView.Item("ID", e.RowIndex).Value
             frm.ShowDialog()
 
             ' frm was just created and is never Nothing, so the grid reloads whenever the dialog

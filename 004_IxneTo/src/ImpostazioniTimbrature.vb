@@ -46,7 +46,7 @@ Public Class ImpostazioniTimbrature
                 If IxneTo.Utente.PinExist(newPin) Then
                     MsgBox("PIN già assegnato ad altro utente!", MsgBoxStyle.Exclamation)
                 Else
-                    IxneTo.Utente.ModificaPin(CInt(Me.DataGridView1("id", e.RowIndex).Value), newPin)
+                    IxneTo.Utente.ModificaPin(CInt(Me.DataGridView1("ID", e.RowIndex).Value), newPin)
                     MsgBox("Pin modificato con successo!", MsgBoxStyle.Information)
                     Me.loadUtenti()
                 End If
@@ -58,7 +58,7 @@ Public Class ImpostazioniTimbrature
             If res <> MsgBoxResult.Yes Then Return
 
             ' Removal stores an empty string as the PIN.
-            IxneTo.Utente.ModificaPin(CInt(Me.DataGridView1("id", e.RowIndex).Value), "")
+            IxneTo.Utente.ModificaPin(CInt(Me.DataGridView1("ID", e.RowIndex).Value), "")
             MsgBox("Pin rimosso con successo!", MsgBoxStyle.Information)
             Me.loadUtenti()
         End If

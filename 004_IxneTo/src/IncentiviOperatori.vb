@@ -57,7 +57,7 @@ Public Class IncentiviOperatori
             ' Each operator's total needs a separate query.
             row.Cells("incentivo").Value = New MovimentoIncentivi().ReturnSumOp(row.Cells("ID").Value())
         Next
-        riepilogoDataGridView.Columns("id").Visible = False
+        riepilogoDataGridView.Columns("ID").Visible = False
     End Sub
 
     Sub FormattaDGV()
@@ -153,7 +153,7 @@ Public Class IncentiviOperatori
 
             .Columns("ID").Visible = False
             .Columns("NAME").HeaderText = "Operatore"
-            .Columns("incentivo").DefaultCellStyle.Format = "C2"
+            .Columns("Incentivo").DefaultCellStyle.Format = "C2"
             Dim btnCol As New DataGridViewButtonColumn
             btnCol.Name = "Liquida"
             btnCol.HeaderText = ""
@@ -253,7 +253,7 @@ Public Class IncentiviOperatori
         With riepilogoDataGridView
             .Columns("ID").Visible = False
             .Columns("NAME").HeaderText = "Operatore"
-            .Columns("incentivo").DefaultCellStyle.Format = "C2"
+            .Columns("Incentivo").DefaultCellStyle.Format = "C2"
             Dim btnCol As New DataGridViewButtonColumn
             btnCol.Name = "Liquida"
             btnCol.HeaderText = ""

@@ -267,7 +267,7 @@ CREATE TABLE Cliente (
   relax_cutaneo bit,
   teleangectasia bit,
   color nvarchar(20) COLLATE NOCASE,
-  gdpr_filename nvarchar(255) COLLATE NOCASE,
+  gdpr_filename nvarchar(255) COLLATE NOCASE DEFAULT '',
   idColore int,
   idSfumatura int,
   storicoColori nvarchar(4000) COLLATE NOCASE,
@@ -943,7 +943,7 @@ CREATE TABLE version (
 INSERT INTO version (v) VALUES ('1.0.0.0');
 INSERT INTO Centro (ID, CodiceCentro, Indirizzo, Provincia, Città, CAP, Civico, Telefono1, Telefono2, Email, DEL, Paese) VALUES (1, 'SEDE', '', '', '', '', '', '', '', '', 0, '');
 INSERT INTO Utenti (ID, Nome, Cognome, DataNascita, Sesso, Cellulare, Telefono, Email, Indirizzo, Città, Provincia, CAP, Username, Pass, Note, CategoriaAccount, CodiceCentro, DEL, visFriendPay, hide) VALUES (1, 'Admin', '', '1900-01-01 00:00:00', 'M', '', '', '', '', '', '', '', 'admin', 'admin', '', 2, 1, 0, 0, 0);
-INSERT INTO Impostazioni (idCentro, Nome, PIVA, DoBackup, IVA, Apertura, Chiusura, ColorTheme, SimboloValuta, Ver) VALUES (1, '', '', 0, 22, 8, 20, -5526613, '€', 0);
+INSERT INTO Impostazioni (idCentro, Nome, PIVA, DoBackup, IVA, Apertura, Chiusura, ColorTheme, SimboloValuta, Ver, fontSize_fattura) VALUES (1, '', '', 0, 22, 8, 20, -5526613, '€', 0, 11);
 INSERT INTO PianoDeiConti (ID, Testo, Tipo, DEL, LANG, Saldo, Modificabile, AttPass, CoB, centro) VALUES
   (1, 'Vendita trattamenti, prodotti e promo', 0, 0, 0, 0, 0, 0, 0, 1),
   (6, 'Cassa', 2, 0, 0, 0, 0, 0, 1, 1),

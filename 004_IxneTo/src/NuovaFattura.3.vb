@@ -238,7 +238,7 @@ Partial Public Class NuovaFattura
         DataGridView1.Columns("assInc").Visible = _incSenzaLegameApp
 
         If _scontoInRiga OrElse LockPremium.StampaScontrinoFiscale Then
-            DataGridView1.Columns("sconto").Visible = True
+            DataGridView1.Columns("Sconto").Visible = True
             DataGridView1.Columns("Prezzo").Visible = True
 
             EuroText.Enabled = False

@@ -248,6 +248,15 @@ Partial Public Class NuovaFattura
     End Sub
 
     ''' <summary>
+    ''' Mono leaves the column style's NullValue (1 for Quantità, 0 for Sconto) out of an empty
+    ''' cell's FormattedValue, which the line totals multiply by.
+    ''' </summary>
+    Private Sub DataGridView1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
+        Dim nullo = DataGridView1.Columns(e.ColumnIndex).DefaultCellStyle.NullValue
+        If e.Value Is Nothing AndAlso TypeOf nullo Is String Then e.Value = nullo : e.FormattingApplied = True
+    End Sub
+
+    ''' <summary>
     ''' This overload relies on the form's field x being loaded; an empty phone number sends
     ''' nothing.
     ''' </summary>

@@ -18,7 +18,7 @@ Public Class RicercaAnimali
     ''' </summary>
     Private Sub formattadgv()
         With DataGridView1
-            .Columns("ID").Visible = False
+            .Columns("id").Visible = False
             .Columns("id_cliente").Visible = False
             .Columns("razza").Visible = False
             .Columns("DEL").Visible = False

@@ -94,8 +94,7 @@ Public Class RicercaFornitore
 
         With DataGridView1
             .Columns("Nome").HeaderText = st1
-            ' Lookup by column name ignores case, so "PIVA" finds the Piva column.
-            .Columns("PIVA").HeaderText = st2
+            .Columns("Piva").HeaderText = st2
             .Columns("Paese").HeaderText = st3
             .Columns("Città").HeaderText = st4
             .Columns("Indirizzo").HeaderText = st5

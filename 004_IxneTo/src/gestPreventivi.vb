@@ -53,7 +53,7 @@ Public Class gestPreventivi
             .Columns("tot").DefaultCellStyle.Format = "C2"
             .Columns("nPreventivo").HeaderText = "N°"
             .Columns("note").HeaderText = "Note"
-            .Columns("clienteString").HeaderText = "Cliente"
+            .Columns("ClienteString").HeaderText = "Cliente"
             .Columns("data").HeaderText = "Data"
             .Columns("tot").HeaderText = "Totale"
             .Columns("Dati").HeaderText = "Descrizione"
@@ -62,7 +62,7 @@ Public Class gestPreventivi
             .Columns("tot").FillWeight = 40
             .Columns("data").FillWeight = 50
             .Columns("nPreventivo").FillWeight = 35
-            .Columns("Note").FillWeight = 80
+            .Columns("note").FillWeight = 80
             .Columns("sconto").FillWeight = 35
 
             .Columns.Add(btnAnteprima)

@@ -26,8 +26,8 @@ Public Class gestionerazze
     End Sub
 
     Private Sub formattadgv()
-        ' The bound table must contain ID and DEL columns, or this line throws.
-        DataGridView1.Columns("ID").Visible = False
+        ' The bound table must contain id and DEL columns, or this line throws.
+        DataGridView1.Columns("id").Visible = False
         DataGridView1.Columns("DEL").Visible = False
         DataGridView1.Columns.Add(modcolumn)
         DataGridView1.Columns.Add(delcolumn)

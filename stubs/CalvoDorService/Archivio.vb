@@ -1,6 +1,6 @@
 ' Stands in for the vendor's server database: a SQLite file (CalvoDor.db3) in the data folder,
 ' its tables created when the host starts. The vendor's own rows (SMS accounts, cloud backup
-' subscriptions, enabled apps, news, software versions) are put in with any SQLite client.
+' subscriptions, enabled apps, news, gallery, software versions) are put in with any SQLite client.
 Imports Mono.Data.Sqlite
 
 Public Module Archivio
@@ -20,6 +20,7 @@ Public Module Archivio
         "CREATE TABLE IF NOT EXISTS IxneToListino(nome TEXT, prezzo TEXT, piva TEXT, promo TEXT);" &
         "CREATE TABLE IF NOT EXISTS Valutazioni(id INTEGER PRIMARY KEY AUTOINCREMENT, idcliente INT, idtratt INT, val INT, piva TEXT, blog TEXT, idOp INT);" &
         "CREATE TABLE IF NOT EXISTS SocialPrimoLivello(id INTEGER PRIMARY KEY AUTOINCREMENT, oggetto TEXT, messaggio TEXT, soggettoPostante TEXT, idCategoria TEXT, idLingua TEXT, idSoftware TEXT);" &
+        "CREATE TABLE IF NOT EXISTS SocialGallery(id INTEGER PRIMARY KEY AUTOINCREMENT, titolo TEXT, link TEXT);" &
         "CREATE TABLE IF NOT EXISTS SocialSecondoLivello(id INTEGER PRIMARY KEY AUTOINCREMENT, idPrimoLivello INT, messaggio TEXT, soggettoPostante TEXT);" &
         "CREATE TABLE IF NOT EXISTS Log(id INTEGER PRIMARY KEY AUTOINCREMENT, data DATETIME, messaggio TEXT);" &
         "CREATE TABLE IF NOT EXISTS Anagrafiche(nome TEXT, email TEXT, moduli TEXT, data DATETIME);" &

@@ -225,6 +225,12 @@ Public Class Service
         Return Leggi("SELECT id, oggetto, messaggio, soggettoPostante, idCategoria FROM SocialPrimoLivello WHERE idLingua=@p0 AND (@p1='0' OR idCategoria=@p1) AND idSoftware=@p2 ORDER BY id DESC", idLingua, idcategoria, idSoftware)
     End Function
 
+    ''' <summary>The vendor's gallery, newest first.</summary>
+    <WebMethod(), SoapDocumentMethod(W & "SocialLeggiGallery", RequestNamespace:=W, ResponseNamespace:=W)>
+    Public Function SocialLeggiGallery() As DataSet
+        Return Leggi("SELECT titolo, link FROM SocialGallery ORDER BY id DESC")
+    End Function
+
     <WebMethod(), SoapDocumentMethod(W & "SocialLeggiSecondoLivello", RequestNamespace:=W, ResponseNamespace:=W)>
     Public Function SocialLeggiSecondoLivello(idPrimoLivello As String) As DataSet
         Return Leggi("SELECT p.idCategoria, r.soggettoPostante, r.messaggio FROM SocialSecondoLivello r JOIN SocialPrimoLivello p ON p.id=r.idPrimoLivello WHERE r.idPrimoLivello=@p0 ORDER BY r.id", idPrimoLivello)

@@ -111,6 +111,9 @@ Namespace System.Data.SqlServerCe
             ' 'True'/'False' are the bit values 1/0; date literals take the stored form; other strings are text.
             For Each p In l.Where(Function(x) x.Tipo = "s"c AndAlso x.Testo.Length > 1 AndAlso x.Testo.EndsWith("'"))
                 Dim s = p.Testo.Substring(1, p.Testo.Length - 2)
+                ' A literal like '12/15/2026' is read month first, as SQL Server Compact does.
+                Dim mdy = Regex.Match(s, "^(\d{1,2})/(\d{1,2})/(\d{4})$")
+                If mdy.Success Then s = mdy.Groups(3).Value & "-" & mdy.Groups(1).Value & "-" & mdy.Groups(2).Value
                 Dim m = Regex.Match(s, "^(\d{4})-(\d{1,2})-(\d{1,2})(?: (\d{1,2}):(\d{2})(?::(\d{2}))?)?$")
                 If s.Equals("True", StringComparison.OrdinalIgnoreCase) OrElse s.Equals("False", StringComparison.OrdinalIgnoreCase) Then
                     p.Tipo = "w"c

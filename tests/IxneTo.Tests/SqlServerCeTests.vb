@@ -81,6 +81,8 @@ Public Class SqlServerCeTests
         Assert.Equal(1, dt.Rows(0)("ID"))
         ' PuliziaDati.vb: the year compared with a quoted number must not take every row.
         Assert.Equal(1, Tabella("select * from Appuntamento where DATEPART(YEAR, Data)<='" & 2019 & "'").Rows.Count)
+        ' Timbratura.vb: the day against a month-first literal, read as SQL Server Compact reads it.
+        Assert.Equal(1, Tabella("SELECT ID FROM Acq WHERE DATEADD(dd, 0, DATEDIFF(dd, 0, Data))='01/05/2024'").Rows.Cast(Of DataRow).Single()("ID"))
         ' GestioneIncassi.vb: a date literal without leading zeros, and DATEADD on it.
         Assert.Equal(1, Tabella("SELECT ID FROM Acq WHERE Acq.Data BETWEEN '2024-1-5' AND DATEADD(DAY,1,'2024-1-5') ").Rows.Count)
         ' Cliente.vb: the age from DATEDIFF and GETDATE (30 tomorrow, so 29 today); birthdays by DATEPART.

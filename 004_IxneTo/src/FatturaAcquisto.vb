@@ -55,6 +55,15 @@ Public Class FatturaAcquisto
 
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves the column style's NullValue ("1" for Quantità) out of an empty cell's
+    ''' FormattedValue, which the line total and the exported sheet read.
+    ''' </summary>
+    Private Sub DataGridView1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
+        Dim nullo = DataGridView1.Columns(e.ColumnIndex).DefaultCellStyle.NullValue
+        If e.Value Is Nothing AndAlso TypeOf nullo Is String Then e.Value = nullo : e.FormattingApplied = True
+    End Sub
+
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles FatturaText.TextChanged
 
         If Not IsNumeric(FatturaText.Text) Then

@@ -215,13 +215,13 @@ Public Class GestBorsellinoVirtuale
                 Dim EbAlert As New editNoteBors
                 EbAlert.idDaModificare = DataGridView1.Item("ID", e.RowIndex).Value
                 EbAlert.formPadre = Me
-                EbAlert.TextBox1.Text = DataGridView1.Item("note", e.RowIndex).Value
+                EbAlert.TextBox1.Text = DataGridView1.Item("Note", e.RowIndex).Value
                 EbAlert.ShowDialog()
             Else
                 If Not IsDBNull(DataGridView1.Item("idProBono", e.RowIndex).Value) AndAlso DataGridView1.Item("idProBono", e.RowIndex).Value > 0 Then
                     Dim EbAlert As New editNoteBors
                     EbAlert.idDaModificare = DataGridView1.Item("ID", e.RowIndex).Value
-                    EbAlert.TextBox1.Text = DataGridView1.Item("note", e.RowIndex).Value
+                    EbAlert.TextBox1.Text = DataGridView1.Item("Note", e.RowIndex).Value
                     EbAlert.formPadre = Me
                     EbAlert.ShowDialog()
                 Else
@@ -295,7 +295,7 @@ Public Class GestBorsellinoVirtuale
                     Dim frm As New regalaBorsellino
                     With frm
                         .formChiamante = Me
-                        .idBorsPadre = DataGridView1.Item("id", e.RowIndex).Value
+                        .idBorsPadre = DataGridView1.Item("ID", e.RowIndex).Value
                         ' The spendable limit is the customer's total remaining across all
                         ' wallets, not only this row's amount.
                         .importoSpendibile = New BorsellinoVirtuale().returnTotaleBorselliniRimanente(DataGridView1.Item("idCliente", e.RowIndex).Value)
@@ -309,7 +309,7 @@ Public Class GestBorsellinoVirtuale
         ElseIf DataGridView1.Columns("proBonoCol").Index = e.ColumnIndex Then
             Dim frm As New proBonoDialog
             Dim borsellno As New BorsellinoVirtuale
-            borsellno.CaricaDati(DataGridView1.Item("id", e.RowIndex).Value)
+            borsellno.CaricaDati(DataGridView1.Item("ID", e.RowIndex).Value)
             frm.borsellinoStart = borsellno
             frm.FormStart = Me
             frm.ShowDialog()

@@ -236,9 +236,8 @@ Public Class GestioneRegali
             Msg = MsgBox("Sei sicuro di voler eliminare il regalo? N.B.: Verranno eliminati sia incasso che appuntamenti collegati", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
             If Msg = MsgBoxResult.Yes Then
                 Me.Cursor = Cursors.WaitCursor
-                ' Column lookup by name ignores case, so "idAcq" finds the "idacq" column. The
-                ' value is read from the bound table, which may be the filtered copy.
-                deleteRegali(DataGridView1.Item("idAcq", e.RowIndex).Value)
+                ' The value is read from the bound table, which may be the filtered copy.
+                deleteRegali(DataGridView1.Item("idacq", e.RowIndex).Value)
                 reloadRegali()
                 Me.Cursor = Cursors.Default
             End If

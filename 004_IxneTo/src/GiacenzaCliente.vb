@@ -496,7 +496,7 @@ Public Class GiacenzaCliente
         Dim appClient As DataTable
         appClient = New Appuntamento().leggiNonPresentato(idCliente)
         DataGridView3.DataSource = appClient
-        DataGridView3.Columns("id").Visible = False
+        DataGridView3.Columns("ID").Visible = False
         DataGridView3.Columns("idApp").Visible = False
         DataGridView3.Columns("idCliente").Visible = False
         DataGridView3.Columns("cliente").Visible = False

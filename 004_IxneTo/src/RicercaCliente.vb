@@ -938,7 +938,7 @@ Public Class RicercaCliente
 
     Private Sub formattadgv()
         With DataGridView2
-            .Columns("ID").Visible = False
+            .Columns("id").Visible = False
             .Columns("id_cliente").Visible = False
             .Columns("razza").Visible = False
             .Columns("DEL").Visible = False

@@ -340,7 +340,7 @@ Public Class RiepilogoAppuntamenti
                 ' Check is hidden before Print so that BeginPrint leaves it out of iTotalWidth,
                 ' and the table layout skips it as a column. It is shown again whether or not the
                 ' dialog was confirmed.
-                DataGridView2.Columns("check").Visible = False
+                DataGridView2.Columns("Check").Visible = False
 
                 If _riepApp_papersizeEnabled Then
                     'modifica 18/01/2022 , impostato uso della stampante in uso al momento , al posto di stampante foglio a3, si parla spesso di ricevute e fatture che possono essere stampate fuori misura (e quindi sbagliate) se gli impostu di stampa usati non sono quelli corretti (Cm 11.5 per 16 cm)

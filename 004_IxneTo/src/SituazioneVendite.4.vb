@@ -237,7 +237,7 @@ Partial Public Class SituazioneVendite
             datagridview1.Columns("idApp").Visible = False
             datagridview1.Columns("Trattamento").Visible = False
             datagridview1.Columns("DataApp").Visible = False
-            datagridview1.Columns("contenuto").Visible = False
+            datagridview1.Columns("Contenuto").Visible = False
             datagridview1.Columns("storno").Visible = False
             datagridview1.Columns("versatoBkp").Visible = False
             datagridview1.Columns("idBors").Visible = False

@@ -156,11 +156,11 @@ Partial Public Class SituazioneVendite
 
             ' A row without IDApp stops the merge with a warning. The rows loaded before it stay
             ' in the invoice form, which remains open.
-            If IsDBNull(dgv.Item("IDApp", row.Index).Value) Then
+            If IsDBNull(dgv.Item("idApp", row.Index).Value) Then
                 MsgBox(My.Resources.situazionevendite_38, vbExclamation)
                 Exit Sub
             End If
-            NuovaFattura.app.CaricaDati(dgv.Item("IDApp", row.Index).Value)
+            NuovaFattura.app.CaricaDati(dgv.Item("idApp", row.Index).Value)
             NuovaFattura.TrattamentoCaricatoDaNotifica.Add(dgv.Item("Trattamento", row.Index).Value)
             ' The purchase and the appointment are marked not provisional only on the invoice
             ' form's objects. Whether this is saved depends on that form.

@@ -12,7 +12,7 @@ Partial Public Class add_arr_dir
         For row As Integer = 0 To DGV.RowCount - 1
             ' Only ticked rows count, and cells that are not numeric are skipped. Each value is
             ' multiplied by its quantity, so a price of 20 with qta 3 adds 60.
-            If DGV("check", row).Value Then
+            If DGV("Check", row).Value Then
                 If IsNumeric(DGV(coltext, row).Value) Then sum += DGV(coltext, row).Value * DGV("qta", row).Value
             End If
         Next

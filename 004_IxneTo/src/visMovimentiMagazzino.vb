@@ -126,7 +126,7 @@ Public Class visMovimentiMagazzino
         If IsNothing(e) Then Exit Sub
         If DataGridView1.Columns("mod").Index = e.ColumnIndex Then
             Dim a As New modVisMag
-            a.idDaModificare = DataGridView1.Item("id", e.RowIndex).Value
+            a.idDaModificare = DataGridView1.Item("ID", e.RowIndex).Value
             a.ShowDialog()
             ' Reloads from MovimentoMagazzino after the edit dialog closes, then reapplies the
             ' current filters.
@@ -136,7 +136,7 @@ Public Class visMovimentiMagazzino
             Dim ris = MsgBox("Vuoi procedere con l'eliminazione?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
             If ris <> MsgBoxResult.Yes Then Exit Sub
             Dim sql As New SQLQuery
-            sql.EseguiNonQuery("delete from movMag where id='" & CInt(DataGridView1.Item("id", e.RowIndex).Value) & "'")
+            sql.EseguiNonQuery("delete from movMag where id='" & CInt(DataGridView1.Item("ID", e.RowIndex).Value) & "'")
             dt = (New MovimentoMagazzino).returnDt
             loaddgv()
         End If

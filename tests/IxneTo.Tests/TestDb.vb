@@ -44,3 +44,49 @@ Public Module TestDb
     End Function
 
 End Module
+
+''' <summary>
+''' Answers the program's message boxes while it lives, as a user would, and keeps their texts:
+''' each MsgBox with <see cref="Risposta"/>, each InputBox (a plain modal Form with a TextBox) with
+''' <see cref="Testo"/> and OK. Other dialogs are left to the test.
+''' </summary>
+Public Class Messaggi
+    Implements IDisposable
+
+    Public ReadOnly Testi As New List(Of String)
+    Public Risposta As Windows.Forms.DialogResult
+    Public Testo As String
+    Private ReadOnly _timer As New Windows.Forms.Timer With {.Interval = 50}
+
+    Public Sub New(Optional risposta As Windows.Forms.DialogResult = Windows.Forms.DialogResult.Yes, Optional testo As String = "")
+        Me.Risposta = risposta
+        Me.Testo = testo
+        AddHandler _timer.Tick, AddressOf Rispondi
+        _timer.Start()
+    End Sub
+
+    Private Sub Rispondi(sender As Object, e As EventArgs)
+        For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim campo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Testi.Add(If(campo Is Nothing, f.Text, CStr(campo.GetValue(f))))
+                f.DialogResult = Risposta
+                f.Close()
+            ElseIf f.Modal AndAlso f.GetType() Is GetType(Windows.Forms.Form) AndAlso f.Controls.OfType(Of Windows.Forms.TextBox).Any() Then
+                Testi.Add(f.Text)
+                f.Controls.OfType(Of Windows.Forms.TextBox).First().Text = Testo
+                f.DialogResult = Windows.Forms.DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>True when a message that contains the given words was shown.</summary>
+    Public Function Contiene(parole As String) As Boolean
+        Return Testi.Any(Function(t) t.IndexOf(parole, StringComparison.OrdinalIgnoreCase) >= 0)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+End Class

@@ -199,10 +199,10 @@ Public Class ModificaTrattamento
 
         If Tratt.ControlloCampi Then
 
-            ' The name check runs only when both name and centre differ from the loaded treatment.
-            ' When TrattamentoExist returns False, nothing is saved.
-            If Tratt.Nome <> TrattamentoLoad.Nome And Tratt.Centro.ID <> TrattamentoLoad.Centro.ID Then
-                If Not Tratt.TrattamentoExist Then
+            ' A new name or centre is checked against the other treatments; a name already used
+            ' stops the save.
+            If Tratt.Nome <> TrattamentoLoad.Nome Or Tratt.Centro.ID <> TrattamentoLoad.Centro.ID Then
+                If Tratt.TrattamentoExist Then
                     Exit Sub
                 End If
             End If

@@ -1,0 +1,210 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Progetto = IxneTo.My.MyProject
+
+''' <summary>
+''' Treatments and their categories, the advanced stock settings of a product and the suppliers,
+''' each driven through the program's forms as the admin on a fresh database.
+''' </summary>
+<Collection("Programma")>
+Public Class CatalogoTests
+    Implements IDisposable
+
+    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
+    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
+    Private ReadOnly magAvanzato As Boolean = ModuloAccesso.LockPremium.moduloMagazzAvanazato
+
+    Public Sub New()
+        TestDb.Apri()
+        dtPublic._DtTrattPublic = Nothing : dtPublic._dtCategoriePublic = Nothing : dtPublic._dtOpPublic = Nothing
+        dtPublic._DtProdPublic = Nothing : dtPublic._dtMacchinariPublic = Nothing : dtPublic._dtAppPublic = Nothing
+        ModuloAccesso.UtenteLoggato = New Utente
+        ModuloAccesso.CentroUtente = New Centro
+        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        Schermi.ApriHome()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Schermi.ChiudiTutto()
+        ModuloAccesso.UtenteLoggato = utentePrima
+        ModuloAccesso.CentroUtente = centroPrima
+        ModuloAccesso.LockPremium.moduloMagazzAvanazato = magAvanzato
+    End Sub
+
+    Private Shared Function Riga(sql As String) As DataRow
+        Return New SQLQuery().RestituisciDataTable(sql).Rows.Cast(Of DataRow).SingleOrDefault()
+    End Function
+
+    Private Shared Function NuovaCategoria(nome As String) As Integer
+        Call New CategoriaTrattamento(nome, ModuloAccesso.CentroUtente).Add()
+        dtPublic._dtCategoriePublic = Nothing
+        Return ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")
+    End Function
+
+    Private Shared Function NuovoTrattamento(nome As String, categoria As Integer) As Integer
+        Call New Trattamento(nome, CStr(categoria), 30, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
+        Return ModuloAccesso.RecuparaIdentity("Trattamento")
+    End Function
+
+    <Fact>
+    Public Sub NuovoTrattamentoConNuovaCategoriaCompareNellaLista()
+        Dim lista = Progetto.Forms.ListaTrattamenti
+        lista.Show()
+        lista.Button2.PerformClick()
+        Dim f = Progetto.Forms.NuovoTrattamento
+        Assert.True(f.Visible)
+        f.AddClienteButton.PerformClick()
+        Progetto.Forms.AddCategoria.CategoriaText.Text = "Viso"
+        Progetto.Forms.AddCategoria.Button1.PerformClick()
+        f.NomeText.Text = "Pulizia viso"
+        f.NumericUpDown1.Value = 45
+        ' The price is typed with VAT (22%) and stored without it.
+        f.PrezzoText.Text = "61"
+        Using m As New Messaggi(DialogResult.No)
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("Vuoi inserire un altro trattamento"))
+        End Using
+        Assert.True(f.IsDisposed)
+        Dim t = Riga("SELECT Trattamento.Prezzo, Trattamento.Durata, CategoriaTrattamento.Nome AS Cat FROM Trattamento INNER JOIN CategoriaTrattamento ON CategoriaTrattamento.ID = Trattamento.Categoria WHERE Trattamento.Nome='Pulizia viso'")
+        Assert.Equal({"Viso", "45", "50"}, {CStr(t("Cat")), CStr(t("Durata")), CDec(t("Prezzo")).ToString("0.##")})
+        Dim righe = lista.DataGridView1.Rows.Cast(Of DataGridViewRow)
+        Assert.Equal({"Pulizia viso"}, righe.Select(Function(r) CStr(r.Cells("Nome").Value)))
+        Assert.Equal(61D, Math.Round(CDec(righe(0).Cells("Prezzo").Value), 2))
+    End Sub
+
+    ''' <summary>
+    ''' Needs the treatment's category chosen in ModificaTrattamento's combo when it opens, which
+    ''' Mono gives once the combo's SelectedValue takes the stored category id (i18's mend).
+    ''' </summary>
+    <Fact>
+    Public Sub TrattamentoModificatoDallaListaSalvaPrezzoEDurata()
+        Dim capelli = NuovaCategoria("Capelli")
+        Dim piega = NuovoTrattamento("Piega", capelli)
+        Dim lista = Progetto.Forms.ListaTrattamenti
+        lista.Show()
+        Schermi.Clic(lista.DataGridView1, "MOD", 0)
+        Dim f = Progetto.Forms.ModificaTrattamento
+        Assert.Equal("Piega", f.NomeText.Text)
+        Assert.Equal(61D, CDec(f.PrezzoText.Text))
+        f.PrezzoText.Text = "73,2"
+        f.NumericUpDown1.Value = 40
+        Using New Messaggi()
+            f.Button1.PerformClick()
+        End Using
+        Assert.True(f.IsDisposed)
+        Dim t As New Trattamento
+        t.CaricaDati(piega)
+        Assert.Equal({60D, 40D, capelli}, {Math.Round(t.Prezzo, 2), CDec(t.Durata), CDec(t.Categoria)})
+        Assert.Equal(73.2D, Math.Round(CDec(lista.DataGridView1.Rows(0).Cells("Prezzo").Value), 2))
+    End Sub
+
+    <Fact>
+    Public Sub NomeGiaUsatoODurataNonMultiplaDi5Rifiutati()
+        Dim capelli = NuovaCategoria("Capelli")
+        NuovoTrattamento("Piega", capelli)
+        Dim colore = NuovoTrattamento("Colore", capelli)
+        Dim f = Progetto.Forms.NuovoTrattamento
+        f.Show()
+        f.CategoriaText.SelectedIndex = 0
+        f.PrezzoText.Text = "30"
+        Using m As New Messaggi(DialogResult.No)
+            f.NomeText.Text = "Taglio"
+            f.NumericUpDown1.Value = 42
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("multiplo di 5"))
+            f.NomeText.Text = "piega"
+            f.NumericUpDown1.Value = 30
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("esiste"))
+        End Using
+        Assert.False(f.IsDisposed)
+        f.Close()
+
+        ' Renamed in the edit window to a name another treatment has.
+        Dim g = Progetto.Forms.ModificaTrattamento
+        g.Show()
+        g.TrattamentoLoad.CaricaDati(colore)
+        g.LoadInForm()
+        g.CategoriaText.SelectedIndex = 0
+        g.NomeText.Text = "Piega"
+        Using m As New Messaggi()
+            g.Button1.PerformClick()
+            Assert.True(m.Contiene("esiste"))
+        End Using
+        Assert.Equal(2, New SQLQuery().RestituisciDataTable("SELECT ID FROM Trattamento WHERE DEL='False'").Rows.Count)
+        Assert.Single(New SQLQuery().RestituisciDataTable("SELECT ID FROM Trattamento WHERE Nome='Piega'").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub CategoriaConTrattamentiNonSiElimina()
+        Dim capelli = NuovaCategoria("Capelli")
+        Dim piega = NuovoTrattamento("Piega", capelli)
+        Dim c = Progetto.Forms.RicercaCategoria
+        c.Show()
+        Using m As New Messaggi()
+            Schermi.Clic(c.DataGridView1, "CAN", 0)
+            Assert.True(m.Contiene("ci sono trattamenti collegati"))
+            Assert.Equal(1, c.DataGridView1.Rows.Count)
+
+            ' Once its treatment is deleted from the list, the category goes too.
+            Dim lista = Progetto.Forms.ListaTrattamenti
+            lista.Show()
+            Schermi.Clic(lista.DataGridView1, "CAN", 0)
+            Assert.Equal(0, lista.DataGridView1.Rows.Count)
+            Schermi.Clic(c.DataGridView1, "CAN", 0)
+        End Using
+        Assert.Equal(0, c.DataGridView1.Rows.Count)
+        Assert.Equal("True", CStr(Riga("SELECT DEL FROM CategoriaTrattamento WHERE ID=" & capelli)("DEL")))
+    End Sub
+End Class
+
+''' <summary>
+''' The main window as the admin's login leaves it, so that the windows the program opens as its
+''' children load; and what a user does on a grid or in a dialog the program opens modally.
+''' </summary>
+Friend Module Schermi
+
+    Sub ApriHome()
+        ModuloImpostazioni.CaricaDatiImpostazioni(New Data.SqlServerCe.SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
+        ModuloImpostazioni.SkipIntro = True
+        Progetto.Forms.Home.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Closes every window and drops the forms' default instances.</summary>
+    Sub ChiudiTutto()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.IsDisposed Then f.Close()
+        Next
+        For Each campo In Progetto.Forms.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(c) GetType(Form).IsAssignableFrom(c.FieldType))
+            CType(campo.GetValue(Progetto.Forms), Form)?.Dispose()
+            campo.SetValue(Progetto.Forms, Nothing)
+        Next
+    End Sub
+
+    ''' <summary>A click on the button cell of a grid row.</summary>
+    Sub Clic(grid As DataGridView, colonna As String, riga As Integer)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(colonna).Index, riga)})
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's action does (OnSelectionChangeCommitted...).</summary>
+    Sub Evento(controllo As Control, metodo As String, e As EventArgs)
+        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Fills in the first dialog of type T that the program shows modally while the returned timer
+    ''' lives, as the user would, then stops.
+    ''' </summary>
+    Function AllApertura(Of T As Form)(azione As Action(Of T)) As Timer
+        Dim tempo As New Timer With {.Interval = 50}
+        AddHandler tempo.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   tempo.Stop()
+                                   azione(f)
+                               End Sub
+        tempo.Start()
+        Return tempo
+    End Function
+End Module

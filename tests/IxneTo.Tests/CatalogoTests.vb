@@ -156,6 +156,124 @@ Public Class CatalogoTests
         Assert.Equal(0, c.DataGridView1.Rows.Count)
         Assert.Equal("True", CStr(Riga("SELECT DEL FROM CategoriaTrattamento WHERE ID=" & capelli)("DEL")))
     End Sub
+
+    Private Shared Function NuovoFornitore(nome As String, piva As String) As Integer
+        Call New Fornitore(nome, piva, "RSSMRA80A01H501U", "Italia", "Roma", "Via Appia 1", "RM", "00100", "Mario", "061234567", "", "", "info@" & nome & ".it", ModuloAccesso.CentroUtente, "").AddNewFornitore(False)
+        Return ModuloAccesso.RecuparaIdentity("Fornitore")
+    End Function
+
+    <Fact>
+    Public Sub RiordinoAlFornitoreSalvatoColProdottoEModificabile()
+        ModuloAccesso.LockPremium.moduloMagazzAvanazato = True
+        Dim forn = NuovoFornitore("cosmetici", "01234567890")
+        Progetto.Forms.Home.ListaProdottiToolStrip.PerformClick()
+        Dim ricerca = Progetto.Forms.RicercaProdotto
+        ricerca.Button6.PerformClick()
+        Dim f = Progetto.Forms.NuovoProdotto
+        f.GestMagButton.PerformClick()
+        Dim g = Progetto.Forms.GestioneMagAvanzata
+        Using m As New Messaggi(DialogResult.No)
+            g.QtaText.Text = "0"
+            g.Button1.PerformClick()
+            Assert.True(m.Contiene("maggiore di zero"))
+            Assert.False(g.IsDisposed)
+            g.QtaText.Text = "12"
+            g.MailText.Text = "Servono 12 flaconi"
+            g.Button1.PerformClick()
+            Assert.True(g.IsDisposed)
+            f.NomeText.Text = "Shampoo"
+            f.FornitoreCombo.SelectedValue = forn
+            f.NumericUpDown2.Value = 12.2D
+            f.Button1.PerformClick()
+        End Using
+        Dim p = Riga("SELECT ID, qtaMag, messMag FROM Prodotto WHERE Descrizione='Shampoo'")
+        Assert.Equal({"12", "Servono 12 flaconi"}, {CStr(p("qtaMag")), CStr(p("messMag"))})
+
+        ' Opened again from the product's edit window, it shows them and takes new ones.
+        Schermi.Clic(ricerca.DataGridView1, "MOD", 0)
+        Dim modifica = Application.OpenForms.OfType(Of ModificaProdotto).Single()
+        modifica.GestMagButton.PerformClick()
+        g = Progetto.Forms.GestioneMagAvanzata
+        Assert.Equal({"12", "Servono 12 flaconi"}, {g.QtaText.Text, g.MailText.Text})
+        g.QtaText.Text = "20"
+        g.Button1.PerformClick()
+        Using New Messaggi()
+            modifica.Button1.PerformClick()
+        End Using
+        Assert.Equal("20", CStr(Riga("SELECT qtaMag FROM Prodotto WHERE ID=" & CInt(p("ID")))("qtaMag")))
+    End Sub
+
+    <Fact>
+    Public Sub FornitoreSenzaCodiceFiscaleSalvatoDopoConferma()
+        Progetto.Forms.Home.FornitoriToolStrip.PerformClick()
+        Dim ricerca = Progetto.Forms.RicercaFornitore
+        ricerca.Button6.PerformClick()
+        Dim f = Progetto.Forms.NuovoFornitore
+        f.NomeText.Text = "Cosmetici Srl"
+        f.PivaText.Text = "01234567890"
+        f.PaeseText.Text = "Italia" : f.CittàText.Text = "Roma" : f.IndirizzoText.Text = "Via Appia 1"
+        f.ProvinciaText.Text = "RM" : f.CapText.Text = "00100"
+        f.ReferenteText.Text = "Mario" : f.TelefonoText.Text = "061234567" : f.EmailText.Text = "info@cosmetici.it"
+        Using m As New Messaggi(DialogResult.Yes)
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("codice fiscale"))
+        End Using
+        Assert.True(f.IsDisposed)
+        Dim id = ModuloAccesso.RecuparaIdentity("Fornitore")
+        Assert.Equal({"Cosmetici Srl"}, ricerca.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Nome").Value)))
+        ' Asked to, the new product window opens on the supplier just saved.
+        Assert.Equal(id, CInt(Progetto.Forms.NuovoProdotto.FornitoreCombo.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub FornitoreModificatoDallaRicerca()
+        Dim id = NuovoFornitore("cosmetici", "01234567890")
+        Progetto.Forms.Home.FornitoriToolStrip.PerformClick()
+        Dim ricerca = Progetto.Forms.RicercaFornitore
+        Schermi.Clic(ricerca.DataGridView1, "MOD", 0)
+        Dim f = Application.OpenForms.OfType(Of ModificaFornitore).Single()
+        Assert.Equal("01234567890", f.PivaText.Text)
+        f.TelefonoText.Text = "069999999"
+        f.emailRadio.Checked = True
+        Using New Messaggi()
+            f.Button1.PerformClick()
+        End Using
+        Assert.True(f.IsDisposed)
+        Dim x As New Fornitore
+        x.CaricaDati(id)
+        Assert.Equal({"069999999", "2"}, {x.Telefono, CStr(x.invioDefault)})
+        Assert.Equal("069999999", CStr(ricerca.DataGridView1.Rows(0).Cells("Telefono").Value))
+    End Sub
+
+    <Fact>
+    Public Sub PartitaIvaGiaUsataRifiutata()
+        NuovoFornitore("cosmetici", "01234567890")
+        Dim altro = NuovoFornitore("profumi", "09876543210")
+        Progetto.Forms.Home.FornitoriToolStrip.PerformClick()
+        Progetto.Forms.RicercaFornitore.Button6.PerformClick()
+        Dim f = Progetto.Forms.NuovoFornitore
+        f.NomeText.Text = "Copia Srl"
+        f.PivaText.Text = "01234567890"
+        Using m As New Messaggi()
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("già esistente"))
+        End Using
+        Assert.False(f.IsDisposed)
+
+        ' Nor may an edit take another supplier's number.
+        Dim g As New ModificaFornitore With {.id = altro}
+        g.Show()
+        g.x.CaricaDati(altro)
+        g.RiempiCampi(g.x)
+        g.PivaText.Text = "01234567890"
+        Using m As New Messaggi()
+            g.Button1.PerformClick()
+            Assert.True(m.Contiene("già esistente"))
+        End Using
+        g.Close()
+        Assert.Equal(2, New SQLQuery().RestituisciDataTable("SELECT ID FROM Fornitore").Rows.Count)
+        Assert.Single(New SQLQuery().RestituisciDataTable("SELECT ID FROM Fornitore WHERE Piva='01234567890'").Rows)
+    End Sub
 End Class
 
 ''' <summary>

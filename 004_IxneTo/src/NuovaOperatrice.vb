@@ -39,6 +39,8 @@ Public Class NuovaOperatrice
             Dim Ident As Integer
 
             Ident = RecuparaIdentity("Utenti")
+            ' The ticked areas that the program gates by permission are saved for the new user.
+            Call New Permessi(PlannerCheck.Checked, Trattamenti.Checked, ProdottiCheck.Checked, ClientiCheck.Checked, New Utente With {.ID = Ident}, UtentiCheck.Checked, False, False, VenditeCheck.Checked, False, False, FornitoriCheck.Checked, False).AddToDb()
 
             MsgBox(My.Resources.nuovoop_01, MsgBoxStyle.Information)
 

@@ -12,7 +12,7 @@ Public Class CatalogoTests
 
     Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly magAvanzato As Boolean = ModuloAccesso.LockPremium.moduloMagazzAvanazato
+    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
 
     Public Sub New()
         TestDb.Apri()
@@ -28,7 +28,7 @@ Public Class CatalogoTests
         Schermi.ChiudiTutto()
         ModuloAccesso.UtenteLoggato = utentePrima
         ModuloAccesso.CentroUtente = centroPrima
-        ModuloAccesso.LockPremium.moduloMagazzAvanazato = magAvanzato
+        licenze()
     End Sub
 
     Private Shared Function Riga(sql As String) As DataRow
@@ -288,6 +288,17 @@ Friend Module Schermi
         Progetto.Forms.Home.Show()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>The licence flags as they are now, put back by the returned action.</summary>
+    Function FotoLicenze() As Action
+        Dim flag = GetType(Premium).GetProperties().Where(Function(p) p.PropertyType Is GetType(Boolean) AndAlso p.CanWrite).ToList()
+        Dim valori = flag.Select(Function(p) p.GetValue(ModuloAccesso.LockPremium)).ToList()
+        Return Sub()
+                   For i = 0 To flag.Count - 1
+                       flag(i).SetValue(ModuloAccesso.LockPremium, valori(i))
+                   Next
+               End Sub
+    End Function
 
     ''' <summary>Closes every window and drops the forms' default instances.</summary>
     Sub ChiudiTutto()

@@ -336,4 +336,22 @@ Friend Module Schermi
         tempo.Start()
         Return tempo
     End Function
+    ''' <summary>
+    ''' Answers the first save dialog the program shows while the returned timer lives: types the
+    ''' file's path and presses Save, as the user would in Mono's file dialog.
+    ''' </summary>
+    Function SalvaCome(percorso As String) As Timer
+        Dim tempo As New Timer With {.Interval = 50}
+        AddHandler tempo.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal AndAlso x.GetType().Name = "DialogForm")
+                                   If f Is Nothing Then Return
+                                   tempo.Stop()
+                                   Dim dialogo = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                   Dim campo = Function(nome As String) GetType(FileDialog).GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+                                   CType(campo("fileNameComboBox"), ComboBox).Text = percorso
+                                   GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialogo, {Nothing, EventArgs.Empty})
+                               End Sub
+        tempo.Start()
+        Return tempo
+    End Function
 End Module

@@ -73,8 +73,8 @@ Public Class CatalogoTests
     End Sub
 
     ''' <summary>
-    ''' Needs the treatment's category chosen in ModificaTrattamento's combo when it opens, which
-    ''' Mono gives once the combo's SelectedValue takes the stored category id (i18's mend).
+    ''' The edit window opens on the treatment as stored, its category chosen in the combo, so only
+    ''' price and duration are touched.
     ''' </summary>
     <Fact>
     Public Sub TrattamentoModificatoDallaListaSalvaPrezzoEDurata()

@@ -78,7 +78,7 @@ Public Class ModificaOperatrice
     Private Sub ModificaOperatrice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CaricaInComboBox.CaricaCentriInComboBox(Me.CentroCombo)
         If LockPremium.IxneTo_Cloud = False Then
-            ' Removes "Supervisore", the third designer item, without a Cloud licence. The account
+            ' Removes the administrator, the third designer item, without a Cloud licence. The account
             ' type is saved as TipoCombo.SelectedIndex, so items 0 and 1 keep their meaning.
             TipoCombo.Items.RemoveAt(2)
         End If

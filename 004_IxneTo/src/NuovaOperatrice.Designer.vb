@@ -470,7 +470,7 @@ Partial Class NuovaOperatrice
         '
         Me.TipoCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.TipoCombo.FormattingEnabled = True
-        Me.TipoCombo.Items.AddRange(New Object() {"Operatore", "Amministratore", "Supervisore"})
+        Me.TipoCombo.Items.AddRange(New Object() {"Operatore senza accesso", "Operatore con accesso", "Amministratore"})
         Me.TipoCombo.Location = New System.Drawing.Point(112, 152)
         Me.TipoCombo.Name = "TipoCombo"
         Me.TipoCombo.Size = New System.Drawing.Size(184, 22)

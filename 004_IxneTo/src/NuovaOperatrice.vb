@@ -26,8 +26,8 @@ Public Class NuovaOperatrice
             Sesso = "F"
         End If
 
-        ' The account type is passed as the list position (0 Operatore, 1 Amministratore, 2
-        ' Supervisore), so reordering TipoCombo items changes what is saved.
+        ' The account type is passed as the list position, so TipoCombo lists the kinds in the
+        ' order of Utente.TipoDiAccount (0 without access, 1 with access, 2 administrator).
         Dim NuovoUtente As New Utente(NomeText.Text, CognomeText.Text, DateTimePicker1.Value, Sesso, CellulareText.Text, TelefonoText.Text, EmailText.Text, IndirizzoText.Text, CittàText.Text, ProvinciaText.Text, CapText.Text, UserText.Text, PasswordText.Text, NoteText.Text, TipoCombo.SelectedIndex, CentroCombo.SelectedValue, 0)
 
         ' And does not short-circuit, so the existence check runs even when field validation
@@ -69,8 +69,8 @@ Public Class NuovaOperatrice
         CentroCombo.SelectedIndex = 0
 
         If LockPremium.IxneTo_Cloud = False Then
-            ' Index 2 is "Supervisore", the third item set in the designer. It is removed after
-            ' index 0 is selected, so the selection stays on "Operatore".
+            ' Without the cloud licence the third kind, the administrator, is not offered. It is
+            ' removed after index 0 is selected, so the selection stays on the first kind.
             TipoCombo.Items.RemoveAt(2)
         End If
     End Sub

@@ -90,8 +90,8 @@ Public Class ModificaTrattamentoToilettatura
                 ToiletTratt.Colore = ColorePanel.BackColor.ToArgb
                 If ToiletTratt.ControlloCampi Then
                     'controllo esistenza trattamento
-                    If ToiletTratt.Nome <> TrattamentoLoad.Nome And ToiletTratt.Centro.ID <> TrattamentoLoad.Centro.ID Then
-                        If Not ToiletTratt.TrattamentoExist Then Exit Sub
+                    If ToiletTratt.Nome <> TrattamentoLoad.Nome Or ToiletTratt.Centro.ID <> TrattamentoLoad.Centro.ID Then
+                        If ToiletTratt.TrattamentoExist Then Exit Sub
                     End If
 
                     'rimozione associazione razze e tratt

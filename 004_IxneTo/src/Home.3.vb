@@ -200,6 +200,10 @@ Partial Public Class Home
         ApriForm(RicercaProdotto, Me)
     End Sub
 
+    Private Sub MagazzinoToolStrip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MagazzinoToolStrip.Click
+        ApriForm(visMovimentiMagazzino, Me)
+    End Sub
+
     Private Sub PlannerButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlannerButton.Click
         Me.Cursor = Cursors.WaitCursor
         ApriForm(Planner, Me)
@@ -231,7 +235,7 @@ Partial Public Class Home
         End If
     End Sub
 
-    Private Sub FATTUREToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FATTUREToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FatturazioneButton.Click
         ApriForm(RegistroFatture, Me)
 
     End Sub
@@ -602,6 +606,8 @@ Partial Public Class Home
                 NotifyArea.Location = New Point(X, Y)
                 NotifyArea.Show()
             End If
+            If ShowNotifica(True) Then Notifica2.MdiParent = Me : spostaformnotifica() : Notifica2.Show()
+            If ShowNotifica(False) Then Notifica.MdiParent = Me : spostaformnotifica2() : Notifica.Show()
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try

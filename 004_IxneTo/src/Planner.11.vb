@@ -31,6 +31,10 @@ Partial Public Class Planner
         ApriForm(GestioneCabine, Home)
     End Sub
 
+    Private Sub appricoButton_Click(sender As Object, e As EventArgs) Handles appricoButton.Click
+        ApriForm(AppuntamentiRicorrenti, Home)
+    End Sub
+
     Private Sub NotificaCancButton_Click(sender As Object, e As EventArgs) Handles NotificaCancButton.Click
         ApriForm(GestioneAvvisiClienti, Home)
     End Sub

@@ -51,6 +51,8 @@ Namespace System.Data.SqlServerCe
             Dim v = Value
             If v Is Nothing OrElse IsDBNull(v) Then Return DBNull.Value
             If _tipoDato Then
+                ' As ADO.NET converts it: True is 1 (VB's CDbl/CLng would give -1).
+                If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)
                 Select Case _dbType
                     Case DbType.Boolean : v = CBool(v)
                     Case DbType.DateTime, DbType.Date : v = CDate(v)

@@ -606,8 +606,8 @@ Partial Public Class Home
                 NotifyArea.Location = New Point(X, Y)
                 NotifyArea.Show()
             End If
-            If ShowNotifica(True) Then Notifica2.MdiParent = Me : spostaformnotifica() : Notifica2.Show()
-            If ShowNotifica(False) Then Notifica.MdiParent = Me : spostaformnotifica2() : Notifica.Show()
+            If ShowNotifica(True) Then Notifica2.MdiParent = Me : Notifica2.Show() : spostaformnotifica()
+            If ShowNotifica(False) Then Notifica.MdiParent = Me : Notifica.Show() : spostaformnotifica2()
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try

@@ -21,8 +21,8 @@ Public Class Assistenza
     End Sub
 
     Protected Overridable Sub ApriFunzioni() Handles Me.Shown
-        FunzioniAttivabili.Show()
         FunzioniAttivabili.Location = New Point(Right, Top)
+        FunzioniAttivabili.Show()
     End Sub
 
     Private Sub Assistenza_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -36,6 +36,8 @@ Public Class Marketing
         For Each c As DataGridViewColumn In DataGridView1.Columns
             c.Visible = {"Check", "Cognome", "Nome", "Telefono", "Email"}.Contains(c.Name)
             c.ReadOnly = c.Name <> "Check"
+            ' A hidden column keeps no share of the fill width.
+            If Not c.Visible Then c.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         Next
         TuttiCheckBox.Checked = False
     End Sub

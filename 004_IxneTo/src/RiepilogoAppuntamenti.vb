@@ -53,6 +53,10 @@ Public Class RiepilogoAppuntamenti
             DataGridView1.Columns("Email").Visible = False
             DataGridView1.Columns("Nome").Visible = False
             DataGridView1.Columns("Cognome").Visible = False
+            ' A hidden column keeps no share of the fill width.
+            For Each c As DataGridViewColumn In DataGridView1.Columns
+                If Not c.Visible Then c.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            Next
 
         Catch ex As Exception
             MessageBox.Show("Errore:" & ex.Message)
@@ -154,6 +158,8 @@ Public Class RiepilogoAppuntamenti
                 If Not column.Name = "Check" Then
                     column.ReadOnly = True
                 End If
+                ' A hidden column keeps no share of the fill width.
+                If Not column.Visible Then column.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 
             Next
 
@@ -251,6 +257,8 @@ Public Class RiepilogoAppuntamenti
             If Not column.Name = "Check" Then
                 column.ReadOnly = True
             End If
+            ' A hidden column keeps no share of the fill width.
+            If Not column.Visible Then column.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 
         Next
 

@@ -127,7 +127,7 @@ Partial Class RiepilogoAppuntamenti
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridView2.RowHeadersVisible = False
         Me.DataGridView2.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGridView2.Size = New System.Drawing.Size(561, 386)
+        Me.DataGridView2.Size = New System.Drawing.Size(497, 386)
         Me.DataGridView2.TabIndex = 2
         '
         'GroupBox2
@@ -139,7 +139,7 @@ Partial Class RiepilogoAppuntamenti
         Me.GroupBox2.Controls.Add(Me.DataGridView2)
         Me.GroupBox2.Location = New System.Drawing.Point(199, 46)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(573, 479)
+        Me.GroupBox2.Size = New System.Drawing.Size(509, 479)
         Me.GroupBox2.TabIndex = 1
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Lista appuntamenti:"
@@ -149,7 +149,7 @@ Partial Class RiepilogoAppuntamenti
         Me.Label3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label3.Location = New System.Drawing.Point(10, 408)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(557, 65)
+        Me.Label3.Size = New System.Drawing.Size(493, 65)
         Me.Label3.TabIndex = 3
         Me.Label3.Text = resources.GetString("Label3.Text")
         '
@@ -158,7 +158,7 @@ Partial Class RiepilogoAppuntamenti
         Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
         Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button1.Location = New System.Drawing.Point(442, 531)
+        Me.Button1.Location = New System.Drawing.Point(378, 531)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(106, 23)
         Me.Button1.TabIndex = 2
@@ -170,7 +170,7 @@ Partial Class RiepilogoAppuntamenti
         Me.SendMailButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SendMailButton.Image = CType(resources.GetObject("SendMailButton.Image"), System.Drawing.Image)
         Me.SendMailButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.SendMailButton.Location = New System.Drawing.Point(554, 531)
+        Me.SendMailButton.Location = New System.Drawing.Point(490, 531)
         Me.SendMailButton.Name = "SendMailButton"
         Me.SendMailButton.Size = New System.Drawing.Size(106, 23)
         Me.SendMailButton.TabIndex = 3
@@ -182,7 +182,7 @@ Partial Class RiepilogoAppuntamenti
         Me.Button3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button3.Image = CType(resources.GetObject("Button3.Image"), System.Drawing.Image)
         Me.Button3.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button3.Location = New System.Drawing.Point(666, 531)
+        Me.Button3.Location = New System.Drawing.Point(602, 531)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(106, 23)
         Me.Button3.TabIndex = 4
@@ -208,7 +208,7 @@ Partial Class RiepilogoAppuntamenti
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.Location = New System.Drawing.Point(12, 9)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(760, 34)
+        Me.Label2.Size = New System.Drawing.Size(696, 34)
         Me.Label2.TabIndex = 6
         Me.Label2.Text = "Tramite questa schermata è possibile stampare, inviare via mail o sms al cliente " & _
     "selezionato, un riepilogo degli appuntamenti"
@@ -222,7 +222,7 @@ Partial Class RiepilogoAppuntamenti
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.ClientSize = New System.Drawing.Size(784, 561)
+        Me.ClientSize = New System.Drawing.Size(720, 561)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Button4)
         Me.Controls.Add(Me.Button3)

@@ -201,6 +201,10 @@ Partial Public Class Movimenti
         DataGrid1.Columns("Movimento2").FillWeight = 60
         DataGrid1.Columns("nRicevuta").FillWeight = 50
         DataGrid1.Columns("CB").FillWeight = 15
+        ' A hidden column keeps no share of the fill width.
+        For Each c As DataGridViewColumn In DataGrid1.Columns
+            If Not c.Visible Then c.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        Next
 
         DataGrid1.Columns("Movimento2").HeaderText = "Movimento"
 

@@ -86,18 +86,18 @@ Partial Class Movimenti
         Me.GroupBox1.Controls.Add(Me.BtnExport)
         Me.GroupBox1.Controls.Add(Me.StampaButton)
         Me.GroupBox1.Controls.Add(Me.DataGrid1)
-        Me.GroupBox1.Location = New System.Drawing.Point(12, 232)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 274)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(1100, 350)
+        Me.GroupBox1.Size = New System.Drawing.Size(696, 274)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
         'exportDetailsButton
         '
         Me.exportDetailsButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.exportDetailsButton.Location = New System.Drawing.Point(514, 320)
+        Me.exportDetailsButton.Location = New System.Drawing.Point(202, 244)
         Me.exportDetailsButton.Name = "exportDetailsButton"
-        Me.exportDetailsButton.Size = New System.Drawing.Size(167, 23)
+        Me.exportDetailsButton.Size = New System.Drawing.Size(120, 23)
         Me.exportDetailsButton.TabIndex = 9
         Me.exportDetailsButton.Text = "Esportazione linee"
         Me.exportDetailsButton.UseVisualStyleBackColor = True
@@ -106,9 +106,9 @@ Partial Class Movimenti
         '
         Me.Button4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button4.Location = New System.Drawing.Point(6, 320)
+        Me.Button4.Location = New System.Drawing.Point(6, 244)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(167, 23)
+        Me.Button4.Size = New System.Drawing.Size(150, 23)
         Me.Button4.TabIndex = 8
         Me.Button4.Text = "Impostazioni Prima nota"
         Me.Button4.UseVisualStyleBackColor = True
@@ -117,7 +117,7 @@ Partial Class Movimenti
         '
         Me.ImportazioneLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.ImportazioneLabel.AutoSize = True
-        Me.ImportazioneLabel.Location = New System.Drawing.Point(467, 196)
+        Me.ImportazioneLabel.Location = New System.Drawing.Point(265, 136)
         Me.ImportazioneLabel.Name = "ImportazioneLabel"
         Me.ImportazioneLabel.Size = New System.Drawing.Size(166, 13)
         Me.ImportazioneLabel.TabIndex = 7
@@ -127,7 +127,7 @@ Partial Class Movimenti
         'ProgressBar1
         '
         Me.ProgressBar1.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.ProgressBar1.Location = New System.Drawing.Point(500, 170)
+        Me.ProgressBar1.Location = New System.Drawing.Point(298, 110)
         Me.ProgressBar1.Name = "ProgressBar1"
         Me.ProgressBar1.Size = New System.Drawing.Size(100, 23)
         Me.ProgressBar1.Style = System.Windows.Forms.ProgressBarStyle.Marquee
@@ -137,9 +137,9 @@ Partial Class Movimenti
         'BluExportBtn
         '
         Me.BluExportBtn.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.BluExportBtn.Location = New System.Drawing.Point(687, 320)
+        Me.BluExportBtn.Location = New System.Drawing.Point(328, 244)
         Me.BluExportBtn.Name = "BluExportBtn"
-        Me.BluExportBtn.Size = New System.Drawing.Size(167, 23)
+        Me.BluExportBtn.Size = New System.Drawing.Size(130, 23)
         Me.BluExportBtn.TabIndex = 5
         Me.BluExportBtn.Text = "Esportazione parziale"
         Me.BluExportBtn.UseVisualStyleBackColor = True
@@ -147,9 +147,9 @@ Partial Class Movimenti
         'BtnExport
         '
         Me.BtnExport.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.BtnExport.Location = New System.Drawing.Point(860, 320)
+        Me.BtnExport.Location = New System.Drawing.Point(464, 244)
         Me.BtnExport.Name = "BtnExport"
-        Me.BtnExport.Size = New System.Drawing.Size(153, 23)
+        Me.BtnExport.Size = New System.Drawing.Size(150, 23)
         Me.BtnExport.TabIndex = 4
         Me.BtnExport.Text = "Esportazione excel integrale"
         Me.BtnExport.UseVisualStyleBackColor = True
@@ -157,9 +157,9 @@ Partial Class Movimenti
         'StampaButton
         '
         Me.StampaButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.StampaButton.Location = New System.Drawing.Point(1019, 320)
+        Me.StampaButton.Location = New System.Drawing.Point(620, 244)
         Me.StampaButton.Name = "StampaButton"
-        Me.StampaButton.Size = New System.Drawing.Size(75, 23)
+        Me.StampaButton.Size = New System.Drawing.Size(70, 23)
         Me.StampaButton.TabIndex = 3
         Me.StampaButton.Text = "Stampa"
         Me.StampaButton.UseVisualStyleBackColor = True
@@ -187,15 +187,15 @@ Partial Class Movimenti
         Me.DataGrid1.ReadOnly = True
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.DataGrid1.Size = New System.Drawing.Size(1094, 293)
+        Me.DataGrid1.Size = New System.Drawing.Size(690, 220)
         Me.DataGrid1.TabIndex = 0
         '
         'Button1
         '
         Me.Button1.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.Button1.Location = New System.Drawing.Point(261, 4)
+        Me.Button1.Location = New System.Drawing.Point(3, 4)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(137, 23)
+        Me.Button1.Size = New System.Drawing.Size(165, 23)
         Me.Button1.TabIndex = 0
         Me.Button1.Text = "Aggiungi ricavo"
         Me.Button1.UseVisualStyleBackColor = True
@@ -203,9 +203,9 @@ Partial Class Movimenti
         'Button2
         '
         Me.Button2.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.Button2.Location = New System.Drawing.Point(404, 4)
+        Me.Button2.Location = New System.Drawing.Point(174, 4)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(137, 23)
+        Me.Button2.Size = New System.Drawing.Size(165, 23)
         Me.Button2.TabIndex = 1
         Me.Button2.Text = "Aggiungi costo"
         Me.Button2.UseVisualStyleBackColor = True
@@ -213,9 +213,9 @@ Partial Class Movimenti
         'Button3
         '
         Me.Button3.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.Button3.Location = New System.Drawing.Point(547, 4)
+        Me.Button3.Location = New System.Drawing.Point(345, 4)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(137, 23)
+        Me.Button3.Size = New System.Drawing.Size(165, 23)
         Me.Button3.TabIndex = 2
         Me.Button3.Text = "Aggiungi movimenti finanziari"
         Me.Button3.UseVisualStyleBackColor = True
@@ -235,7 +235,7 @@ Partial Class Movimenti
         Me.GroupBox2.Controls.Add(Me.GroupBox3)
         Me.GroupBox2.Location = New System.Drawing.Point(12, 61)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(1100, 79)
+        Me.GroupBox2.Size = New System.Drawing.Size(696, 121)
         Me.GroupBox2.TabIndex = 3
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Filtra:"
@@ -245,7 +245,7 @@ Partial Class Movimenti
         Me.resetFilterButton.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.resetFilterButton.Image = My.Resources.Resources._1499191721_refresh22
         Me.resetFilterButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.resetFilterButton.Location = New System.Drawing.Point(864, 48)
+        Me.resetFilterButton.Location = New System.Drawing.Point(569, 55)
         Me.resetFilterButton.Name = "resetFilterButton"
         Me.resetFilterButton.Size = New System.Drawing.Size(111, 23)
         Me.resetFilterButton.TabIndex = 12
@@ -258,9 +258,9 @@ Partial Class Movimenti
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.FormattingEnabled = True
         Me.ComboBox1.Items.AddRange(New Object() {"Seleziona...", "Visualizza i movimenti di tratt. e prodotti saldati con carta di credito e bancomat (gest. inc.)", "Visualizza i movimenti di tratt. e prodotti saldati per cassa (gest. inc.)", "Visualizza tutti i movimenti saldati (gest. inc.)", "Visualizza Costi inseriti nella Prima Nota", "Visualizza tutti i movimenti (Gest. inc + Prima Nota) saldati per cassa", "Visualizza tutti i movimenti (Gest. inc + Prima Nota) saldati per Banca e Carta di Credito", "Visualizza tutti i girofondi prima nota", "Visualizza tutti i ricavi inseriti nella Prima Nota", "Visualizza tutti i movimenti saldati con bonifico"})
-        Me.ComboBox1.Location = New System.Drawing.Point(125, 51)
+        Me.ComboBox1.Location = New System.Drawing.Point(6, 92)
         Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(618, 21)
+        Me.ComboBox1.Size = New System.Drawing.Size(684, 21)
         Me.ComboBox1.TabIndex = 6
         '
         'FiltriButton
@@ -268,7 +268,7 @@ Partial Class Movimenti
         Me.FiltriButton.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.FiltriButton.Image = My.Resources.Resources.lente2
         Me.FiltriButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.FiltriButton.Location = New System.Drawing.Point(747, 49)
+        Me.FiltriButton.Location = New System.Drawing.Point(452, 55)
         Me.FiltriButton.Name = "FiltriButton"
         Me.FiltriButton.Size = New System.Drawing.Size(111, 23)
         Me.FiltriButton.TabIndex = 6
@@ -280,7 +280,7 @@ Partial Class Movimenti
         Me.Label12.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.Label12.AutoSize = True
         Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label12.Location = New System.Drawing.Point(448, 24)
+        Me.Label12.Location = New System.Drawing.Point(351, 24)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(139, 13)
         Me.Label12.TabIndex = 11
@@ -291,7 +291,7 @@ Partial Class Movimenti
         Me.Label11.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label11.Location = New System.Drawing.Point(710, 24)
+        Me.Label11.Location = New System.Drawing.Point(6, 62)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(118, 13)
         Me.Label11.TabIndex = 10
@@ -302,7 +302,7 @@ Partial Class Movimenti
         Me.Label8.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label8.Location = New System.Drawing.Point(101, 24)
+        Me.Label8.Location = New System.Drawing.Point(6, 24)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(64, 13)
         Me.Label8.TabIndex = 4
@@ -315,7 +315,7 @@ Partial Class Movimenti
         Me.minMaxGroupBox.Controls.Add(Me.Label10)
         Me.minMaxGroupBox.Controls.Add(Me.minTextBox)
         Me.minMaxGroupBox.Controls.Add(Me.Label9)
-        Me.minMaxGroupBox.Location = New System.Drawing.Point(834, 7)
+        Me.minMaxGroupBox.Location = New System.Drawing.Point(128, 47)
         Me.minMaxGroupBox.Name = "minMaxGroupBox"
         Me.minMaxGroupBox.Size = New System.Drawing.Size(185, 38)
         Me.minMaxGroupBox.TabIndex = 9
@@ -359,7 +359,7 @@ Partial Class Movimenti
         Me.nFattGroupBox.Controls.Add(Me.nRicMaxTextBox)
         Me.nFattGroupBox.Controls.Add(Me.Label7)
         Me.nFattGroupBox.Controls.Add(Me.nRicMinTextBox)
-        Me.nFattGroupBox.Location = New System.Drawing.Point(593, 8)
+        Me.nFattGroupBox.Location = New System.Drawing.Point(494, 8)
         Me.nFattGroupBox.Name = "nFattGroupBox"
         Me.nFattGroupBox.Size = New System.Drawing.Size(111, 39)
         Me.nFattGroupBox.TabIndex = 6
@@ -395,7 +395,7 @@ Partial Class Movimenti
         Me.GroupBox3.Controls.Add(Me.DateTimePicker1)
         Me.GroupBox3.Controls.Add(Me.Label2)
         Me.GroupBox3.Controls.Add(Me.Label1)
-        Me.GroupBox3.Location = New System.Drawing.Point(171, 8)
+        Me.GroupBox3.Location = New System.Drawing.Point(74, 8)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(271, 39)
         Me.GroupBox3.TabIndex = 2
@@ -442,9 +442,9 @@ Partial Class Movimenti
         'AggiungiIncassoButton
         '
         Me.AggiungiIncassoButton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.AggiungiIncassoButton.Location = New System.Drawing.Point(690, 4)
+        Me.AggiungiIncassoButton.Location = New System.Drawing.Point(516, 4)
         Me.AggiungiIncassoButton.Name = "AggiungiIncassoButton"
-        Me.AggiungiIncassoButton.Size = New System.Drawing.Size(137, 23)
+        Me.AggiungiIncassoButton.Size = New System.Drawing.Size(165, 23)
         Me.AggiungiIncassoButton.TabIndex = 4
         Me.AggiungiIncassoButton.Text = "Registrazione incasso"
         Me.AggiungiIncassoButton.UseVisualStyleBackColor = True
@@ -459,7 +459,7 @@ Partial Class Movimenti
         Me.Panel1.Controls.Add(Me.Button3)
         Me.Panel1.Location = New System.Drawing.Point(6, 13)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(1088, 29)
+        Me.Panel1.Size = New System.Drawing.Size(684, 29)
         Me.Panel1.TabIndex = 1
         '
         'GroupBox4
@@ -469,7 +469,7 @@ Partial Class Movimenti
         Me.GroupBox4.Controls.Add(Me.Panel1)
         Me.GroupBox4.Location = New System.Drawing.Point(12, 7)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(1100, 48)
+        Me.GroupBox4.Size = New System.Drawing.Size(696, 48)
         Me.GroupBox4.TabIndex = 4
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "Aggiunta operazioni contabili:"
@@ -485,7 +485,7 @@ Partial Class Movimenti
         Me.GroupBox5.Controls.Add(Me.Label3)
         Me.GroupBox5.Controls.Add(Me.DESCRadioButton)
         Me.GroupBox5.Controls.Add(Me.ASCRadioButton3)
-        Me.GroupBox5.Location = New System.Drawing.Point(407, 177)
+        Me.GroupBox5.Location = New System.Drawing.Point(218, 219)
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(310, 57)
         Me.GroupBox5.TabIndex = 5
@@ -527,9 +527,9 @@ Partial Class Movimenti
         '
         Me.SaldiLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SaldiLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SaldiLabel.Location = New System.Drawing.Point(872, 177)
+        Me.SaldiLabel.Location = New System.Drawing.Point(534, 219)
         Me.SaldiLabel.Name = "SaldiLabel"
-        Me.SaldiLabel.Size = New System.Drawing.Size(240, 53)
+        Me.SaldiLabel.Size = New System.Drawing.Size(174, 53)
         Me.SaldiLabel.TabIndex = 9
         Me.SaldiLabel.Text = "Saldo cassa:" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Saldo banca:"
         Me.SaldiLabel.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -537,9 +537,9 @@ Partial Class Movimenti
         'Label4
         '
         Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(12, 179)
+        Me.Label4.Location = New System.Drawing.Point(12, 221)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(389, 42)
+        Me.Label4.Size = New System.Drawing.Size(200, 42)
         Me.Label4.TabIndex = 10
         Me.Label4.Text = "C = Cassa" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "B = Banca, carta di credito"
         '
@@ -547,7 +547,7 @@ Partial Class Movimenti
         '
         Me.nRigheLabel.AutoSize = True
         Me.nRigheLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.nRigheLabel.Location = New System.Drawing.Point(15, 221)
+        Me.nRigheLabel.Location = New System.Drawing.Point(15, 263)
         Me.nRigheLabel.Name = "nRigheLabel"
         Me.nRigheLabel.Size = New System.Drawing.Size(103, 13)
         Me.nRigheLabel.TabIndex = 11
@@ -563,9 +563,9 @@ Partial Class Movimenti
         Me.costiaddGroupBox.Controls.Add(Me.Label6)
         Me.costiaddGroupBox.Controls.Add(Me.pianocontiText)
         Me.costiaddGroupBox.Controls.Add(Me.Label5)
-        Me.costiaddGroupBox.Location = New System.Drawing.Point(12, 138)
+        Me.costiaddGroupBox.Location = New System.Drawing.Point(12, 180)
         Me.costiaddGroupBox.Name = "costiaddGroupBox"
-        Me.costiaddGroupBox.Size = New System.Drawing.Size(1100, 38)
+        Me.costiaddGroupBox.Size = New System.Drawing.Size(696, 38)
         Me.costiaddGroupBox.TabIndex = 12
         Me.costiaddGroupBox.TabStop = False
         Me.costiaddGroupBox.Visible = False
@@ -637,7 +637,7 @@ Partial Class Movimenti
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.ClientSize = New System.Drawing.Size(1124, 594)
+        Me.ClientSize = New System.Drawing.Size(720, 560)
         Me.Controls.Add(Me.nRigheLabel)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.SaldiLabel)

@@ -1,4 +1,6 @@
+Imports System.Drawing
 Imports System.Reflection
+Imports System.Threading
 Imports System.Windows.Forms
 Imports SourceGrid
 Imports Progetto = IxneTo.My.MyProject
@@ -18,6 +20,7 @@ Public Class AgendaTests
     Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly promemoria As String = ModuloImpostazioni.RemAppText
     ''' <summary>A Monday of the coming week: a working day, not in the past.</summary>
     Private ReadOnly giorno As Date = Today.AddDays(8 - Today.DayOfWeek)
     Private ReadOnly opA, cliente, piega, colore As Integer
@@ -49,6 +52,7 @@ Public Class AgendaTests
         ModuloAccesso.CentroUtente = centroPrima
         ModuloImpostazioni.OrarioApertura = orari(0)
         ModuloImpostazioni.OrarioChiusura = orari(1)
+        ModuloImpostazioni.RemAppText = promemoria
         licenze()
     End Sub
 
@@ -110,13 +114,18 @@ Public Class AgendaTests
 
     ''' <summary>Picks the item of the menu the planner gives the appointment's cell at ora.</summary>
     Private Sub Menu(ora As String, voce As String)
+        Me.Voce(ora, voce).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The item of the menu the planner gives the appointment's cell at ora.</summary>
+    Private Function Voce(ora As String, testo As String) As MenuItem
         Dim controller = Cella(ora).Controller
         Dim elenco = CType(controller.GetType().GetField("Elenco", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(controller), IEnumerable)
         Dim popup = elenco.OfType(Of PopupMenu).Single()
         Dim menu = CType(GetType(PopupMenu).GetField("menu", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(popup), ContextMenu)
-        menu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text.StartsWith(voce)).PerformClick()
-        Application.DoEvents()
-    End Sub
+        Return menu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text.StartsWith(testo))
+    End Function
 
     <Fact>
     Public Sub RegistraIncassoApreLaVenditaDellAppuntamentoELaSalda()
@@ -160,6 +169,66 @@ Public Class AgendaTests
     End Sub
 
     <Fact>
+    Public Sub IlPromemoriaWhatsAppApreIlLinkColNumeroEIlTesto()
+        Prenota(piega, "10:00")
+        ' Without its module the reminder stays in the menu, disabled.
+        Assert.False(Voce("10:00", "Invia promemoria WhatsApp al cliente (Cod. 29)").Enabled)
+
+        LockPremium.PromemoriaAppuntamenti = True
+        ModuloImpostazioni.RemAppText = "Ciao [Nome], ti aspettiamo [ListaApp]"
+        p.MonthCalendar1_DateChanged()
+        Using browser As New Browser("https://api.whatsapp.com/send?phone=393331112222&text=Ciao Anna, ti aspettiamo " & giorno.ToLongDateString() & " alle ore 10:00 - Piega.")
+            Voce("10:00", "Invia promemoria WhatsApp al cliente").PerformClick()
+            Assert.True(browser.Aperto())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IlPlannerSalvatoComeImmagineMostraLAppuntamento()
+        LockPremium.moduloStampaPlanner = True
+        Prenota(piega, "10:00")
+        Dim cellaApp = Cella("10:00")
+        Dim percorso = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".png")
+        Using Schermi.SalvaCome(percorso)
+            p.stampaPButton.PerformClick()
+        End Using
+        Dim g = p.Grid5
+        Dim x = Enumerable.Range(0, cellaApp.Column.Index).Where(Function(c) g.Columns(c).Visible).Sum(Function(c) g.Columns(c).Width)
+        Dim y = Enumerable.Range(0, cellaApp.Row.Index).Where(Function(r) g.Rows(r).Visible).Sum(Function(r) g.Rows(r).Height)
+        Using img As New Bitmap(percorso)
+            Assert.Equal(cellaApp.View.BackColor.ToArgb(), img.GetPixel(x + 3, y + 3).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaVistaSettimanaleMostraAppuntamentiEOrariLiberiEDiventaHtml()
+        Prenota(piega, "10:00")
+        Prenota(colore, "11:00")
+        LockPremium.modulovistaSett = True
+        Progetto.Forms.Home.VistaSettButton.PerformClick()
+        Dim f = Progetto.Forms.ViewPlannerSett
+        f.DateTimePicker1.Value = giorno
+        f.DateTimePicker2.Value = giorno.AddDays(6)
+        Assert.Equal(7, f.Grid1.ColumnsCount)
+        Assert.Equal(giorno.ToLongDateString(), f.Grid1(0, 0).DisplayText)
+        Dim giornata = Enumerable.Range(1, 5).Select(Function(r) f.Grid1(r, 0).DisplayText.Trim()).ToList()
+        Assert.Equal("08:00 - 10:00", giornata(0))
+        Assert.StartsWith("Rossi Anna" & vbCrLf & "Operatore: Giulia Prova" & vbCrLf & "Piega" & vbCrLf, giornata(1))
+        Assert.Contains("10:00 - 10:30", giornata(1))
+        Assert.Equal("10:30 - 11:00", giornata(2))
+        Assert.Contains("Colore", giornata(3))
+        Assert.Equal("11:45 - 20:00", giornata(4))
+
+        Dim percorso = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".htm")
+        Using s = Schermi.SalvaCome(percorso), m As New Messaggi()
+            f.Button2.PerformClick()
+        End Using
+        Dim html = Net.WebUtility.HtmlDecode(File.ReadAllText(percorso))
+        Assert.Contains(giorno.ToLongDateString(), html)
+        Assert.Contains("Rossi Anna<br>Operatore: Giulia Prova<br>Piega", html)
+    End Sub
+
+    <Fact>
     Public Sub EliminaToglieLAppuntamentoELaSuaVenditaProvvisoria()
         Dim id = Prenota(piega, "10:00")
         Dim acq = Righe("SELECT ID_Acq FROM Appuntamento WHERE ID=" & id).Single()(0)
@@ -177,4 +246,33 @@ Public Class AgendaTests
         Assert.Equal("", Cella("10:00").DisplayText)
     End Sub
 
+End Class
+
+''' <summary>
+''' What opens a link the program hands to the system: Mono looks for a link as a program to run
+''' under the current folder, so while this lives the expected link is a program there, and
+''' <see cref="Aperto"/> tells whether it ran.
+''' </summary>
+Public Class Browser
+    Implements IDisposable
+
+    Private ReadOnly cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly prima As String = Environment.CurrentDirectory
+
+    Public Sub New(link As String)
+        Dim programma = Path.Combine(cartella, link.Replace("//", "/"))
+        Directory.CreateDirectory(Path.GetDirectoryName(programma))
+        File.WriteAllText(programma, "#!/bin/sh" & vbLf & "touch " & Path.Combine(cartella, "aperto") & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", "+x """ & programma & """") With {.UseShellExecute = False}).WaitForExit()
+        Environment.CurrentDirectory = cartella
+    End Sub
+
+    Public Function Aperto() As Boolean
+        Return SpinWait.SpinUntil(Function() File.Exists(Path.Combine(cartella, "aperto")), 5000)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.CurrentDirectory = prima
+        Directory.Delete(cartella, True)
+    End Sub
 End Class

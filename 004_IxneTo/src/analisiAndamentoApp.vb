@@ -241,7 +241,7 @@ Public Class analisiAndamentoApp
                 End Using
 
                 Dim dRes = MsgBox(String.Format(My.Resources.ricercaprodotto_18, fi.Name), MsgBoxStyle.YesNo + MsgBoxStyle.Information)
-                If CBool(dRes) = True Then
+                If dRes = MsgBoxResult.Yes Then
                     Process.Start(fi.FullName)
                 End If
             Catch ex As Exception

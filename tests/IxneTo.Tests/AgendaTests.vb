@@ -228,6 +228,128 @@ Public Class AgendaTests
         Assert.Contains("Rossi Anna<br>Operatore: Giulia Prova<br>Piega", html)
     End Sub
 
+    ''' <summary>The row of a grid of treatments whose Trattamento is nome.</summary>
+    Private Shared Function RigaDi(g As DataGridView, nome As String) As DataGridViewRow
+        Return g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Trattamento").Value) = nome)
+    End Function
+
+    <Fact>
+    Public Sub LaFicheNuovaParteDagliElementiPredefinitiESiElimina()
+        LockPremium.moduloFiches = True
+        Progetto.Forms.Home.fichesButton.PerformClick()
+        Dim g = Progetto.Forms.gestFiches
+        Using Schermi.AllApertura(Of elementi_pred_fiches)(Sub(d)
+                                                               RigaDi(d.DataGridView1, "Piega").Cells("Check").Value = True
+                                                               d.Button1.PerformClick()
+                                                           End Sub)
+            g.ElementiButton.PerformClick()
+        End Using
+        g.NuovaButton.PerformClick()
+        Dim f = Application.OpenForms.OfType(Of addFiches).Single()
+        Assert.True(CBool(RigaDi(f.DataGridView1, "Piega").Cells("Check").Value))
+        Assert.False(CBool(RigaDi(f.DataGridView1, "Colore").Cells("Check").Value))
+        RigaDi(f.DataGridView1, "Piega").Cells("op").Value = CLng(opA)
+        f.ComboBox1.SelectedValue = cliente
+        Using m As New Messaggi()
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("Operazione effettuata con successo!"))
+        End Using
+        Dim voce = Righe("SELECT fiches.idCliente, fiches_ogg.blog, fiches_ogg.qta FROM fiches INNER JOIN fiches_ogg ON fiches_ogg.idfiches = fiches.id").Single()
+        Assert.Equal({CStr(cliente), "Piega", "1"}, {CStr(voce("idCliente")), CStr(voce("blog")), CStr(voce("qta"))})
+        Assert.Equal("Rossi Anna", CStr(g.DataGridView1("Cliente", 0).Value))
+
+        Using m As New Messaggi(DialogResult.Yes)
+            Schermi.Clic(g.DataGridView1, "DEL", 0)
+        End Using
+        Assert.Equal(0, g.DataGridView1.Rows.Count)
+        Assert.Empty(Righe("SELECT id FROM fiches_ogg"))
+    End Sub
+
+    <Fact>
+    Public Sub LaFicheVuoleClienteEdElementi()
+        Dim f As New addFiches
+        f.Show()
+        Using m As New Messaggi()
+            f.Button1.PerformClick()
+            f.ComboBox1.SelectedValue = cliente
+            f.Button1.PerformClick()
+            Assert.Equal({"Selezionare il cliente!", "Selezionare almeno un elemento!"}, m.Testi)
+        End Using
+        Assert.Empty(Righe("SELECT id FROM fiches"))
+    End Sub
+
+    <Fact>
+    Public Sub LAvvisoDelClienteScattaQuandoSiLiberaLOrario()
+        LockPremium.moduloGestioneAvvClienti = True
+        Prenota(piega, "10:00")
+        Prenota(colore, "10:30")
+        p.NotificaCancButton.PerformClick()
+        Dim g = Progetto.Forms.GestioneAvvisiClienti
+        Using a = Schermi.AllApertura(Of AddAvvisoCliente)(Sub(d)
+                                                           d.ClienteCombo.SelectedValue = cliente
+                                                           d.CheckedListBox1.SetItemChecked(d.CheckedListBox1.Items.Cast(Of cElement).ToList().FindIndex(Function(t) t.id = piega), True)
+                                                           d.dtp1.Value = giorno
+                                                           d.Ora1UpDown.Value = 10
+                                                           d.Ora2UpDown.Value = 11
+                                                           d.InsButton.PerformClick()
+                                                       End Sub), m As New Messaggi()
+            g.AggiungiButton.PerformClick()
+        End Using
+        Assert.Equal({"Anna Rossi", "Non gestito"}, {CStr(g.DataGridView1("Cliente", 0).Value), CStr(g.DataGridView1("Stato", 0).Value)})
+
+        ' The 10:00 booking deleted, half an hour is free for the treatment the client asked for.
+        Using m As New Messaggi(DialogResult.Yes)
+            Menu("10:00", "Elimina")
+            Assert.True(m.Contiene("ora è possibile prenotare i seguenti trattamenti per il cliente Anna Rossi:" & vbCrLf & "Piega"))
+        End Using
+
+        Schermi.Clic(g.DataGridView1, "GES", 0)
+        Assert.Equal(0, g.DataGridView1.Rows.Count)
+        Assert.Equal("Gestito", CStr(Righe("SELECT stato FROM AvvisoCliente").Single()(0)))
+    End Sub
+
+    <Fact>
+    Public Sub LAvvisoVuoleUnOrarioValido()
+        Using d As New AddAvvisoCliente, m As New Messaggi()
+            d.Show()
+            d.ClienteCombo.SelectedValue = cliente
+            d.CheckedListBox1.SetItemChecked(0, True)
+            d.Ora1UpDown.Value = 11
+            d.Ora2UpDown.Value = 10
+            d.InsButton.PerformClick()
+            Assert.Equal({"Attenzione: durata dell'appuntamento non valida"}, m.Testi)
+        End Using
+        Assert.Empty(Righe("SELECT ID FROM AvvisoCliente"))
+    End Sub
+
+    <Fact>
+    Public Sub LAndamentoContaGliAppuntamentiDelTrattamentoEVaInExcel()
+        LockPremium.moduloAndamentoAppuntamenti = True
+        Prenota(piega, "10:00")
+        Prenota(colore, "11:00")
+        p.analisiappbutton.PerformClick()
+        Dim f = Progetto.Forms.analisiAndamentoApp
+        f.DateTimePicker1.Value = giorno
+        f.DateTimePicker2.Value = giorno
+        f.cercaButton.PerformClick()
+        Assert.Equal("n° app.: 2", f.Label4.Text)
+        f.ComboBox1.SelectedValue = colore
+        f.cercaButton.PerformClick()
+        Assert.Equal("n° app.: 1", f.Label4.Text)
+        Assert.Equal("Dalle 11:00 alle 11:45", CStr(f.DataGridView1("Data", 0).Value))
+
+        Dim percorso = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xlsx")
+        Using s = Schermi.SalvaCome(percorso), m As New Messaggi(DialogResult.No)
+            f.Button2.PerformClick()
+            ' Not opened when the user answers No.
+            Assert.Equal({String.Format("Il file {0} è stato salvato. Vuoi aprirlo?", Path.GetFileName(percorso))}, m.Testi)
+        End Using
+        Using x As New OfficeOpenXml.ExcelPackage(New FileInfo(percorso))
+            Dim foglio = x.Workbook.Worksheets(1)
+            Assert.Equal({"Data", "Orario", "Colore"}, {foglio.Cells(1, 1).Text, foglio.Cells(1, 2).Text, foglio.Cells(2, 4).Text})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EliminaToglieLAppuntamentoELaSuaVenditaProvvisoria()
         Dim id = Prenota(piega, "10:00")

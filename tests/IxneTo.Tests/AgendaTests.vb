@@ -14,19 +14,22 @@ Imports Progetto = IxneTo.My.MyProject
 ''' </summary>
 <Collection("Programma")>
 Public Class AgendaTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of ServizioCalvoDor)
 
     Private ReadOnly orari As Integer() = {ModuloImpostazioni.OrarioApertura, ModuloImpostazioni.OrarioChiusura}
     Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
     Private ReadOnly promemoria As String = ModuloImpostazioni.RemAppText
+    Private ReadOnly impostazioni As Object() = {ModuloImpostazioni.PIVA, ModuloImpostazioni.MailComp, ModuloImpostazioni.PassComp, ModuloImpostazioni.SMTPServerComp, ModuloImpostazioni.SMTPPortComp, ModuloImpostazioni.smsGatewayActive, ModuloImpostazioni.GatewaySmsIP, GatewaySMS.LogInviiTxt._path}
+    Private ReadOnly servizio As ServizioCalvoDor
     ''' <summary>A Monday of the coming week: a working day, not in the past.</summary>
     Private ReadOnly giorno As Date = Today.AddDays(8 - Today.DayOfWeek)
     Private ReadOnly opA, cliente, piega, colore As Integer
     Private p As Planner
 
-    Public Sub New()
+    Public Sub New(s As ServizioCalvoDor)
+        servizio = s
         TestDb.Apri()
         dtPublic._dtClientiPublic = Nothing : dtPublic._DtAcqPublic = Nothing : dtPublic._DtAcquistiPublic = Nothing
         dtPublic._dtAcqTrPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic._DtTrattPublic = Nothing
@@ -39,6 +42,8 @@ Public Class AgendaTests
         Schermi.ApriHome()
         ModuloImpostazioni.OrarioApertura = 8
         ModuloImpostazioni.OrarioChiusura = 20
+        ModuloImpostazioni.PIVA = "01234567890"
+        GatewaySMS.LogInviiTxt._path = Path.Combine(s.Dati, "logInviiTxt.txt")
         opA = NuovoOperatore("Giulia")
         cliente = NuovoCliente("Anna", "Rossi", "333 111-2222")
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()
@@ -53,16 +58,19 @@ Public Class AgendaTests
         ModuloImpostazioni.OrarioApertura = orari(0)
         ModuloImpostazioni.OrarioChiusura = orari(1)
         ModuloImpostazioni.RemAppText = promemoria
+        ModuloImpostazioni.PIVA = impostazioni(0) : ModuloImpostazioni.MailComp = impostazioni(1) : ModuloImpostazioni.PassComp = impostazioni(2)
+        ModuloImpostazioni.SMTPServerComp = impostazioni(3) : ModuloImpostazioni.SMTPPortComp = impostazioni(4)
+        ModuloImpostazioni.smsGatewayActive = impostazioni(5) : ModuloImpostazioni.GatewaySmsIP = impostazioni(6) : GatewaySMS.LogInviiTxt._path = impostazioni(7)
         licenze()
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String, telefono As String) As Integer
-        Call New Cliente(nome, cognome, New Date(1990, 1, 1), "", "F", "", "", "", telefono, "", "", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
+        Call New Cliente(nome, cognome, New Date(1990, 1, 1), "", "F", "", "", "", telefono, "", nome.ToLower() & "@prova.example", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
         Return ModuloAccesso.RecuparaIdentity("Cliente")
     End Function
 
     Private Shared Function NuovoOperatore(nome As String) As Integer
-        Call New Utente(nome, "Prova", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", nome, "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
+        Call New Utente(nome, "Prova", New Date(1990, 1, 1), "F", "", "", nome.ToLower() & "@prova.example", "", "", "", "", nome, "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
         Return ModuloAccesso.RecuparaIdentity("Utenti")
     End Function
 
@@ -348,6 +356,94 @@ Public Class AgendaTests
             Dim foglio = x.Workbook.Worksheets(1)
             Assert.Equal({"Data", "Orario", "Colore"}, {foglio.Cells(1, 1).Text, foglio.Cells(1, 2).Text, foglio.Cells(2, 4).Text})
         End Using
+    End Sub
+
+    ''' <summary>The mail with this subject that the stand-in's SMTP server received: its headers and its decoded body.</summary>
+    Private Function Posta(oggetto As String) As String
+        Dim mail = Directory.GetFiles(Path.Combine(servizio.Dati, "posta")).Select(Function(f) File.ReadAllText(f)).Single(Function(m) m.Contains("Subject: " & oggetto & vbCrLf))
+        Dim parti = mail.Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
+        Return parti(0) & vbCrLf & If(parti(0).Contains("base64"), System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(parti(1))), parti(1))
+    End Function
+
+    <Fact>
+    Public Sub GliAppuntamentiDelGiornoVannoPerMailAllOperatore()
+        LockPremium.StampaAppuntamenti = True
+        Prenota(piega, "10:00")
+        Progetto.Forms.Home.StampaAppButton.PerformClick()
+        Dim f = Progetto.Forms.StampaAppuntamenti
+        f.DateTimePicker2.Value = giorno
+        f.DateTimePicker1.Value = giorno
+        f.ComboBox1.SelectedValue = opA
+        Schermi.Evento(f.ComboBox1, "OnSelectionChangeCommitted", EventArgs.Empty)
+        Using m As New Messaggi(DialogResult.Yes)
+            f.inviaMailButton.PerformClick()
+            Assert.True(m.Contiene("Email inviata con successo!"))
+        End Using
+        Dim mail = Posta("Appuntamenti del " & giorno.ToShortDateString())
+        Assert.Contains("To: giulia@prova.example", mail)
+        Assert.Contains("Appuntamenti in data " & giorno.ToLongDateString() & " per l'operatore Giulia Prova", mail)
+        Assert.Contains("<td>Dalle 10:00 alle 10:30</td><td>Anna Rossi</td><td>Piega</td>", mail)
+    End Sub
+
+    <Fact>
+    Public Sub IlRiepilogoDelClienteVaPerMailEPerSms()
+        LockPremium.RiepilogoAppCl = True
+        LockPremium.moduloSmsGateway = True
+        ModuloImpostazioni.smsGatewayActive = True : ModuloImpostazioni.GatewaySmsIP = "127.0.0.1"
+        ModuloImpostazioni.MailComp = "centro@prova.example" : ModuloImpostazioni.PassComp = "segreta"
+        ModuloImpostazioni.SMTPServerComp = "127.0.0.1" : ModuloImpostazioni.SMTPPortComp = "2525"
+        Prenota(piega, "10:00")
+        Menu("10:00", "Apri promemoria app. clienti")
+        Dim f = Progetto.Forms.RiepilogoAppuntamenti
+        Using m As New Messaggi()
+            f.SendMailButton.PerformClick()
+            f.Button3.PerformClick()
+            Assert.Equal({"Invio effettuato con successo!", "SMS inviato con successo!"}, m.Testi)
+        End Using
+        Dim mail = Posta("Riepilogo appuntamenti cliente")
+        Assert.Contains("To: anna@prova.example", mail)
+        Assert.Contains("Gentile Anna Rossi", mail)
+        Assert.Contains("Piega - " & giorno.ToShortDateString() & " - 10:00 / 10:30", mail)
+        Dim sms = servizio.Archivio("SELECT destinatario, testo FROM SmsInviati WHERE canale='gateway'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("3331112222", sms("destinatario"))
+        Assert.Equal("Gentilissimo Anna Rossi, il centro estetico , le ricorda gli appuntamenti presso la nostra struttura." & vbCrLf & "Piega - " & giorno.ToShortDateString() & " - 10:00 / 10:30", sms("testo"))
+        Assert.Equal({"Email", "SMS"}, Righe("SELECT tipo FROM LogInvii ORDER BY ID").Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
+    Public Sub LePrenotazioniOnlineSiElencanoESiSegnanoGestite()
+        LockPremium.moduloPrenotazioneOffline = True
+        WebService._WebS.ScriviPrenotazioneOffline("333 111-2222", piega, "Piega", "10:00-11:00", "01234567890", giorno, "t")
+        WebService._WebS.ScriviPrenotazioneOffline("3330000000", colore, "Colore", "11:00-12:00", "01234567890", giorno, "t")
+        WebService._WebS.ScriviPrenotazioneOffline("3330000001", colore, "Colore", "11:00-12:00", "09876543210", giorno, "t")
+        Progetto.Forms.Home.PrenotazioniWebButton.PerformClick()
+        Dim f = Progetto.Forms.PrenotazioniOffline
+        Dim elenco = Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Cliente").Value & " " & r.Cells("trattamentoText").Value).ToList()
+        Assert.Equal({"Rossi Anna Piega", "Cliente non in anagrafica Colore"}, elenco())
+        Using m As New Messaggi(DialogResult.Yes)
+            Schermi.Clic(f.DataGridView1, "gestitobtn", 0)
+        End Using
+        Assert.Equal({"Cliente non in anagrafica Colore"}, elenco())
+        f.RadioButton2.Checked = True
+        Assert.Equal({"Rossi Anna Piega"}, elenco())
+        Assert.Single(servizio.Archivio("SELECT id FROM Prenotazioni WHERE gestito=1 AND telefono='333 111-2222'").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub ITrattamentiEGliOrariSiPubblicanoPerLePrenotazioniOnline()
+        LockPremium.moduloPrenotazioneOffline = True
+        Dim f = Progetto.Forms.ListaTrattamenti
+        f.Show()
+        Using m As New Messaggi()
+            f.syncButton.PerformClick()
+            Assert.Equal({"Sincronizzazione avvenuta con successo!"}, m.Testi)
+        End Using
+        Dim pubblicati = servizio.Archivio("SELECT nome, durata, idLocal FROM WebPlan_Trattamenti WHERE piva='01234567890' ORDER BY nome").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToList()
+        Assert.Equal({"Colore 45 " & colore, "Piega 30 " & piega}, pubblicati)
+        Dim fasce = servizio.Archivio("SELECT fascia FROM WebPlan_FasciaOraria WHERE piva='01234567890'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList()
+        Assert.Equal("08:00-09:00", fasce.First())
+        Assert.Contains("19:00-20:00", fasce)
+        Assert.Equal("Capelli", servizio.Archivio("SELECT nome FROM WebPlan_CategorieTrattamento WHERE piva='01234567890'").Rows(0)(0))
     End Sub
 
     <Fact>

@@ -135,10 +135,10 @@ Public Class AgendaTests
         Return menu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text.StartsWith(testo))
     End Function
 
-    <Fact>
-    Public Sub RegistraIncassoApreLaVenditaDellAppuntamentoELaSalda()
-        Dim id = Prenota(piega, "10:00")
-        Menu("10:00", "Registra incasso")
+    ''' <summary>Books at ora, then takes the payment through the planner's "Registra incasso" and NuovaFattura.</summary>
+    Private Function Incassa(tratt As Integer, ora As String) As Integer
+        Dim id = Prenota(tratt, ora)
+        Menu(ora, "Registra incasso")
         Dim f = Progetto.Forms.NuovaFattura
         Assert.True(f.Visible)
         Assert.Equal("Piega", CStr(f.DataGridView1.Rows(0).Cells("Descrizione").Value))
@@ -146,6 +146,27 @@ Public Class AgendaTests
             f.SalvaButton.PerformClick()
             Application.DoEvents()
         End Using
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub UnAppuntamentoIncassatoNonSiReincassaEEliminatoLasciaLaVendita()
+        Dim id = Incassa(piega, "10:00")
+        Dim acq = CInt(Righe("SELECT ID_Acq FROM Appuntamento WHERE ID=" & id).Single()(0))
+        Using m As New Messaggi(DialogResult.Yes)
+            Menu("10:00", "Registra incasso")
+            Assert.Equal({"L'appuntamento è già stato incassato!"}, m.Testi)
+            Menu("10:00", "Elimina")
+            Assert.StartsWith("Attenzione: L'appuntamento di cui si procede alla cancellazione è collegato con i seguenti incassi: " & vbNewLine & "- ID: " & acq, m.Testi(1))
+        End Using
+        Assert.Empty(Righe("SELECT ID FROM Appuntamento"))
+        Assert.Single(Righe("SELECT ID FROM Acq WHERE ID=" & acq))
+        Assert.Equal("0", CStr(Righe("SELECT idApp FROM AcqTr").Single()(0)))
+    End Sub
+
+    <Fact>
+    Public Sub RegistraIncassoApreLaVenditaDellAppuntamentoELaSalda()
+        Dim id = Incassa(piega, "10:00")
         Dim acq = Righe("SELECT Acq.Provvisorio, Acq.Versato FROM Acq INNER JOIN Appuntamento ON Appuntamento.ID_Acq = Acq.ID WHERE Appuntamento.ID=" & id).Single()
         Assert.False(CBool(acq("Provvisorio")))
         Assert.Equal(61D, CDec(acq("Versato")))
@@ -256,12 +277,7 @@ Public Class AgendaTests
         Dim f = Application.OpenForms.OfType(Of addFiches).Single()
         Assert.True(CBool(RigaDi(f.DataGridView1, "Piega").Cells("Check").Value))
         Assert.False(CBool(RigaDi(f.DataGridView1, "Colore").Cells("Check").Value))
-        RigaDi(f.DataGridView1, "Piega").Cells("op").Value = CLng(opA)
-        f.ComboBox1.SelectedValue = cliente
-        Using m As New Messaggi()
-            f.Button1.PerformClick()
-            Assert.True(m.Contiene("Operazione effettuata con successo!"))
-        End Using
+        SalvaFiche(f, "Piega")
         Dim voce = Righe("SELECT fiches.idCliente, fiches_ogg.blog, fiches_ogg.qta FROM fiches INNER JOIN fiches_ogg ON fiches_ogg.idfiches = fiches.id").Single()
         Assert.Equal({CStr(cliente), "Piega", "1"}, {CStr(voce("idCliente")), CStr(voce("blog")), CStr(voce("qta"))})
         Assert.Equal("Rossi Anna", CStr(g.DataGridView1("Cliente", 0).Value))
@@ -271,6 +287,38 @@ Public Class AgendaTests
         End Using
         Assert.Equal(0, g.DataGridView1.Rows.Count)
         Assert.Empty(Righe("SELECT id FROM fiches_ogg"))
+    End Sub
+
+    ''' <summary>Saves the fiche open in f for the client, with an operator on the line of the treatment.</summary>
+    Private Sub SalvaFiche(f As addFiches, trattamento As String)
+        RigaDi(f.DataGridView1, trattamento).Cells("op").Value = CLng(opA)
+        f.ComboBox1.SelectedValue = cliente
+        Using m As New Messaggi()
+            f.Button1.PerformClick()
+            Assert.True(m.Contiene("Operazione effettuata con successo!"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaFicheModificataTieneSoloLeVociSpuntate()
+        LockPremium.moduloFiches = True
+        Progetto.Forms.Home.fichesButton.PerformClick()
+        Dim g = Progetto.Forms.gestFiches
+        g.NuovaButton.PerformClick()
+        Dim f = Application.OpenForms.OfType(Of addFiches).Single()
+        RigaDi(f.DataGridView1, "Piega").Cells("Check").Value = True
+        SalvaFiche(f, "Piega")
+
+        Schermi.Clic(g.DataGridView1, "MOD", 0)
+        f = Application.OpenForms.OfType(Of addFiches).Single()
+        Application.DoEvents()
+        Assert.Equal("Modifica fiches", f.Text)
+        Assert.True(CBool(RigaDi(f.DataGridView1, "Piega").Cells("Check").Value))
+        RigaDi(f.DataGridView1, "Piega").Cells("Check").Value = False
+        RigaDi(f.DataGridView1, "Colore").Cells("Check").Value = True
+        SalvaFiche(f, "Colore")
+        Assert.Equal({"Colore"}, Righe("SELECT blog FROM fiches_ogg").Select(Function(r) CStr(r(0))))
+        Assert.Single(Righe("SELECT id FROM fiches"))
     End Sub
 
     <Fact>
@@ -444,6 +492,45 @@ Public Class AgendaTests
         Assert.Equal("08:00-09:00", fasce.First())
         Assert.Contains("19:00-20:00", fasce)
         Assert.Equal("Capelli", servizio.Archivio("SELECT nome FROM WebPlan_CategorieTrattamento WHERE piva='01234567890'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub SenzaIndirizzoOImpostazioniLeMailNonPartono()
+        LockPremium.StampaAppuntamenti = True
+        LockPremium.RiepilogoAppCl = True
+        Dim senzaMail = NuovoOperatore("Marta")
+        Call New SQLQuery().EseguiNonQuery(New Data.SqlServerCe.SqlCeCommand("UPDATE Utenti SET Email='' WHERE ID=" & senzaMail, New Data.SqlServerCe.SqlCeConnection(ModuloAccesso.Conn.ConnectionString)))
+        Prenota(piega, "10:00")
+        Progetto.Forms.Home.StampaAppButton.PerformClick()
+        Dim f = Progetto.Forms.StampaAppuntamenti
+        f.DateTimePicker2.Value = giorno
+        f.DateTimePicker1.Value = giorno
+        f.ComboBox1.SelectedValue = senzaMail
+        Using m As New Messaggi(DialogResult.Yes)
+            f.inviaMailButton.PerformClick()
+            Assert.Contains("Specificare prima un email valida per questo operatore in gestione operatori", m.Testi)
+            ' The summary needs the centre's mail settings.
+            Menu("10:00", "Apri promemoria app. clienti")
+            Progetto.Forms.RiepilogoAppuntamenti.SendMailButton.PerformClick()
+            Assert.Contains("Per inviare mail è necessario configurarne una recandosi su 'Impostazioni' e facendo click sul tab 'SMS e mail'", m.Testi)
+        End Using
+        Assert.Empty(Directory.GetFiles(Path.Combine(servizio.Dati, "posta")).Where(Function(x) File.ReadAllText(x).Contains(giorno.ToShortDateString())))
+    End Sub
+
+    <Fact>
+    Public Sub LeVisteDelPeriodoNonSuperanoUnMese()
+        LockPremium.modulovistaSett = True
+        LockPremium.StampaAppuntamenti = True
+        Progetto.Forms.Home.VistaSettButton.PerformClick()
+        Progetto.Forms.Home.StampaAppButton.PerformClick()
+        Using m As New Messaggi()
+            Progetto.Forms.ViewPlannerSett.DateTimePicker2.Value = Today.AddDays(40)
+            Assert.Equal(0, Progetto.Forms.ViewPlannerSett.Grid1.ColumnsCount)
+            Dim f = Progetto.Forms.StampaAppuntamenti
+            f.DateTimePicker2.Value = f.DateTimePicker1.Value.AddDays(40)
+            Assert.Equal(f.DateTimePicker1.Value.Date.AddDays(31), f.DateTimePicker2.Value.Date)
+            Assert.Equal({"Selezionare un intervallo di al massimo 31 giorni!", "L'intervallo di tempo può essere massimo di un mese!"}, m.Testi)
+        End Using
     End Sub
 
     <Fact>

@@ -9,8 +9,10 @@ Imports Progetto = IxneTo.My.MyProject
 ''' The planner's jobs on a fresh database, opened from the main window as the admin: an
 ''' appointment booked through the day view's "+" and CreateApp, then handled through the menu the
 ''' planner gives its cell (delete, payment, payments, no-show, WhatsApp reminder), the planner
-''' saved as a picture, the weekly view and its HTML export, fiches, follow-up alerts and the
-''' appointment trend.
+''' saved as a picture, the weekly view and its HTML export, the day's appointments mailed to an
+''' operator, a client's summary by mail and SMS, the online bookings and the treatments published
+''' for them (the vendor's service, its SMTP server and the SMS gateway are the stand-in's), fiches,
+''' follow-up alerts and the appointment trend.
 ''' </summary>
 <Collection("Programma")>
 Public Class AgendaTests
@@ -120,7 +122,7 @@ Public Class AgendaTests
         Return ModuloAccesso.RecuparaIdentity("Appuntamento")
     End Function
 
-    ''' <summary>Picks the item of the menu the planner gives the appointment's cell at ora.</summary>
+    ''' <summary>Clicks the item of the menu a right click opens on the appointment at ora.</summary>
     Private Sub Menu(ora As String, voce As String)
         Me.Voce(ora, voce).PerformClick()
         Application.DoEvents()
@@ -510,6 +512,7 @@ Public Class AgendaTests
             f.inviaMailButton.PerformClick()
             Assert.Contains("Specificare prima un email valida per questo operatore in gestione operatori", m.Testi)
             ' The summary needs the centre's mail settings.
+            ModuloImpostazioni.MailComp = ""
             Menu("10:00", "Apri promemoria app. clienti")
             Progetto.Forms.RiepilogoAppuntamenti.SendMailButton.PerformClick()
             Assert.Contains("Per inviare mail è necessario configurarne una recandosi su 'Impostazioni' e facendo click sul tab 'SMS e mail'", m.Testi)
@@ -551,33 +554,33 @@ Public Class AgendaTests
         Assert.Equal("", Cella("10:00").DisplayText)
     End Sub
 
-End Class
+    ''' <summary>
+    ''' What opens a link the program hands to the system: Mono looks for a link as a program to run
+    ''' under the current folder, so while this lives the expected link is a program there, and
+    ''' <see cref="Aperto"/> tells whether it ran.
+    ''' </summary>
+    Private Class Browser
+        Implements IDisposable
 
-''' <summary>
-''' What opens a link the program hands to the system: Mono looks for a link as a program to run
-''' under the current folder, so while this lives the expected link is a program there, and
-''' <see cref="Aperto"/> tells whether it ran.
-''' </summary>
-Public Class Browser
-    Implements IDisposable
+        Private ReadOnly cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Private ReadOnly prima As String = Environment.CurrentDirectory
 
-    Private ReadOnly cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly prima As String = Environment.CurrentDirectory
+        Public Sub New(link As String)
+            Dim programma = Path.Combine(cartella, link.Replace("//", "/"))
+            Directory.CreateDirectory(Path.GetDirectoryName(programma))
+            File.WriteAllText(programma, "#!/bin/sh" & vbLf & "touch " & Path.Combine(cartella, "aperto") & vbLf)
+            Process.Start(New ProcessStartInfo("chmod", "+x """ & programma & """") With {.UseShellExecute = False}).WaitForExit()
+            Environment.CurrentDirectory = cartella
+        End Sub
 
-    Public Sub New(link As String)
-        Dim programma = Path.Combine(cartella, link.Replace("//", "/"))
-        Directory.CreateDirectory(Path.GetDirectoryName(programma))
-        File.WriteAllText(programma, "#!/bin/sh" & vbLf & "touch " & Path.Combine(cartella, "aperto") & vbLf)
-        Process.Start(New ProcessStartInfo("chmod", "+x """ & programma & """") With {.UseShellExecute = False}).WaitForExit()
-        Environment.CurrentDirectory = cartella
-    End Sub
+        Public Function Aperto() As Boolean
+            Return SpinWait.SpinUntil(Function() File.Exists(Path.Combine(cartella, "aperto")), 5000)
+        End Function
 
-    Public Function Aperto() As Boolean
-        Return SpinWait.SpinUntil(Function() File.Exists(Path.Combine(cartella, "aperto")), 5000)
-    End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Environment.CurrentDirectory = prima
+            Directory.Delete(cartella, True)
+        End Sub
+    End Class
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.CurrentDirectory = prima
-        Directory.Delete(cartella, True)
-    End Sub
 End Class

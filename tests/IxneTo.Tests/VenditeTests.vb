@@ -56,6 +56,24 @@ Public Class VenditeTests
         Return ModuloAccesso.RecuparaIdentity("Prodotto")
     End Function
 
+    ''' <summary>A paid sale of one treatment at 22%, stored as the sale window stores it.</summary>
+    Private Shared Function Vendita(idCliente As Integer, idTratt As Integer, nRicevuta As String, Optional data As Date = Nothing) As Integer
+        If data = Nothing Then data = Today
+        Call New Acq(data, 50D, 0, 61D, True, New Cliente With {.ID = idCliente}, "Contanti", "", 22D, nRicevuta, False, False, False, "Pulizia viso", "", 0, 0).AddToDb(False)
+        Dim id = ModuloAccesso.RecuparaIdentity("Acq")
+        Call New Acquisto(CStr(idTratt), data, New Promo With {.ID = 0}, False, id, 50D) With {.iva = 22D}.AddToDb(True)
+        Return id
+    End Function
+
+    ''' <summary>An appointment at 10:00 of the given day, booked as the planner books it.</summary>
+    Private Shared Function Appuntato(idCliente As Integer, idTratt As Integer, data As Date, provvisorio As Boolean, idAcq As Integer) As Integer
+        Dim a As New Appuntamento(Now, New Cliente With {.ID = idCliente}, New Trattamento With {.ID = idTratt}, data, "", 10, ModuloAccesso.CentroUtente, New Utente, ModuloAccesso.UtenteLoggato, provvisorio, idAcq, New Cabina) With {.Min1 = True}
+        a.InserisciAppuntamento()
+        Dim id = ModuloAccesso.RecuparaIdentity("Appuntamento")
+        a.SetIDApp(id)
+        Return id
+    End Function
+
     ''' <summary>The sale window as the sales list opens it.</summary>
     Private Shared Function ApriVendita() As NuovaFattura
         Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
@@ -119,6 +137,65 @@ Public Class VenditeTests
 
         ' The next sale takes the following receipt number.
         Assert.Equal("2", ApriVendita().nRicevutaText.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ElencoVenditeCercaPerClienteEPerRicevutaEdElimina()
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Dim rossi = Vendita(NuovoCliente("Anna", "Rossi"), tr, "5")
+        Dim bianchi = Vendita(NuovoCliente("Marta", "Bianchi"), tr, "6")
+        Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
+        Application.DoEvents()
+        Dim g = Progetto.Forms.GestioneIncassi
+        Dim elenco = Function() g.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Cliente").Value)).ToArray()
+        Assert.Equal({"Bianchi Marta", "Rossi Anna"}, elenco().OrderBy(Function(c) c))
+        g.CognomeText.Text = "ross"
+        g.RicercaNomCogn.PerformClick()
+        Assert.Equal({"Rossi Anna"}, elenco())
+        g.TextBox1.Text = "6"
+        g.Button4.PerformClick()
+        Assert.Equal({"Bianchi Marta"}, elenco())
+
+        Using m As New Messaggi(DialogResult.Yes)
+            Schermi.Clic(g.DataGridView1, "Elimina", 0)
+            Assert.Contains("Incasso eliminato correttamente!", m.Testi)
+        End Using
+        ' The settings' default deletes a sale by marking it.
+        Assert.Equal({rossi}, Leggi("SELECT ID FROM Acq WHERE DEL='False'").Select(Function(r) CInt(r("ID"))))
+        Assert.Equal({"Rossi Anna"}, elenco())
+    End Sub
+
+    ''' <summary>
+    ''' Deleting a sale from the list leaves its appointment to be charged again (a new provisional
+    ''' sale), and puts a product the sale took from stock back when the user says so.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaVenditaEliminataRiapreLAppuntamentoERestituisceIlProdotto()
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Dim venduto = Vendita(cl, tr, "7")
+        Dim app = Appuntato(cl, tr, Today, False, venduto)
+        Dim pr = NuovoProdotto("Crema", 3D)
+        Call New Acq(Today, 16.39D, 0, 20D, True, New Cliente With {.ID = cl}, "Contanti", "", 22D, "8", False, False, True, "Crema", "", 0, 0).AddToDb(False)
+        Call New Acquisto(CStr(pr), Today, New Promo With {.ID = 0}, True, ModuloAccesso.RecuparaIdentity("Acq"), 16.39D).AddToDb(True)
+        Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
+        Application.DoEvents()
+        Dim g = Progetto.Forms.GestioneIncassi
+        Dim riga = Function(n As String) g.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("nRicevuta").Value) = n).Index
+        Using m As New Messaggi(DialogResult.Yes)
+            Schermi.Clic(g.DataGridView1, "Elimina", riga("7"))
+            Assert.True(m.Contiene("dovranno essere oggetto di una successiva procedura di incasso"))
+            Schermi.Clic(g.DataGridView1, "Elimina", riga("8"))
+            Assert.True(m.Contiene("riportare in magazzino"))
+        End Using
+        Dim a = Leggi("SELECT * FROM Appuntamento WHERE ID=" & app).Single()
+        Assert.True(CBool(a("Provvisorio")))
+        Dim nuovo = Leggi("SELECT * FROM Acq WHERE ID=" & CStr(a("ID_Acq"))).Single()
+        Assert.Equal({"True", "False"}, {CStr(nuovo("Provvisorio")), CStr(nuovo("DEL"))})
+        Assert.NotEqual(venduto, CInt(nuovo("ID")))
+        Dim p As New Prodotto
+        p.CaricaDati(pr)
+        Assert.Equal(4D, CDec(p.Quantità))
     End Sub
 
 End Class

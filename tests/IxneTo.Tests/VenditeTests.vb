@@ -74,6 +74,14 @@ Public Class VenditeTests
         Return id
     End Function
 
+    ''' <summary>An appointment not yet charged, with its provisional sale, as the planner books it.</summary>
+    Private Shared Function Provvisorio(idCliente As Integer, idTratt As Integer, data As Date) As Integer
+        Call New Acq(data, 50D, 0, 0D, False, New Cliente With {.ID = idCliente}, "Contanti", "", 22D, "0", False, True, False, "", "", 0, 0).AddToDb(False)
+        Dim idAcq = ModuloAccesso.RecuparaIdentity("Acq")
+        Call New Acquisto(CStr(idTratt), data, New Promo With {.ID = 0}, False, idAcq, 50D).AddToDb(False)
+        Return Appuntato(idCliente, idTratt, data, True, idAcq)
+    End Function
+
     ''' <summary>The sale window as the sales list opens it.</summary>
     Private Shared Function ApriVendita() As NuovaFattura
         Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
@@ -196,6 +204,38 @@ Public Class VenditeTests
         Dim p As New Prodotto
         p.CaricaDati(pr)
         Assert.Equal(4D, CDec(p.Quantità))
+    End Sub
+
+    ''' <summary>
+    ''' The sales settings close the provisional sales up to a date: those appointments are hidden
+    ''' and their provisional sales and lines removed; later ones stay.
+    ''' </summary>
+    <Fact>
+    Public Sub ChiusuraDegliIncassiProvvisoriFinoAUnaData()
+        ModuloAccesso.LockPremium.moduloChiusuraAppuntamenti = True
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Dim ieri = Provvisorio(cl, tr, Today.AddDays(-1))
+        Dim domani = Provvisorio(cl, tr, Today.AddDays(1))
+        Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
+        Using m As New Messaggi(DialogResult.Yes),
+              t = Schermi.AllApertura(Of impostazioniGestInc)(Sub(s)
+                                                                 Assert.True(s.puliziaPanel.Visible)
+                                                                 s.DateTimePicker1.Value = Today
+                                                                 s.Button1.PerformClick()
+                                                                 Do While Not m.Contiene("Chiusura incassi terminata")
+                                                                     Application.DoEvents()
+                                                                 Loop
+                                                                 s.chiudiButton.PerformClick()
+                                                             End Sub)
+            Progetto.Forms.GestioneIncassi.impostazioniButton.PerformClick()
+        End Using
+        Dim a = Function(id As Integer) Leggi("SELECT * FROM Appuntamento WHERE ID=" & id).Single()
+        Assert.True(CBool(a(ieri)("Hide")))
+        Assert.True(IsDBNull(a(domani)("Hide")))
+        Dim resta = CStr(a(domani)("ID_Acq"))
+        Assert.Equal({resta}, Leggi("SELECT ID FROM Acq").Select(Function(r) CStr(r("ID"))))
+        Assert.Equal({resta}, Leggi("SELECT ID_Acq FROM Acquisti").Select(Function(r) CStr(r("ID_Acq"))))
     End Sub
 
 End Class

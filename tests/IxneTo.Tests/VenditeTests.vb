@@ -238,4 +238,31 @@ Public Class VenditeTests
         Assert.Equal({resta}, Leggi("SELECT ID_Acq FROM Acquisti").Select(Function(r) CStr(r("ID_Acq"))))
     End Sub
 
+    ''' <summary>
+    ''' The sold items of a client (Home's sold-items button): a session bought and not yet booked,
+    ''' one bought and done, and an appointment still to be charged.
+    ''' </summary>
+    <Fact>
+    Public Sub VendutoDelClienteConSeduteDisponibiliEffettuateEDaIncassare()
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoCliente("Marta", "Bianchi")
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        For Each fatto In {False, True}
+            Dim acq = Vendita(cl, tr, "1")
+            Dim riga As New Acquisto With {.ID = ModuloAccesso.RecuparaIdentity("Acquisti")}
+            Dim app = If(fatto, Appuntato(cl, tr, Today.AddDays(-3), False, acq), 0)
+            Call New AcqTr(New Trattamento With {.ID = tr}, New Promo, New Appuntamento With {.ID = app}, riga).AddToDB()
+        Next
+        Provvisorio(cl, tr, Today.AddDays(2))
+        Progetto.Forms.Home.ListaAcquistiButton.PerformClick()
+        Dim g = Progetto.Forms.GiacenzaCliente
+        g.CognomeText.Text = "ros"
+        Schermi.Evento(g.CognomeText, "OnKeyUp", New KeyEventArgs(Keys.S))
+        Assert.Equal(1, g.DataGridView2.Rows.Count)
+        g.DataGridView2.Rows(0).Selected = True
+        Schermi.Evento(g.DataGridView2, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+        Dim venduto = g.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Trattamento").Value) & ": " & CStr(r.Cells("EffPren").Value).Split(" "c)(0)).OrderBy(Function(s) s)
+        Assert.Equal({"Pulizia viso (da incassare): Prenotato", "Pulizia viso: Disponibile", "Pulizia viso: Effettuato"}, venduto)
+    End Sub
+
 End Class

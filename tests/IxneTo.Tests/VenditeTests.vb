@@ -265,4 +265,32 @@ Public Class VenditeTests
         Assert.Equal({"Pulizia viso (da incassare): Prenotato", "Pulizia viso: Disponibile", "Pulizia viso: Effettuato"}, venduto)
     End Sub
 
+    ''' <summary>
+    ''' With the non-fiscal receipt module the sale prints a receipt: the text handed to the printer
+    ''' carries the centre, the client, each line with and without VAT, the total and the sale's number.
+    ''' </summary>
+    <Fact>
+    Public Sub RicevutaNonFiscaleDellaVendita()
+        ModuloAccesso.LockPremium.moduloScontrNonFisc = True
+        ModuloImpostazioni.NomeCliente = "Centro Bellezza"
+        With ModuloAccesso.CentroUtente
+            .Indirizzo = "Roma" : .Civico = "1" : .CAP = "00100" : .Città = "Roma" : .Telefono1 = "061234567" : .Email = "centro@example.it"
+        End With
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        Dim f = ApriVendita()
+        Assert.True(f.NonFiscaleCheckBox.Checked)
+        f.ClienteCombo.SelectedValue = cl
+        AggiungiRiga(f, False, "Pulizia viso")
+        Dim testo As String = Nothing
+        f.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+        AddHandler f.PrintDocument1.BeginPrint, Sub() testo = IO.File.ReadAllText(f.PrintDocument1.DocumentName)
+        Using New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+        End Using
+        Assert.Equal({"Centro Bellezza", "Via Roma 1", "00100 Roma", "Tel.:061234567", "Email: centro@example.it", ModuloImpostazioni.PIVA, "",
+                      "Signora Rossi Anna", "", "Pulizia viso", "Prezzo (IVA Esc.):  50,00€", "IVA (22%): 11,00€", "Prezzo (IVA Inc.):  61,00€", "",
+                      "Totale (IVA Inclusa):   61,00€", "", "", "Ricevuta nr: 1 del " & Today.ToShortDateString, ""}, testo.Split({vbLf, vbCrLf}, StringSplitOptions.None))
+    End Sub
+
 End Class

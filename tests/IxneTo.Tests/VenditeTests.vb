@@ -293,4 +293,29 @@ Public Class VenditeTests
                       "Totale (IVA Inclusa):   61,00€", "", "", "Ricevuta nr: 1 del " & Today.ToShortDateString, ""}, testo.Split({vbLf, vbCrLf}, StringSplitOptions.None))
     End Sub
 
+    ''' <summary>
+    ''' With the cash machine module a sale leaves its amount in the machine's folder (subtotale.txt,
+    ''' in cents); while the machine has not taken it, the next amount is refused with a message.
+    ''' </summary>
+    <Fact>
+    Public Sub LaCassaAutomaticaRiceveLImportoDellaVendita()
+        ModuloAccesso.LockPremium.moduloCassaAutomatica = True
+        ModuloImpostazioni._directoryCassaAutomatica = IO.Path.GetDirectoryName(ModuloAccesso.Conn.ConnectionString.Substring("Data Source=".Length))
+        Dim file = IO.Path.Combine(ModuloImpostazioni._directoryCassaAutomatica, "subtotale.txt")
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        For Each seconda In {False, True}
+            Dim f = ApriVendita()
+            Assert.True(f.cassaAutomaticaCheckBox.Checked)
+            f.ClienteCombo.SelectedValue = cl
+            AggiungiRiga(f, False, "Pulizia viso")
+            If Not seconda Then AggiungiRiga(f, False, "Pulizia viso")
+            Using m As New Messaggi(DialogResult.Yes)
+                f.SalvaButton.PerformClick()
+                Assert.Equal(seconda, m.Contiene("subtotale.txt"))
+            End Using
+            Assert.Equal("000012200", IO.File.ReadAllText(file))
+        Next
+    End Sub
+
 End Class

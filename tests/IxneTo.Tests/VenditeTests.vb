@@ -13,6 +13,8 @@ Public Class VenditeTests
     Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    ''' <summary>The settings' values as they are before the test, put back after it.</summary>
+    Private ReadOnly impostazioni As Dictionary(Of Reflection.FieldInfo, Object) = GetType(ModuloImpostazioni).GetFields().Where(Function(c) Not c.IsInitOnly AndAlso Not c.IsLiteral).ToDictionary(Function(c) c, Function(c) c.GetValue(Nothing))
 
     Public Sub New()
         TestDb.Apri()
@@ -30,7 +32,9 @@ Public Class VenditeTests
         ModuloAccesso.UtenteLoggato = utentePrima
         ModuloAccesso.CentroUtente = centroPrima
         licenze()
-        ModuloImpostazioni.CaricaDatiImpostazioni(New SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
+        For Each c In impostazioni
+            c.Key.SetValue(Nothing, c.Value)
+        Next
     End Sub
 
     Private Shared Function Leggi(sql As String) As DataRow()
@@ -316,6 +320,29 @@ Public Class VenditeTests
             End Using
             Assert.Equal("000012200", IO.File.ReadAllText(file))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The fiscal receipt goes to the printer's serial port before anything is saved: with a port the
+    ''' system does not have, the sale stops and nothing is written. (The receipt's commands are
+    ''' written only to an open port, so no test sees them without the printer.)
+    ''' </summary>
+    <Fact>
+    Public Sub SenzaLaStampanteFiscaleLaVenditaNonSiRegistra()
+        ModuloAccesso.LockPremium.StampaScontrinoFiscale = True
+        ModuloImpostazioni.COM = "COM9"
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        Dim f = ApriVendita()
+        Assert.True(f.StampaFiscaleCheck.Checked)
+        f.ClienteCombo.SelectedValue = cl
+        AggiungiRiga(f, False, "Pulizia viso")
+        Using m As New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+            Assert.Equal({"Attenzione: Stampante non rilevata!"}, m.Testi)
+        End Using
+        Assert.Empty(Leggi("SELECT * FROM Acq"))
+        Assert.False(f.IsDisposed)
     End Sub
 
 End Class

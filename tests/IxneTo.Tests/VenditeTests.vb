@@ -345,4 +345,66 @@ Public Class VenditeTests
         Assert.False(f.IsDisposed)
     End Sub
 
+    ''' <summary>
+    ''' With active invoicing a sale ticked "crea fattura" writes the invoice sheet, numbered on from
+    ''' the year's invoices (progrFattura), and the sales list shows its number.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturaDellaVenditaConNumerazioneProgressiva()
+        ModuloAccesso.LockPremium.moduloFattureAttive = True
+        ModuloImpostazioni.pathFatture = IO.Path.GetDirectoryName(ModuloAccesso.Conn.ConnectionString.Substring("Data Source=".Length))
+        Dim cl = NuovoCliente("Anna", "Rossi", "RSSNNA90A41L219X")
+        NuovoTrattamento("Pulizia viso", 50D)
+        For Each n In {"1", "2"}
+            Dim f = ApriVendita()
+            f.ClienteCombo.SelectedValue = cl
+            f.creaFattCheckBox.Checked = True
+            AggiungiRiga(f, False, "Pulizia viso")
+            Assert.Equal(n, f.nRicevutaText.Text)
+            Using m As New Messaggi(DialogResult.No)
+                f.SalvaButton.PerformClick()
+                Assert.Equal({"Vuoi aprire la fattura appena generata?", "Incasso registrato correttamente!"}, m.Testi)
+            End Using
+        Next
+        Dim fatture = Leggi("SELECT progrFattura.num, progrFattura.anno, Acq.nRicevuta FROM progrFattura INNER JOIN Acq ON Acq.ID = progrFattura.idAcq ORDER BY progrFattura.num")
+        Assert.Equal({"1/" & Today.Year & "/", "2/" & Today.Year & "/"}, fatture.Select(Function(r) r("num") & "/" & r("anno") & "/" & r("nRicevuta")))
+        Using x As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(IO.Path.Combine(ModuloImpostazioni.pathFatture, "Fatt. 02." & Today.Year & ".xlsx")))
+            Dim c = x.Workbook.Worksheets("Fatt. 02").Cells
+            Assert.Equal("Fattura Nr.02/" & Today.Year & " del " & Today.ToShortDateString, c(6, 1).Text)
+            Assert.Equal({"Spett.le Rossi Anna", "C.F. RSSNNA90A41L219X", "Pulizia viso", "€50,00"}, {c(5, 5).Text, c(8, 5).Text, c(11, 1).Text, c(11, 5).Text})
+            Assert.Equal({"IMPORTO TOTALE:", "€61,00", "IMPONIBILE", "€50,00", "IVA (22%)", "€11,00", "TOT. DA PAGARE", "€61,00"},
+                         Enumerable.Range(14, 4).SelectMany(Function(r) {c(r, 4).Text, c(r, 5).Text}))
+        End Using
+        Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
+        Assert.Equal({"01", "02"}, Progetto.Forms.GestioneIncassi.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Fattura").FormattedValue)).OrderBy(Function(s) s))
+    End Sub
+
+    ''' <summary>
+    ''' An invoice is refused, and the sale not saved, for a client without a valid tax code, for a
+    ''' number the year already has, and for lines at different VAT rates.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturaRifiutataSenzaCodiceFiscaleConNumeroUsatoOIvaDiverse()
+        ModuloAccesso.LockPremium.moduloFattureAttive = True
+        Dim rossi = NuovoCliente("Anna", "Rossi", "RSSNNA90A41L219X")
+        Dim bianchi = NuovoCliente("Marta", "Bianchi")
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Call New Acq().inserisciProgFattura(1, Today.Year, Vendita(rossi, tr, ""))
+        Dim p As New Prodotto("C2", "Libro", 0, 5D, 5D, "pz", 10D, 0D, True, ModuloAccesso.CentroUtente, 0) With {.Aliquota = 10}
+        p.AggiungiArticolo(False)
+        For Each caso In {"fiscale del cliente non è corretto", "N° Fattura già esistente", "diverse percentuali di iva"}
+            Dim f = ApriVendita()
+            f.ClienteCombo.SelectedValue = If(caso.Contains("fiscale"), bianchi, rossi)
+            f.creaFattCheckBox.Checked = True
+            AggiungiRiga(f, False, "Pulizia viso")
+            If caso.Contains("iva") Then AggiungiRiga(f, True, "Libro") Else f.nRicevutaText.Text = "1"
+            Using m As New Messaggi(DialogResult.No)
+                f.SalvaButton.PerformClick()
+                Assert.True(m.Contiene(caso), caso)
+            End Using
+            f.Close()
+        Next
+        Assert.Single(Leggi("SELECT * FROM Acq"))
+    End Sub
+
 End Class

@@ -407,4 +407,44 @@ Public Class VenditeTests
         Assert.Single(Leggi("SELECT * FROM Acq"))
     End Sub
 
+    ''' <summary>
+    ''' The invoice register lists a year's client invoices, or one month's, with their VAT total,
+    ''' the supplier invoices apart, and deletes the chosen invoice.
+    ''' </summary>
+    <Fact>
+    Public Sub RegistroFatturePerMeseClientiOFornitoriEdEliminazione()
+        ModuloAccesso.LockPremium.Fatturazione = True
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        Call New Fornitore("Cosmetici Srl", "01234567890", "", "Italia", "Roma", "Via Po", "RM", "00100", "", "", "", "", "", ModuloAccesso.CentroUtente, "").AddNewFornitore(False)
+        Dim fo = ModuloAccesso.RecuparaIdentity("Fornitore")
+        ' The invoices as the register reads them from its table.
+        For Each f In {New Object() {1, #3/5/2024#, cl, "Contanti", 122D, 22D, True}, New Object() {2, #4/9/2024#, cl, "Bancomat", 61D, 11D, True}, New Object() {7, #3/20/2024#, fo, "Bonifico", 244D, 44D, False}}
+            DatabaseDiProva.Inserisci("Fattura", New Dictionary(Of String, Object) From {{"Numero", f(0)}, {"Data", f(1)}, {"Anno", 2024}, {"ID_Cliente", f(2)}, {"ModalitàPagamento", f(3)},
+                {"TotaleFattura", f(4)}, {"ImpostaIVA", f(5)}, {"Cliente", f(6)}, {"Centro", 1}, {"PDF", New Byte() {1}}, {"Scontrino", False}, {"DEL", False}})
+        Next
+        Dim r = Progetto.Forms.RegistroFatture
+        r.Show()
+        Dim cerca = Function(mese As Integer) As String()
+                        r.ComboBox1.SelectedIndex = mese
+                        r.Button1.PerformClick()
+                        Return r.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Numero").Value) & " " & CStr(x.Cells(3).Value)).ToArray()
+                    End Function
+        r.DateTimePicker1.Value = #6/1/2024#
+        Assert.Equal({"1 Anna Rossi"}, cerca(3))
+        Assert.Equal("22,00 €", r.ImpostaIVAText.Text)
+        Assert.Equal({"1 Anna Rossi", "2 Anna Rossi"}, cerca(0).OrderBy(Function(s) s))
+        Assert.Equal("33,00 €", r.ImpostaIVAText.Text)
+        r.FornitoriRadio.Checked = True
+        Assert.Equal({"7 Cosmetici Srl"}, cerca(0))
+
+        r.ClientiRadio.Checked = True
+        cerca(4)
+        r.DataGridView1.Rows(0).Selected = True
+        Using m As New Messaggi(DialogResult.Yes)
+            r.Button2.PerformClick()
+            Assert.Contains("Fatture eliminate correttamente!", m.Testi)
+        End Using
+        Assert.Equal({"1 Anna Rossi"}, cerca(0))
+    End Sub
+
 End Class

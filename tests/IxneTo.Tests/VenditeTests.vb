@@ -95,10 +95,10 @@ Public Class VenditeTests
     End Function
 
     ''' <summary>Adds a line through the grid's Aggiungi button and the chooser it opens.</summary>
-    Private Shared Sub AggiungiRiga(f As NuovaFattura, prodotto As Boolean, nome As String)
-        Dim riga = f.DataGridView1.RowCount - 1
-        f.DataGridView1.CurrentCell = f.DataGridView1("SEL", riga)
-        Schermi.Clic(f.DataGridView1, "SEL", riga)
+    Private Shared Sub AggiungiRiga(g As DataGridView, prodotto As Boolean, nome As String)
+        Dim riga = g.RowCount - 1
+        g.CurrentCell = g("SEL", riga)
+        Schermi.Clic(g, "SEL", riga)
         Dim scelta = Progetto.Forms.SelezionaElemento
         If prodotto Then
             scelta.Button1.PerformClick()
@@ -126,8 +126,8 @@ Public Class VenditeTests
         Dim pr = NuovoProdotto("Crema", 5D)
         Dim f = ApriVendita()
         f.ClienteCombo.SelectedValue = cl
-        AggiungiRiga(f, False, "Pulizia viso")
-        AggiungiRiga(f, True, "Crema")
+        AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+        AggiungiRiga(f.DataGridView1, True, "Crema")
         Assert.Equal("Contanti", f.PagamentoCombo.Text)
         Assert.Equal("1", f.nRicevutaText.Text)
         Dim totale = CDec(f.TotaleText.Text) + CDec(f.EuroText.Text) / 100
@@ -285,7 +285,7 @@ Public Class VenditeTests
         Dim f = ApriVendita()
         Assert.True(f.NonFiscaleCheckBox.Checked)
         f.ClienteCombo.SelectedValue = cl
-        AggiungiRiga(f, False, "Pulizia viso")
+        AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
         Dim testo As String = Nothing
         f.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
         AddHandler f.PrintDocument1.BeginPrint, Sub() testo = IO.File.ReadAllText(f.PrintDocument1.DocumentName)
@@ -312,8 +312,8 @@ Public Class VenditeTests
             Dim f = ApriVendita()
             Assert.True(f.cassaAutomaticaCheckBox.Checked)
             f.ClienteCombo.SelectedValue = cl
-            AggiungiRiga(f, False, "Pulizia viso")
-            If Not seconda Then AggiungiRiga(f, False, "Pulizia viso")
+            AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+            If Not seconda Then AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
             Using m As New Messaggi(DialogResult.Yes)
                 f.SalvaButton.PerformClick()
                 Assert.Equal(seconda, m.Contiene("subtotale.txt"))
@@ -336,7 +336,7 @@ Public Class VenditeTests
         Dim f = ApriVendita()
         Assert.True(f.StampaFiscaleCheck.Checked)
         f.ClienteCombo.SelectedValue = cl
-        AggiungiRiga(f, False, "Pulizia viso")
+        AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
         Using m As New Messaggi(DialogResult.Yes)
             f.SalvaButton.PerformClick()
             Assert.Equal({"Attenzione: Stampante non rilevata!"}, m.Testi)
@@ -359,7 +359,7 @@ Public Class VenditeTests
             Dim f = ApriVendita()
             f.ClienteCombo.SelectedValue = cl
             f.creaFattCheckBox.Checked = True
-            AggiungiRiga(f, False, "Pulizia viso")
+            AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
             Assert.Equal(n, f.nRicevutaText.Text)
             Using m As New Messaggi(DialogResult.No)
                 f.SalvaButton.PerformClick()
@@ -396,8 +396,8 @@ Public Class VenditeTests
             Dim f = ApriVendita()
             f.ClienteCombo.SelectedValue = If(caso.Contains("fiscale"), bianchi, rossi)
             f.creaFattCheckBox.Checked = True
-            AggiungiRiga(f, False, "Pulizia viso")
-            If caso.Contains("iva") Then AggiungiRiga(f, True, "Libro") Else f.nRicevutaText.Text = "1"
+            AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+            If caso.Contains("iva") Then AggiungiRiga(f.DataGridView1, True, "Libro") Else f.nRicevutaText.Text = "1"
             Using m As New Messaggi(DialogResult.No)
                 f.SalvaButton.PerformClick()
                 Assert.True(m.Contiene(caso), caso)
@@ -445,6 +445,52 @@ Public Class VenditeTests
             Assert.Contains("Fatture eliminate correttamente!", m.Testi)
         End Using
         Assert.Equal({"1 Anna Rossi"}, cerca(0))
+    End Sub
+
+    ''' <summary>
+    ''' A quote of two treatments with a 10% discount: its lines and total are saved, listed and
+    ''' written to its sheet, the next quote takes the next number, and the list deletes it.
+    ''' </summary>
+    <Fact>
+    Public Sub PreventivoConRigheScontoETotale()
+        ModuloAccesso.LockPremium.moduloPreventivi = True
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        NuovoTrattamento("Massaggio", 100D)
+        Progetto.Forms.Home.gestPrevButton.PerformClick()
+        Dim g = Progetto.Forms.gestPreventivi
+        g.Button2.PerformClick()
+        Dim f = Progetto.Forms.nuovoPreventivo
+        Assert.Equal("1", f.nRicevutaText.Text)
+        f.ClienteCombo.SelectedValue = cl
+        AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+        AggiungiRiga(f.DataGridView1, False, "Massaggio")
+        f.ScontoNumeric.Value = 10
+        ' 183 with VAT, 150 without: less 10% is 135, with VAT 164,70.
+        Assert.Equal({"164", "70"}, {f.TotaleText.Text, f.EuroText.Text})
+        Using New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+        End Using
+        Dim p = Leggi("SELECT * FROM preventivi").Single()
+        Assert.Equal({"1", CStr(cl), "164,7", "10"}, {CStr(p("nPreventivo")), CStr(p("cliente")), CDec(p("tot")).ToString("0.##"), CStr(p("sconto"))})
+        Assert.Equal({"Pulizia viso 61", "Massaggio 122"}, Leggi("SELECT * FROM preventivi_elemento ORDER BY id").Select(Function(r) r("testo") & " " & CDec(r("importo")).ToString("0.##")))
+        Dim riga = g.DataGridView1.Rows(0)
+        Assert.Equal({"Anna Rossi", "Pulizia viso - €61,00" & vbNewLine & "Massaggio - €122,00" & vbNewLine}, {CStr(riga.Cells("ClienteString").Value), CStr(riga.Cells("Dati").Value)})
+        Using x As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(IO.Path.Combine(IO.Path.GetTempPath(), "Preventivo 01.xlsx")))
+            Dim c = x.Workbook.Worksheets(1).Cells
+            Assert.Equal({"Prev. Nr.01/" & Today.Year & " del " & Today.ToShortDateString, "Spett.le Rossi Anna"}, {c(6, 1).Text, c(5, 5).Text})
+            Assert.Equal({"Pulizia viso", "€61,00", "Massaggio", "€122,00", "SCONTO", "10%", "TOTALE:", "€164,70"},
+                         {c(11, 1).Text, c(11, 5).Text, c(12, 1).Text, c(12, 5).Text, c(15, 4).Text, c(15, 5).Text, c(16, 4).Text, c(16, 5).Text})
+        End Using
+
+        g.Button2.PerformClick()
+        Assert.Equal("2", Progetto.Forms.nuovoPreventivo.nRicevutaText.Text)
+        Using New Messaggi(DialogResult.Yes)
+            Schermi.Clic(g.DataGridView1, "elimina", 0)
+        End Using
+        Assert.Empty(Leggi("SELECT * FROM preventivi"))
+        Assert.Empty(Leggi("SELECT * FROM preventivi_elemento"))
+        Assert.Equal(0, g.DataGridView1.Rows.Count)
     End Sub
 
 End Class

@@ -493,4 +493,37 @@ Public Class VenditeTests
         Assert.Equal(0, g.DataGridView1.Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' The takings analysis of a month exported to Excel: the takings per operator and per
+    ''' treatment of the grids, read back from the saved workbook.
+    ''' </summary>
+    <Fact>
+    Public Sub AnalisiIncassiEsportataInExcel()
+        ModuloAccesso.LockPremium.moduloAnalisiIncassi = True
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Call New Utente("Giulia", "Bruni", #1/1/1990#, "F", "", "", "", "", "", "", "", "giulia", "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
+        Dim op = ModuloAccesso.RecuparaIdentity("Utenti")
+        For Each giorno In {#3/5/2024#, #3/20/2024#, #2/10/2024#}
+            Call New Acq(giorno, 50D, 0, 61D, True, New Cliente With {.ID = cl}, "Contanti", "", 22D, "").AddToDb(True)
+            Call New Acquisto(CStr(tr), giorno, New Promo With {.ID = 0}, False, ModuloAccesso.RecuparaIdentity("Acq"), 50D) With {.iva = 22D, .idOp = op}.AddToDb(True)
+        Next
+        Progetto.Forms.Home.AnalisiIncassiToolStripButton.PerformClick()
+        Dim a = Progetto.Forms.analisiIncassi
+        a.DateTimePicker1.Value = #3/1/2024#
+        a.DateTimePicker2.Value = #3/31/2024#
+        a.Button1.PerformClick()
+        Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(ModuloAccesso.Conn.ConnectionString.Substring("Data Source=".Length)), "analisi.xlsx")
+        Using m As New Messaggi(DialogResult.No), t = Schermi.SalvaCome(file)
+            a.Button2.PerformClick()
+            Assert.True(m.Contiene("generato con successo"))
+        End Using
+        Using x As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(file))
+            Dim operatori = x.Workbook.Worksheets("Incassi per operatore").Cells
+            Assert.Equal({"Bruni Giulia", FormatCurrency(122D)}, {operatori(2, 1).Text, operatori(2, 2).Text})
+            Dim trattamenti = x.Workbook.Worksheets("Trattamento").Cells
+            Assert.Equal({"Pulizia viso", FormatCurrency(122D)}, {trattamenti(2, 1).Text, trattamenti(2, 2).Text})
+        End Using
+    End Sub
+
 End Class

@@ -178,6 +178,34 @@ Public Class VenditeTests
     End Sub
 
     ''' <summary>
+    ''' A sale is refused, and nothing saved, without a client, with a product short in stock, or
+    ''' with a down payment above the total; a down payment below it is saved as not yet paid.
+    ''' </summary>
+    <Fact>
+    Public Sub VenditaRifiutataOppureInAcconto()
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        NuovoProdotto("Crema", 0D)
+        For Each caso In {"Selezionare un cliente!", "La quantità in magazzino non è sufficiente!", "L'acconto non può superare il totale!", "Incasso registrato correttamente!"}
+            Dim f = ApriVendita()
+            If Not caso.StartsWith("Selezionare") Then f.ClienteCombo.SelectedValue = cl
+            AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+            If caso.StartsWith("La quantità") Then AggiungiRiga(f.DataGridView1, True, "Crema")
+            If caso.Contains("acconto") OrElse caso.StartsWith("Incasso") Then
+                f.AccontoRadio.Checked = True
+                f.AccontoText.Text = If(caso.StartsWith("Incasso"), "20", "70")
+            End If
+            Using m As New Messaggi(DialogResult.Yes)
+                f.SalvaButton.PerformClick()
+                Assert.Contains(caso, m.Testi)
+            End Using
+            If Not f.IsDisposed Then f.Close()
+        Next
+        Dim acq = Leggi("SELECT * FROM Acq").Single()
+        Assert.Equal({"20", "False"}, {CDec(acq("Versato")).ToString("0.##"), CStr(acq("Pagato"))})
+    End Sub
+
+    ''' <summary>
     ''' Deleting a sale from the list leaves its appointment to be charged again (a new provisional
     ''' sale), and puts a product the sale took from stock back when the user says so.
     ''' </summary>

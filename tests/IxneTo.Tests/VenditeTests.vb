@@ -152,9 +152,9 @@ Public Class VenditeTests
     End Sub
 
     <Fact>
-    Public Sub ElencoVenditeCercaPerClienteEPerRicevutaEdElimina()
+    Public Sub ElencoVenditeCercaPerClienteDataNumeroERicevutaEdElimina()
         Dim tr = NuovoTrattamento("Pulizia viso", 50D)
-        Dim rossi = Vendita(NuovoCliente("Anna", "Rossi"), tr, "5")
+        Dim rossi = Vendita(NuovoCliente("Anna", "Rossi"), tr, "5", Today.AddDays(-10))
         Dim bianchi = Vendita(NuovoCliente("Marta", "Bianchi"), tr, "6")
         Progetto.Forms.Home.NuovaVenditaButton.PerformClick()
         Application.DoEvents()
@@ -164,6 +164,13 @@ Public Class VenditeTests
         g.CognomeText.Text = "ross"
         g.RicercaNomCogn.PerformClick()
         Assert.Equal({"Rossi Anna"}, elenco())
+        g.dalDTP.Value = Today.AddDays(-12)
+        g.AlDTP.Value = Today.AddDays(-8)
+        g.searchDataButton.PerformClick()
+        Assert.Equal({"Rossi Anna"}, elenco())
+        g.idIncText.Text = CStr(bianchi)
+        g.Button5.PerformClick()
+        Assert.Equal({"Bianchi Marta"}, elenco())
         g.TextBox1.Text = "6"
         g.Button4.PerformClick()
         Assert.Equal({"Bianchi Marta"}, elenco())

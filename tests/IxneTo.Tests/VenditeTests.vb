@@ -213,6 +213,29 @@ Public Class VenditeTests
     End Sub
 
     ''' <summary>
+    ''' A total typed below the lines' sum is a discount on the whole sale: each line keeps its
+    ''' share of what was paid, without VAT (61 and 122 paid 150: 50 and 100 become 40,98 and 81,97).
+    ''' </summary>
+    <Fact>
+    Public Sub UnTotaleScontatoSiRipartisceSulleRighe()
+        Dim cl = NuovoCliente("Anna", "Rossi")
+        NuovoTrattamento("Pulizia viso", 50D)
+        NuovoTrattamento("Massaggio", 100D)
+        Dim f = ApriVendita()
+        f.ClienteCombo.SelectedValue = cl
+        AggiungiRiga(f.DataGridView1, False, "Pulizia viso")
+        AggiungiRiga(f.DataGridView1, False, "Massaggio")
+        f.TotaleText.Text = "150"
+        f.EuroText.Text = "00"
+        Using New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+        End Using
+        Dim acq = Leggi("SELECT * FROM Acq").Single()
+        Assert.Equal({"150", "122,95"}, {CDec(acq("Versato")).ToString("0.##"), CDec(acq("Totale")).ToString("0.##")})
+        Assert.Equal({"40,98", "81,97"}, Leggi("SELECT Prezzo FROM Acquisti ORDER BY ID").Select(Function(r) CDec(r("Prezzo")).ToString("0.00")))
+    End Sub
+
+    ''' <summary>
     ''' Deleting a sale from the list leaves its appointment to be charged again (a new provisional
     ''' sale), and puts a product the sale took from stock back when the user says so.
     ''' </summary>

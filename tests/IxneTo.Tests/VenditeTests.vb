@@ -1,10 +1,9 @@
-Imports System.Data.SqlServerCe
 Imports System.Windows.Forms
 Imports Progetto = IxneTo.My.MyProject
 
 ''' <summary>
-''' Sales, their list, receipts, invoices and quotes, each driven through the program's forms as
-''' the admin on a fresh database.
+''' Sales, their list, receipts, invoices, quotes and the takings analysis, each driven through the
+''' program's forms as the admin on a fresh database.
 ''' </summary>
 <Collection("Programma")>
 Public Class VenditeTests
@@ -151,6 +150,7 @@ Public Class VenditeTests
         Assert.Equal("2", ApriVendita().nRicevutaText.Text)
     End Sub
 
+    ''' <summary>The sales list (Home's sales button) finds sales by client, date, number and receipt, and deletes one.</summary>
     <Fact>
     Public Sub ElencoVenditeCercaPerClienteDataNumeroERicevutaEdElimina()
         Dim tr = NuovoTrattamento("Pulizia viso", 50D)

@@ -143,6 +143,8 @@ Public Class SchemaTests
         Assert.Equal("Centro Prova", IxneTo.ModuloImpostazioni.NomeCliente)
         Assert.Equal(22D, IxneTo.ModuloImpostazioni.PercIVA)
         Assert.Equal(7, IxneTo.ModuloImpostazioni._delayTimbro)
+        ' The loader keeps a value whose column is NULL: the next tests start from the default.
+        IxneTo.ModuloImpostazioni._delayTimbro = 0
     End Sub
 
 End Class

@@ -63,7 +63,7 @@ Public Class QuadraturaCassaBanca
             For Each dw As DataRow In dtAcq.Rows
                 ' Virtual-wallet rows are skipped entirely; Option Compare Text makes these
                 ' matches case-insensitive.
-                If dw.Item("Pagamento") = "Borsellino virtuale" Then
+                If dw.Item("Pagamento").ToString = "Borsellino virtuale" Then
                     Continue For
                 ElseIf LockPremium.PrimaNota = False Then
                     If dw.Item("Pagamento") = "Contanti" Then

@@ -21,7 +21,8 @@ Friend Module Mani
     Friend Sub Clicca(g As DataGridView, colonna As String, riga As Integer)
         Dim e As New DataGridViewCellEventArgs(g.Columns(colonna).Index, riga)
         GetType(DataGridView).GetMethod("OnCellClick", Nascosto).Invoke(g, {e})
-        GetType(DataGridView).GetMethod("OnCellContentClick", Nascosto).Invoke(g, {e})
+        ' Unless the click has reloaded the grid without that row.
+        If riga < g.RowCount Then GetType(DataGridView).GetMethod("OnCellContentClick", Nascosto).Invoke(g, {e})
     End Sub
 
     ''' <summary>Lets the form's message loop run until fatto is true (at most 20 seconds).</summary>
@@ -86,13 +87,15 @@ Friend Class Sessione
     Private ReadOnly _culturaUI As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
     Private ReadOnly _cassaBanca As Integer() = {dtPublic._idCassaPublic, dtPublic._idBancaPublic}
 
-    Public Sub New(Optional utente As String = "admin", Optional password As String = "admin")
+    ''' <summary>The texts of the message boxes the login showed (answered with risposta).</summary>
+    Public ReadOnly Avvisi As List(Of String)
+
+    Public Sub New(Optional utente As String = "admin", Optional password As String = "admin", Optional risposta As DialogResult = DialogResult.OK)
         ModuloAccesso.UtenteLoggato = New Utente
-        ' The dialogs of the first login (centre data) are closed as a user would.
-        Using t As New Timer With {.Interval = 50}
+        ' The other dialogs of the first login (centre data) are closed as a user would.
+        Using m As New Messaggi(risposta), t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                       f.DialogResult = DialogResult.OK
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType().Namespace = "IxneTo").ToList()
                                        f.Close()
                                    Next
                                End Sub
@@ -103,6 +106,7 @@ Friend Class Sessione
             l.PasswordTextBox.Text = password
             l.OK.PerformClick()
             Application.DoEvents()
+            Avvisi = m.Testi
         End Using
         Home = Application.OpenForms.OfType(Of Home).Single()
     End Sub

@@ -49,10 +49,10 @@ Module ModuloAccesso
     End Function
     ''' <summary>
     ''' Looks for the column whose header cell in row 0 matches the name, ignoring case under Option
-    ''' Compare Text. Returns -1 when the grid is Nothing or no header matches.
+    ''' Compare Text. Returns -1 when the grid is Nothing or empty, or no header matches.
     ''' </summary>
     Public Function TrovaIndexColumnSourceGrid(ByVal grid1 As SourceGrid.Grid, ByVal nomeColumn As String) As Integer
-        If IsNothing(grid1) Then Return -1
+        If IsNothing(grid1) OrElse grid1.RowsCount = 0 Then Return -1
         Dim ultimoindiceColonne = grid1.Columns.Count - 1
 
         For i = 0 To ultimoindiceColonne

@@ -179,6 +179,24 @@ Public Class CrescitaTests
     End Sub
 
     <Fact>
+    Public Sub IlMarketingTrovaIClientiCheNonPrenotanoDaMesi()
+        Dim carla = NuovoCliente("Carla", "Neri", "3337778888", "")
+        For Each app In {(anna, -1), (bea, -8)}
+            DatabaseDiProva.Inserisci("Appuntamento", New Dictionary(Of String, Object) From {
+                {"DataPrenotazione", Today}, {"Cliente", app.Item1}, {"Trattamento", piega}, {"Ora", 10}, {"Data", Today.AddMonths(app.Item2)},
+                {"Operatrice", 1}, {"Annullato", False}, {"PresoDa", 1}, {"Provvisorio", False}, {"ID_Acq", 0}, {"Centro", 1}})
+        Next
+        ModuloAccesso.LockPremium.Marketing_cliente = True
+        ModuloAccesso.LockPremium.moduloFiltriAggiuntivi = True
+        Accedi().MarketingButton.PerformClick()
+        Dim f = Progetto.Forms.Marketing
+        f.mesiRadio.Checked = True
+        f.MesiUpDown.Value = 6
+        f.CercaButton.PerformClick()
+        Assert.Equal({"Neri", "Verdi"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Cognome").Value)).OrderBy(Function(c) c))
+    End Sub
+
+    <Fact>
     Public Sub LaCampagnaContaIClientiEGliIncassiCheHaPortato()
         ModuloAccesso.LockPremium.moduloanalisiCampagna = True
         Dim home = Accedi()
@@ -202,6 +220,25 @@ Public Class CrescitaTests
             Assert.Equal({"Clienti registrati", "2"}, righe(1))
             Assert.Equal({"Incassi generati", "€61,00"}, righe(3))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaCampagnaSenzaNomeERifiutataQuellaEliminataSparisce()
+        ModuloAccesso.LockPremium.moduloanalisiCampagna = True
+        Accedi().campagnaButton.PerformClick()
+        Dim f = Progetto.Forms.analisiCampagna
+        Using m As New Messaggi(DialogResult.Yes)
+            f.Button2.PerformClick()
+            Progetto.Forms.nuovaCampagna.TextBox1.Text = "  "
+            Progetto.Forms.nuovaCampagna.Button1.PerformClick()
+            Assert.Equal({"Inserire il nome della campagna"}, m.Testi)
+            Progetto.Forms.nuovaCampagna.TextBox1.Text = "Radio"
+            Progetto.Forms.nuovaCampagna.Button1.PerformClick()
+            Assert.Equal(1, f.DataGridView1.Rows.Count)
+            Clicca(f.DataGridView1, "EL", 0)
+            Assert.Contains("Sei sicuro di voler eliminare la campagna?", m.Testi)
+        End Using
+        Assert.Empty(f.DataGridView1.Rows)
     End Sub
 
     <Fact>
@@ -229,12 +266,12 @@ Public Class CrescitaTests
         home.nuovoIncToolStripButton.PerformClick()
         Dim f = Progetto.Forms.NuovaFattura
         f.ClienteCombo.SelectedValue = idCliente
+        If regalatoA > 0 Then f.RegalatoCombo.SelectedValue = regalatoA
         f.DataGridView1("Trattamento", 0).Value = True
         Clicca(f.DataGridView1, "SEL", 0)
         Dim s = Progetto.Forms.ScegliTrattamento
         Dim riga = s.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = piega).Index
         GetType(DataGridView).GetMethod("OnCellDoubleClick", Nascosto).Invoke(s.DataGridView1, {New DataGridViewCellEventArgs(0, riga)})
-        If regalatoA > 0 Then f.RegalatoCombo.SelectedValue = regalatoA
         f.SalvaButton.PerformClick()
     End Sub
 
@@ -265,6 +302,22 @@ Public Class CrescitaTests
             Assert.Contains("Vuoi davvero assegnare il premio al cliente Anna Rossi?", m.Testi)
         End Using
         Assert.Equal({"1", "True"}, {CStr(f.DataGridView1("Punti", 0).Value), CStr(f.DataGridView1("Premio", 0).Value)})
+    End Sub
+
+    <Fact>
+    Public Sub SottoSogliaNientePremioFinchéIPuntiNonSonoCorretti()
+        ModuloAccesso.LockPremium.Punti = True
+        Imposta("PuntiAttivo", True, "GuadagnaPunti", 10, "GuadagnaPremio", 5)
+        Call New Cliente().AssegnaPremio(3D, False, anna)
+        Accedi().PuntiButton.PerformClick()
+        Dim f = Progetto.Forms.Punti
+        Using m As New Messaggi(DialogResult.Yes, "7")
+            Clicca(f.DataGridView1, "Assegna", 0)
+            Assert.Contains("Impossibile assegnare un premio", String.Join("|", m.Testi))
+            Clicca(f.DataGridView1, "EDIT", 0)
+            Clicca(f.DataGridView1, "Assegna", 0)
+        End Using
+        Assert.Equal({"2", "True"}, {CStr(f.DataGridView1("Punti", 0).Value), CStr(f.DataGridView1("Premio", 0).Value)})
     End Sub
 
     <Fact>
@@ -318,6 +371,26 @@ Public Class CrescitaTests
     End Sub
 
     <Fact>
+    Public Sub UnImpegnoEseguitoOEliminatoEsceDallaLista()
+        ModuloAccesso.LockPremium.moduloAllertaImpegni = True
+        Accedi().impegniButton.PerformClick()
+        Dim f = Progetto.Forms.impegni
+        Using m As New Messaggi(DialogResult.Yes)
+            f.AggiungiButton.PerformClick()
+            Assert.Equal({"Attenzione: descrivere l'impegno"}, m.Testi)
+            For Each testo In {"Ordinare la cera", "Inventario"}
+                f.TextBox1.Text = testo
+                f.AggiungiButton.PerformClick()
+            Next
+            Clicca(f.DataGridView1, "ESE", 0)
+            Clicca(f.DataGridView1, "DEL", 0)
+            Assert.Contains("Sei sicuro di voler eliminare l'elemento selezionato?", m.Testi)
+        End Using
+        Assert.Empty(f.DataGridView1.Rows)
+        Assert.Empty(New impegno().returnImpegni().Rows)
+    End Sub
+
+    <Fact>
     Public Sub IlRegistroInviiSiEsportaESiLeggePerCliente()
         ModuloAccesso.LockPremium.Marketing_cliente = True
         Dim home = Accedi()
@@ -359,6 +432,20 @@ Public Class CrescitaTests
         Assert.Contains("To: centro@prova.example", mail)
         Assert.Contains("Subject: Notifica", mail)
         Assert.Contains("incasso n° " & id & " dall'operatore Bianchi Giulia", mail)
+    End Sub
+
+    <Fact>
+    Public Sub SeLaVenditaLaEliminaIlTitolareNessunaMail()
+        Imposta("NotifyService", True)
+        ModuloAccesso.LockPremium.moduloNotificaMail = True
+        Dim id = Vendita(anna)
+        Using m As New Messaggi(DialogResult.Yes)
+            Accedi().NuovaVenditaButton.PerformClick()
+            Dim f = Progetto.Forms.GestioneIncassi
+            Clicca(f.DataGridView1, "Elimina", 0)
+            Assert.Empty(f.DataGridView1.Rows)
+        End Using
+        Assert.Empty(Posta())
     End Sub
 
 End Class

@@ -17,9 +17,10 @@ Public Class CrescitaTests
     Private ReadOnly servizio As ServizioCalvoDor
     Private ReadOnly flag As Dictionary(Of String, Boolean)
     Private ReadOnly skebby As String()
+    Private ReadOnly logTxt As String = GatewaySMS.LogInviiTxt._path
     Private ReadOnly impostazioni As Object()
     Private ReadOnly anna, bea As Integer
-    Private ReadOnly piega As Integer
+    Private ReadOnly pulizia As Integer
     Private sessione As Sessione
 
     Public Sub New(s As ServizioCalvoDor)
@@ -45,7 +46,7 @@ Public Class CrescitaTests
         bea = NuovoCliente("Bea", "Verdi", "3334445555", "")
         Call New CategoriaTrattamento("Viso", ModuloAccesso.CentroUtente).Add()
         Call New Trattamento("Pulizia viso", CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 60, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
-        piega = ModuloAccesso.RecuparaIdentity("Trattamento")
+        pulizia = ModuloAccesso.RecuparaIdentity("Trattamento")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -54,6 +55,7 @@ Public Class CrescitaTests
             GetType(Premium).GetProperty(f.Key).SetValue(ModuloAccesso.LockPremium, f.Value)
         Next
         GatewaySMS.UniversalSend.Skebby.usrSkebby = skebby(0) : GatewaySMS.UniversalSend.Skebby.pswSkebby = skebby(1)
+        GatewaySMS.LogInviiTxt._path = logTxt
         PIVA = impostazioni(0) : NomeCliente = impostazioni(1) : MailComp = impostazioni(2) : PassComp = impostazioni(3)
         SMTPServerComp = impostazioni(4) : SMTPPortComp = impostazioni(5) : TipoSMS = impostazioni(6) : showMex1 = impostazioni(7)
         showMex2 = impostazioni(8) : _notifyService = impostazioni(9) : PuntiAttivo = impostazioni(10) : GuadagnaPunti = impostazioni(11)
@@ -87,7 +89,7 @@ Public Class CrescitaTests
     Private Function Vendita(idCliente As Integer) As Integer
         Call New Acq(Today, 50D, 0, 61D, True, New Cliente With {.ID = idCliente}, "Contanti", "", 22D, "").AddToDb(True)
         Dim id = ModuloAccesso.RecuparaIdentity("Acq")
-        Call New Acquisto(CStr(piega), Today, New Promo With {.ID = 0}, False, id, 61D) With {.iva = 22D}.AddToDb(True)
+        Call New Acquisto(CStr(pulizia), Today, New Promo With {.ID = 0}, False, id, 61D) With {.iva = 22D}.AddToDb(True)
         Return id
     End Function
 
@@ -183,7 +185,7 @@ Public Class CrescitaTests
         Dim carla = NuovoCliente("Carla", "Neri", "3337778888", "")
         For Each app In {(anna, -1), (bea, -8)}
             DatabaseDiProva.Inserisci("Appuntamento", New Dictionary(Of String, Object) From {
-                {"DataPrenotazione", Today}, {"Cliente", app.Item1}, {"Trattamento", piega}, {"Ora", 10}, {"Data", Today.AddMonths(app.Item2)},
+                {"DataPrenotazione", Today}, {"Cliente", app.Item1}, {"Trattamento", pulizia}, {"Ora", 10}, {"Data", Today.AddMonths(app.Item2)},
                 {"Operatrice", 1}, {"Annullato", False}, {"PresoDa", 1}, {"Provvisorio", False}, {"ID_Acq", 0}, {"Centro", 1}})
         Next
         ModuloAccesso.LockPremium.Marketing_cliente = True
@@ -270,7 +272,7 @@ Public Class CrescitaTests
         f.DataGridView1("Trattamento", 0).Value = True
         Clicca(f.DataGridView1, "SEL", 0)
         Dim s = Progetto.Forms.ScegliTrattamento
-        Dim riga = s.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = piega).Index
+        Dim riga = s.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = pulizia).Index
         GetType(DataGridView).GetMethod("OnCellDoubleClick", Nascosto).Invoke(s.DataGridView1, {New DataGridViewCellEventArgs(0, riga)})
         f.SalvaButton.PerformClick()
     End Sub
@@ -401,6 +403,7 @@ Public Class CrescitaTests
             home.StampaStoricoSmsGiornataToolStripMenuItem.PerformClick()
         End Using
         Dim righe = Mani.Righe(file)
+        IO.File.Delete(file)
         Assert.Equal({"Cliente", "Tipo"}, righe(0).Skip(1).Take(2))
         Assert.Equal({"Rossi Anna|SMS", "Verdi Bea|Email"}, righe.Skip(1).Select(Function(r) r(1) & "|" & r(2)).OrderBy(Function(t) t))
 

@@ -152,7 +152,6 @@ Public Class PrimaNotaTests
         ModuloAccesso.LockPremium.PrimaNota = True
         sessione = New Sessione()
         home = sessione.Home
-        SimboloValuta = "€"
         Call New Cliente("Anna", "Rossi", New Date(1990, 1, 1), "", "F", "", "", "", "3331112222", "", "", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
         cliente = ModuloAccesso.RecuparaIdentity("Cliente")
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()

@@ -190,6 +190,8 @@ Public Class Prodotto
 
     Private Const ColonneElenco As String = "SELECT Prodotto.ID, Prodotto.Codice, Prodotto.Descrizione, Prodotto.ID_Fornitore, Fornitore.Nome, Prodotto.Prezzo, Prodotto.PrezzoVendita, Prodotto.Quantità, Prodotto.UM"
     Private Const DaProdotti As String = " FROM Prodotto LEFT OUTER JOIN Fornitore ON Fornitore.ID = Prodotto.ID_Fornitore WHERE Prodotto.Centro=@Centro AND Prodotto.DEL='False'"
+    ''' <summary>The sale price with its VAT, to the cent, as the sale windows and the product list read it.</summary>
+    Private Const PrezzoIvato As String = "ROUND(Prodotto.PrezzoVendita + Prodotto.PrezzoVendita * Prodotto.aliquota / 100, 2) AS PrezzoVendita"
 
     ''' <summary>The products of the centre not deleted, with the supplier's name as Nome.</summary>
     Function RestituisciDataSet() As DataSet
@@ -202,16 +204,18 @@ Public Class Prodotto
     End Function
 
     ''' <summary>
-    ''' The products for sale, as RestituisciDataSet plus Minimo, aliquota, codbarre and scontomax;
-    ''' filtro, when given, keeps those whose description starts with it.
+    ''' The products for sale, with the columns of RestituisciDataSet plus Minimo, aliquota, codbarre
+    ''' and scontomax, but Nome is the product's own name and PrezzoVendita includes VAT; filtro,
+    ''' when given, keeps those whose description starts with it.
     ''' </summary>
     Function RestituisciDataSetDestinatiAVendita(filtro As String) As DataSet
-        Return Elenco(ColonneElenco & ", Prodotto.Minimo, Prodotto.aliquota, Prodotto.codbarre, Prodotto.scontomax" & DaProdotti &
+        Return Elenco("SELECT Prodotto.ID, Prodotto.Codice, Prodotto.Descrizione, Prodotto.ID_Fornitore, Prodotto.Descrizione AS Nome, Prodotto.Prezzo, " & PrezzoIvato &
+                      ", Prodotto.Quantità, Prodotto.UM, Prodotto.Minimo, Prodotto.aliquota, Prodotto.codbarre, Prodotto.scontomax" & DaProdotti &
                       " AND Prodotto.Utilizzo='True'" & If(filtro <> "", " AND Prodotto.Descrizione LIKE @filtro", "") & " ORDER BY Prodotto.Descrizione", filtro)
     End Function
 
-    ''' <summary>The product list of the search window.</summary>
+    ''' <summary>The product list of the search window, with the sale price including VAT.</summary>
     Function RestituisciDataSetPerFilter() As DataSet
-        Return Elenco("SELECT Prodotto.ID, Prodotto.Codice, Prodotto.Descrizione, Fornitore.Nome AS Fornitore, Prodotto.PrezzoVendita, Prodotto.Quantità, Prodotto.UM, Prodotto.Minimo, Prodotto.codbarre" & DaProdotti & " ORDER BY Prodotto.Descrizione")
+        Return Elenco("SELECT Prodotto.ID, Prodotto.Codice, Prodotto.Descrizione, Fornitore.Nome AS Fornitore, " & PrezzoIvato & ", Prodotto.Quantità, Prodotto.UM, Prodotto.Minimo, Prodotto.codbarre" & DaProdotti & " ORDER BY Prodotto.Descrizione")
     End Function
 End Class

@@ -149,8 +149,9 @@ Namespace System.Data.SqlServerCe
 
             Dim v = l.Where(Function(x) x.Tipo <> "n"c).ToList()
 
-            ' A number of DATEPART/DATEDIFF compared with a quoted number: SQLite would compare an integer
-            ' with text (always smaller), so the quotes go.
+            ' A number of DATEPART/DATEDIFF compared with a quoted number or a parameter: SQLite would compare
+            ' an integer with text (always smaller), so the quotes go and the parameter is read as a number,
+            ' as SQL Server Compact converts it.
             For k = 0 To v.Count - 3
                 If v(k + 1).E(Confronti) Then
                     For Each coppia In {({v(k), v(k + 2)}), ({v(k + 2), v(k)})}
@@ -159,6 +160,9 @@ Namespace System.Data.SqlServerCe
                             q.Tipo = "w"c
                             q.Testo = q.Testo.Trim("'"c)
                             q.Testuale = False
+                        ElseIf f.E("DATEPART", "DATEDIFF") AndAlso q.Tipo = "w"c AndAlso q.Testo.StartsWith("@") Then
+                            q.Tipo = "x"c
+                            q.Testo = "CAST(" & q.Testo & " AS NUMERIC)"
                         End If
                     Next
                 End If

@@ -10,13 +10,18 @@ Public Class GeneraModulistica
     End Sub
 
     ''' <summary>
-    ''' Shown comes after the caller has loaded the client; an open form is activated again.
+    ''' Callers load the client after Show or Activate returns, so the label is written once their
+    ''' handler has ended.
     ''' </summary>
     Private Sub MostraCliente() Handles Me.Shown, Me.Activated
-        ClienteLabel.Text = "Cliente: " & Cliente.Cognome & " " & Cliente.Nome
+        BeginInvoke(New MethodInvoker(Sub() ClienteLabel.Text = "Cliente: " & Cliente.Cognome & " " & Cliente.Nome))
     End Sub
 
     Private Sub ConsensoButton_Click(sender As Object, e As EventArgs) Handles ConsensoButton.Click
+        If IsNothing(gdprImage) Then
+            Interaction.MsgBox("Non è stato caricato alcun modulo GDPR, procedere all'inserimento da Gestione clienti -> Modulistica e allegati -> Genera modulistica", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim frm As New ConsensoInformato With {._cl = Cliente}
         frm.Show()
     End Sub

@@ -115,6 +115,7 @@ Public Class GestioneDimagrimento
                 InserimentoDatiFisiciM.idDaMod = DataGridView1("ID", e.RowIndex).Value
                 ApriForm(InserimentoDatiFisiciM, Home)
                 With InserimentoDatiFisiciM
+                    .DateTimePicker1.Value = DataGridView1("data", e.RowIndex).Value
                     ' The unit suffix is stripped so the box holds only the number.
                     If DataGridView1("peso", e.RowIndex).Value <> "" Then .PesoText.Text = CStr(DataGridView1("peso", e.RowIndex).Value).Replace("kg", "")
                     If DataGridView1("giroCollo", e.RowIndex).Value <> "" Then .GiroColloText.Text = CStr(DataGridView1("giroCollo", e.RowIndex).Value).Replace("cm", "")
@@ -135,6 +136,7 @@ Public Class GestioneDimagrimento
                 ApriForm(InserimentoDatiFisiciF, Home)
 
                 With InserimentoDatiFisiciF
+                    .DateTimePicker1.Value = DataGridView1("data", e.RowIndex).Value
                     If DataGridView1("peso", e.RowIndex).Value <> "" Then .PesoText.Text = CStr(DataGridView1("peso", e.RowIndex).Value).Replace("kg", "")
                     If DataGridView1("giroCollo", e.RowIndex).Value <> "" Then .GiroColloText.Text = CStr(DataGridView1("giroCollo", e.RowIndex).Value).Replace("cm", "")
                     If DataGridView1("giroSeno", e.RowIndex).Value <> "" Then .GiroSenoText.Text = CStr(DataGridView1("giroSeno", e.RowIndex).Value).Replace("cm", "")

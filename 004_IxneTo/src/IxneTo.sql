@@ -214,7 +214,7 @@ CREATE TABLE Cliente (
   altrospesscap nvarchar(100) COLLATE NOCASE,
   sconto int,
   idCampagna int,
-  scontoType int,
+  scontoType int DEFAULT 0 NOT NULL,
   semaforo int,
   ultimoAzzPunti datetime,
   barcode nvarchar(100) COLLATE NOCASE,

@@ -239,9 +239,7 @@ Public Class RicercaCliente
             Dim ik = New InfoCliente
             ik.MdiParent = Home
             ik.Show()
-            ' Cells(4) is addressed by position, like the columns hidden above, so it follows the
-            ' bound table's column order.
-            ik.x.CaricaDati(DataGridView1.SelectedRows.Item(0).Cells(4).Value)
+            ik.x.CaricaDati(DataGridView1.SelectedRows.Item(0).Cells("ID").Value)
             ik.riempicampi(ik.x)
             ik.StatoText.Text = ik.x.RestituisciStatoCliente
         End If

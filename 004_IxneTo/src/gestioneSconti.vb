@@ -44,7 +44,7 @@ Public Class gestioneSconti
         Dim frm As New aggiungiSconto
         frm.id = idCliente
         frm.form_chiamante = Me
-        ApriForm(frm, My.Forms.Home)
+        frm.ShowDialog()
 
     End Sub
 

@@ -157,7 +157,7 @@ Partial Public Class GestioneTurni
 
                 Dim apri = funzioni_pubbliche.MsgBox(String.Format("File Excel ""{0}"" generato con successo. Vuoi aprirlo ora?", file.Name), MsgBoxStyle.Information + MsgBoxStyle.YesNo)
 
-                If apri Then
+                If apri = MsgBoxResult.Yes Then
                     Process.Start(file.FullName)
                 End If
             Catch ex As Exception

@@ -317,6 +317,9 @@ Partial Public Class Impostazioni
             ExtensionTabControl.HideTabPage(TabControl1, "rivenditoreTabPage")
         End If
 
+        ' The subnet boxes show the saved subnet in either mode, so that a save keeps it.
+        macRadioButton_CheckedChanged(Nothing, Nothing)
+
         ' The mail and SMS tab is shown when any module that sends mail or SMS is active.
         ' Otherwise it is hidden.
         If LockPremium.SMS_Mail Or

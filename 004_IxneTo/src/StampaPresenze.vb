@@ -246,7 +246,7 @@ Public Class StampaPresenze
                     package.Save()
                 End Using
                 Dim s As Object = MsgBox(String.Format("File Excel ""{0}"" generato con successo. Vuoi aprirlo ora?", newFile.Name), vbYesNo + vbInformation)
-                If s Then Process.Start(newFile.FullName)
+                If s = MsgBoxResult.Yes Then Process.Start(newFile.FullName)
             Catch ex As Exception
                 MsgBox("Failed to export to Excel. Original error: " & ex.Message)
             End Try

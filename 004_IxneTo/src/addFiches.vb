@@ -204,6 +204,10 @@ Public Class addFiches
             MsgBox("Selezionare almeno un elemento!", MsgBoxStyle.Exclamation)
             Return
         End If
+        If selezionatoOperatore() = False Then
+            MsgBox("Selezionare l'operatore per ogni elemento selezionato", MsgBoxStyle.Exclamation)
+            Return
+        End If
 
 
         Try

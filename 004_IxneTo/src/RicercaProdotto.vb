@@ -29,6 +29,7 @@ Public Class RicercaProdotto
             For Each nome As String In {"ID", "DEL", "Centro", "id_Fornitore", "messMag", "qtaMag"}
                 If DataGridView1.Columns.Contains(nome) Then DataGridView1.Columns(nome).Visible = False
             Next
+            DataGridView1.Columns("PrezzoVendita").DefaultCellStyle.Format = "0.00" & ModuloImpostazioni.SimboloValuta
             DataGridView1.Columns.Add(Modifica)
             DataGridView1.Columns.Add(CaricoCol)
             DataGridView1.Columns.Add(Elimina)

@@ -39,6 +39,9 @@ Public Class CorrezioniVenditeTests
             f.NumericUpDown2.Value = 24.4D
             f.Button1.PerformClick()
         End Using
+        Dim lista = Progetto.Forms.RicercaProdotto
+        FunzioniFormMDI.ApriForm(lista, Progetto.Forms.Home)
+        Assert.Equal("24,40€", lista.DataGridView1.Rows(0).Cells("PrezzoVendita").FormattedValue)
 
         Dim vendita = Progetto.Forms.NuovaFattura
         FunzioniFormMDI.ApriForm(vendita, Progetto.Forms.Home)

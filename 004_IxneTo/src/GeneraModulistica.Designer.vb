@@ -26,6 +26,7 @@ Partial Class GeneraModulistica
         Me.PrivacyButton = New System.Windows.Forms.Button()
         Me.ConsensoButton = New System.Windows.Forms.Button()
         Me.AnnullaButton = New System.Windows.Forms.Button()
+        Me.ModuloButton = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'ClienteLabel
@@ -58,14 +59,25 @@ Partial Class GeneraModulistica
         Me.ConsensoButton.Text = "Consenso informato"
         Me.ConsensoButton.UseVisualStyleBackColor = False
         '
+        'ModuloButton
+        '
+        Me.ModuloButton.BackColor = System.Drawing.Color.SteelBlue
+        Me.ModuloButton.ForeColor = System.Drawing.Color.White
+        Me.ModuloButton.Location = New System.Drawing.Point(12, 112)
+        Me.ModuloButton.Name = "ModuloButton"
+        Me.ModuloButton.Size = New System.Drawing.Size(336, 28)
+        Me.ModuloButton.TabIndex = 3
+        Me.ModuloButton.Text = "Carica modulo del consenso (immagine)"
+        Me.ModuloButton.UseVisualStyleBackColor = False
+        '
         'AnnullaButton
         '
         Me.AnnullaButton.BackColor = System.Drawing.Color.SteelBlue
         Me.AnnullaButton.ForeColor = System.Drawing.Color.White
-        Me.AnnullaButton.Location = New System.Drawing.Point(258, 130)
+        Me.AnnullaButton.Location = New System.Drawing.Point(258, 152)
         Me.AnnullaButton.Name = "AnnullaButton"
         Me.AnnullaButton.Size = New System.Drawing.Size(90, 28)
-        Me.AnnullaButton.TabIndex = 3
+        Me.AnnullaButton.TabIndex = 4
         Me.AnnullaButton.Text = "Chiudi"
         Me.AnnullaButton.UseVisualStyleBackColor = False
         '
@@ -74,8 +86,9 @@ Partial Class GeneraModulistica
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.ClientSize = New System.Drawing.Size(360, 170)
+        Me.ClientSize = New System.Drawing.Size(360, 192)
         Me.Controls.Add(Me.AnnullaButton)
+        Me.Controls.Add(Me.ModuloButton)
         Me.Controls.Add(Me.ConsensoButton)
         Me.Controls.Add(Me.PrivacyButton)
         Me.Controls.Add(Me.ClienteLabel)
@@ -90,4 +103,5 @@ Partial Class GeneraModulistica
     Friend WithEvents PrivacyButton As Button
     Friend WithEvents ConsensoButton As Button
     Friend WithEvents AnnullaButton As Button
+    Friend WithEvents ModuloButton As Button
 End Class

@@ -7,6 +7,7 @@ Public Class GeneraModulistica
 
     Private Sub GeneraModulistica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ConsensoButton.Visible = LockPremium.gdprConFirma
+        ModuloButton.Visible = LockPremium.gdprConFirma
     End Sub
 
     ''' <summary>
@@ -24,6 +25,18 @@ Public Class GeneraModulistica
         End If
         Dim frm As New ConsensoInformato With {._cl = Cliente}
         frm.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The consent template that ConsensoInformato fills in for each client: the messages of
+    ''' NuovoCliente and ModCliente send the user here to load it; it is kept with the settings.
+    ''' </summary>
+    Private Sub ModuloButton_Click(sender As Object, e As EventArgs) Handles ModuloButton.Click
+        Using dialogo As New OpenFileDialog With {.Filter = "Immagine (*.jpg, *.png, *.bmp)|*.jpg;*.jpeg;*.png;*.bmp"}
+            If dialogo.ShowDialog() = DialogResult.OK Then
+                AggiornaFileGDPR_Impostazioni(New SqlServerCe.SqlCeConnection(Conn.ConnectionString), IO.File.ReadAllBytes(dialogo.FileName))
+            End If
+        End Using
     End Sub
 
     Private Sub PrivacyButton_Click(sender As Object, e As EventArgs) Handles PrivacyButton.Click

@@ -16,6 +16,7 @@ Public Class CollegamentiTests
     Private ReadOnly fatturazione As Boolean = ModuloAccesso.LockPremium.Fatturazione
     Private ReadOnly incassi As Boolean = ModuloAccesso.LockPremium.Incassi
     Private ReadOnly massive As Boolean = ModuloAccesso.LockPremium.moduloPrenotazioniMassive
+    Private ReadOnly conFirma As Boolean = ModuloAccesso.LockPremium.gdprConFirma
     Private ReadOnly risposte As New Messaggi(DialogResult.Yes)
 
     Public Sub New()
@@ -43,6 +44,8 @@ Public Class CollegamentiTests
         ModuloAccesso.LockPremium.Fatturazione = fatturazione
         ModuloAccesso.LockPremium.Incassi = incassi
         ModuloAccesso.LockPremium.moduloPrenotazioniMassive = massive
+        ModuloAccesso.LockPremium.gdprConFirma = conFirma
+        ModuloImpostazioni.gdprImage = Nothing
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String) As Integer
@@ -131,6 +134,27 @@ Public Class CollegamentiTests
         h.ReportMensileToolStripMenuItem.PerformClick()
         Dim m = Progetto.Forms.ReportChiusuraMensile
         Assert.StartsWith("Totale mese: " & FormatNumber(122D, 2), m.TotaleLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub IlModuloDelConsensoCaricatoInGeneraModulisticaVaNelleImpostazioni()
+        ModuloAccesso.LockPremium.gdprConFirma = True
+        ModuloImpostazioni.gdprImage = Nothing
+        Dim immagine = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".png")
+        Using b As New Drawing.Bitmap(20, 30)
+            b.Save(immagine, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim f As New GeneraModulistica
+        f.Show()
+        Using Schermi.SalvaCome(immagine)
+            f.ModuloButton.PerformClick()
+        End Using
+        Assert.Equal(30, ModuloImpostazioni.gdprImage.Height)
+        ' Read back as the next start reads it.
+        ModuloImpostazioni.gdprImage = Nothing
+        CaricaDatiImpostazioni(New SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
+        Assert.Equal(30, ModuloImpostazioni.gdprImage.Height)
+        IO.File.Delete(immagine)
     End Sub
 
 End Class

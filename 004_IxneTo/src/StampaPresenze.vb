@@ -81,7 +81,7 @@ Public Class StampaPresenze
         ' A one-off shift dated on this day takes precedence over the weekly pattern.
         For Each row As DataRow In filter2
             If CDate(row("dataUnaT")).Date = giorno.Date Then
-                Return StringaTurno(filter2)
+                Return StringaTurno(filter2.Where(Function(r) CDate(r("dataUnaT")).Date = giorno.Date).ToArray())
             End If
         Next
         'end

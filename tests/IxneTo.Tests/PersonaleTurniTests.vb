@@ -219,6 +219,9 @@ Public Class PersonaleTurniTests
             t.addtodb()
         Next
         Call New Ferie With {.ut = New Utente With {.ID = giulia}, .tipo = Ferie.TipoDiPeriodo.Ferie, .check = True, .dal = lunedi.AddDays(1), .al = lunedi.AddDays(1), .ultdate = Now}.addtodb()
+        ' One-off variations: a rest on Thursday and 10-12 on Friday, each on its own day only.
+        Call New Turni With {.ut = New Utente With {.ID = giulia}, .unaTantum = True, .dataUnaTantum = lunedi.AddDays(3), .tipo = Turni.TipoTurno.Riposo, .dal = Ore(9, 0), .al = Ore(13, 0)}.addtodb()
+        Call New Turni With {.ut = New Utente With {.ID = giulia}, .unaTantum = True, .dataUnaTantum = lunedi.AddDays(4), .tipo = Turni.TipoTurno.PartTime, .dal = Ore(10, 0), .al = Ore(12, 0)}.addtodb()
 
         Progetto.Forms.Home.TurniButton.PerformClick()
         Progetto.Forms.GestioneTurni.TabControl1.SelectedTab = Progetto.Forms.GestioneTurni.turniTabPage
@@ -232,6 +235,8 @@ Public Class PersonaleTurniTests
         Assert.Equal("NO " & Ore(9, 0).ToShortTimeString() & "-" & Ore(13, 0).ToShortTimeString(), righe(0))
         Assert.Equal("SI NO", righe(1))
         Assert.Equal("NO 08:00-20:00", righe(2))
+        Assert.Equal("NO RIPOSO", righe(3))
+        Assert.Equal("NO " & Ore(10, 0).ToShortTimeString() & "-" & Ore(12, 0).ToShortTimeString(), righe(4))
         Assert.Equal("NO RIPOSO", righe(6))
     End Sub
 

@@ -24,7 +24,7 @@ Public Class AggiungiDiscussione
 
     Private Sub AggiungiDiscussione_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' False leaves out the "All" row (ID 0), so a new topic always gets a real category.
-        CaricaCategorieInCombobox(ComboBox1, False)
+        IxneToCommunity.CommModule.CaricaCategorieInCombobox(ComboBox1, False)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -6,7 +6,9 @@ Public Class UploadSDFTests
     <Fact>
     Public Sub CaricaDatiImpostazioniLeggeLaPrimaRiga()
         Dim altre = "SimboloValuta InvioDefault MessaggioDefault EmailComp PasswordComp SMTPServerComp ServizioComp SSLComp TipoSMS IntestazioneRA TestoMarketing OggMailMarketing PortaAmicoEnabled DisStampFisc GuadagnaPunti GuadagnaPremio PuntiAttivo Periodicità PerioDal PerioAl PuntiSMSEnabled PuntiSMSText COM CarScarAutomatico AvvioRapido SkipIntro VisualMode AccessLogo LogoW LogoH remUser remPass showMex1 showMex2 BackupEnabled BackupData BackupPath BackupPathDefault FiltroTrattamento FiltroCabine FiltroMacchinari AnotherApp AskSearchApp Check4Imp CatTrattFilter AllowMultiApp".Split(" "c)
-        Dim conn As New SqlCeConnection(SqlServerCeTests.NuovoDb())
+        Dim sdf = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".sdf")
+        File.WriteAllBytes(sdf, New Byte() {})
+        Dim conn As New SqlCeConnection("Data Source=" & sdf)
         conn.Open()
         Call New SqlCeCommand("CREATE TABLE Impostazioni (ID INTEGER PRIMARY KEY AUTOINCREMENT, Nome nvarchar(100), PIVA nvarchar(20), DoBackup bit, ColorTheme int, Apertura int, Chiusura int, IVA money, SMTPPortComp int, DataInvioComp datetime, DelApp bit, " &
                               String.Join(", ", altre.Select(Function(c) c & " nvarchar(100)")) & ")", conn).ExecuteNonQuery()

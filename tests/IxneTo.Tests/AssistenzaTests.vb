@@ -3,9 +3,10 @@ Imports System.Windows.Forms
 Imports Progetto = IxneTo.My.MyProject
 
 ''' <summary>
-''' Help and vendor: the community forum, the support request, the suggestions, About and the
-''' vendor's news, driven from the admin's main window against the vendor-service stand-in, for a
-''' centre whose name and VAT number are filled in.
+''' Help and vendor: the community forum, the support request, the suggestions, About, the vendor's
+''' news and the settings' tests of the mail server and of the phone SMS gateway, driven from the
+''' admin's main window against the vendor-service stand-in, for a centre whose name and VAT number
+''' are filled in.
 ''' </summary>
 <Collection("Programma")>
 Public Class AssistenzaTests
@@ -17,17 +18,13 @@ Public Class AssistenzaTests
     Private ReadOnly nomePrima As String = ModuloImpostazioni.NomeCliente
     Private ReadOnly pivaPrima As String = ModuloImpostazioni.PIVA
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly logSmsPrima As String = GatewaySMS.LogInviiTxt._path
 
     Public Sub New(s As ServizioCalvoDor)
         servizio = s
+        GatewaySMS.LogInviiTxt._path = Path.Combine(s.Dati, "logInviiTxt.txt")
         TestDb.Apri()
-        Using cmd As New SqlCeCommand("UPDATE Impostazioni SET Nome=@nome, PIVA=@piva", New SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
-            cmd.Parameters.AddWithValue("@nome", "Centro Aurora")
-            cmd.Parameters.AddWithValue("@piva", "01234567890")
-            cmd.Connection.Open()
-            cmd.ExecuteNonQuery()
-            cmd.Connection.Close()
-        End Using
+        Anagrafica("Centro Aurora")
         ModuloAccesso.UtenteLoggato = New Utente
         ModuloAccesso.CentroUtente = New Centro
         ModuloAccesso.UtenteLoggato.Login("admin", "admin")
@@ -39,7 +36,19 @@ Public Class AssistenzaTests
         ModuloAccesso.CentroUtente = centroPrima
         ModuloImpostazioni.NomeCliente = nomePrima
         ModuloImpostazioni.PIVA = pivaPrima
+        GatewaySMS.LogInviiTxt._path = logSmsPrima
         licenze()
+    End Sub
+
+    ''' <summary>The centre's name and VAT number, as the first login's form and the settings save them.</summary>
+    Private Shared Sub Anagrafica(nome As String)
+        Using cmd As New SqlCeCommand("UPDATE Impostazioni SET Nome=@nome, PIVA=@piva", New SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
+            cmd.Parameters.AddWithValue("@nome", nome)
+            cmd.Parameters.AddWithValue("@piva", "01234567890")
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+            cmd.Connection.Close()
+        End Using
     End Sub
 
     ''' <summary>The mail the stand-in's SMTP server received with the given subject.</summary>
@@ -85,5 +94,143 @@ Public Class AssistenzaTests
             risposta.Button1.PerformClick()
         End Using
         Assert.Equal({"Mandorle dolci, l'ideale"}, discussione.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("messaggio").Value)))
+    End Sub
+
+    <Fact>
+    Public Sub SenzaIlNomeDelCentroNonSiScriveNellaCommunity()
+        Anagrafica("")
+        Schermi.ApriHome()
+        Progetto.Forms.Home.socialCommunityTool.PerformClick()
+        Using m As New Messaggi(DialogResult.No)
+            Progetto.Forms.Community.Button1.PerformClick()
+            Assert.True(m.Contiene("anagrafica"))
+        End Using
+        Assert.False(Application.OpenForms.OfType(Of AggiungiDiscussione).Any())
+    End Sub
+
+    <Fact>
+    Public Sub RichiestaDiAssistenzaConLaFunzioneScelta()
+        Schermi.ApriHome()
+        Progetto.Forms.Home.AssistenzaToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim f = Progetto.Forms.Assistenza
+        Dim funzioni = Progetto.Forms.FunzioniAttivabili
+        Assert.True(funzioni.Visible)
+        Schermi.Evento(funzioni.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, 16))
+        Assert.Equal("Altra funzione diversa dalle precedenti", f.MotivoText.Text)
+        Assert.Equal("Centro Aurora", f.NomeText.Text)
+        Using m As New Messaggi()
+            f.InviaButton.PerformClick()
+            Assert.True(m.Contiene("indicare il motivo e la descrizione"))
+            Assert.False(f.IsDisposed)
+            f.DescrizioneText.Text = "Vorrei gestire le sale"
+            f.TelefonoText.Text = "061234567"
+            f.InviaButton.PerformClick()
+            Assert.True(m.Contiene("Richiesta inviata"))
+        End Using
+        Assert.True(f.IsDisposed)
+        Assert.False(funzioni.Visible)
+        Dim posta = Mail("Richiesta di assistenza: Altra funzione diversa dalle precedenti")
+        Assert.Contains("To: info@centroassistenza.example", posta)
+        Assert.Contains("061234567", posta)
+    End Sub
+
+    <Fact>
+    Public Sub SuggerimentoInviatoAlFornitore()
+        Schermi.ApriHome()
+        Progetto.Forms.Home.AiutaciAMigliorareToolStripMenuItem1.PerformClick()
+        Dim f = Progetto.Forms.AiutaciAMigliorare
+        Using m As New Messaggi()
+            f.InviaButton.PerformClick()
+            Assert.True(m.Contiene("scrivere il suggerimento"))
+            f.TextBox1.Text = "Un calendario mensile"
+            f.InviaButton.PerformClick()
+            Assert.True(m.Contiene("inviato"))
+        End Using
+        Assert.True(f.IsDisposed)
+        Dim posta = Mail("Suggerimento per migliorare IxneTo")
+        Assert.Contains("To: info@centroassistenza.example", posta)
+        Assert.Contains("Un calendario mensile", posta)
+    End Sub
+
+    <Fact>
+    Public Sub InformazioniSulProgrammaESulLicenziatario()
+        Schermi.ApriHome()
+        Progetto.Forms.Home.AboutToolStripMenuItem.PerformClick()
+        Dim f = Progetto.Forms.About
+        Assert.Equal("Versione " & GetType(Home).Assembly.GetName().Version.ToString(), f.VersioneLabel.Text)
+        Assert.Equal("Licenziatario: Centro Aurora - P.IVA 01234567890", f.LicenzaLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LeNotizieDelFornitoreSiApronoConLaFinestraPrincipale()
+        servizio.Archivio("INSERT INTO Notifiche(Data, Notifica, Url, lingua, idSoftware) VALUES(@p0, 'Nuovo modulo prenotazioni', 'https://example.org/n', 'it', '8')", New Date(2025, 3, 1))
+        servizio.Archivio("INSERT INTO Notifiche(Data, Notifica, Url, lingua, idSoftware) VALUES(@p0, 'New booking module', '', 'en', '8')", New Date(2025, 3, 1))
+        Schermi.ApriHome()
+        Dim f = Progetto.Forms.NotifyArea
+        Assert.True(f.Visible)
+        Assert.False(f.Panel1.Visible)
+        Assert.Equal({"Nuovo modulo prenotazioni"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
+    ''' <summary>Opens the settings from the main window and works in them while they are open.</summary>
+    Private Shared Sub NelleImpostazioni(azione As Action(Of Impostazioni))
+        Dim errore As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Using Schermi.AllApertura(Of Impostazioni)(Sub(f)
+                                                      Try
+                                                          f.TabControl1.SelectedTab = f.SmsMailTabPage
+                                                          azione(f)
+                                                      Catch ex As Exception
+                                                          errore = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                                      End Try
+                                                      f.Close()
+                                                  End Sub)
+            Progetto.Forms.Home.ImpostazioniToolStripMenuItem1.PerformClick()
+        End Using
+        errore?.Throw()
+    End Sub
+
+    ''' <summary>
+    ''' The test mail goes through the vendor's service to the centre's own server, which sends it to
+    ''' the centre's address; a port where no server answers is reported.
+    ''' </summary>
+    <Fact>
+    Public Sub ProvaDelServerDiPostaDalleImpostazioni()
+        ModuloAccesso.LockPremium.SMS_Mail = True
+        Schermi.ApriHome()
+        Using m As New Messaggi()
+            NelleImpostazioni(Sub(f)
+                                  f.MailText.Text = "centro@prova.example"
+                                  f.SMTPText.Text = "127.0.0.1"
+                                  f.SMTPPortText.Text = "2525"
+                                  f.MailPassText.Text = "segreta"
+                                  f.TestButton.PerformClick()
+                                  Assert.True(m.Contiene("Test riuscito"))
+                                  f.SMTPPortText.Text = "2526"
+                                  f.TestButton.PerformClick()
+                                  Assert.True(m.Contiene("Test non riuscito"))
+                              End Sub)
+        End Using
+        Assert.Contains("To: centro@prova.example", Mail("Verifica SMTP"))
+    End Sub
+
+    <Fact>
+    Public Sub ProvaDelGatewaySmsDalleImpostazioni()
+        ModuloAccesso.LockPremium.SMS_Mail = True
+        ModuloAccesso.LockPremium.moduloSmsGateway = True
+        Schermi.ApriHome()
+        Using m As New Messaggi(testo:="3331234567")
+            NelleImpostazioni(Sub(f)
+                                  f.CellulareAziendaleRadio.Checked = True
+                                  f.ipRadioButton.Checked = True
+                                  f.testSMSButton.PerformClick()
+                                  Assert.True(m.Contiene("indirizzo del gateway"))
+                                  f.IpGatewayText.Text = "127.0.0.1"
+                                  f.testSMSButton.PerformClick()
+                                  Assert.True(m.Contiene("inviato correttamente"))
+                              End Sub)
+        End Using
+        Dim inviato = servizio.Archivio("SELECT destinatario, testo FROM SmsInviati WHERE canale='gateway'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"3331234567", "SMS di prova inviato dal gestionale."}, {CStr(inviato("destinatario")), CStr(inviato("testo"))})
     End Sub
 End Class

@@ -13,6 +13,7 @@ Public Class ClientiTests
     Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly modelloPrima As Drawing.Image = ModuloImpostazioni.gdprImage
 
     Public Sub New()
         TestDb.Apri()
@@ -29,6 +30,7 @@ Public Class ClientiTests
         ModuloAccesso.UtenteLoggato = utentePrima
         ModuloAccesso.CentroUtente = centroPrima
         licenze()
+        ModuloImpostazioni.gdprImage = modelloPrima
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String, telefono As String) As Integer
@@ -174,5 +176,113 @@ Public Class ClientiTests
         End Using
         Assert.True(f.IsDisposed)
         Assert.Empty(New Cliente With {.Centro = ModuloAccesso.CentroUtente}.RestituisciDTconEliminati("main").Rows)
+    End Sub
+
+    ''' <summary>The client's forms window, opened on the first client of the search.</summary>
+    Private Shared Function Modulistica() As GeneraModulistica
+        Dim f = Ricerca()
+        f.DataGridView1.Rows(0).Selected = True
+        f.Button5.PerformClick()
+        Return Progetto.Forms.GeneraModulistica
+    End Function
+
+    ''' <summary>
+    ''' The consent form drawn on the settings' template is signed on the pad: the signed image is
+    ''' kept beside the program under the client's name and is what the form shows next time.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsensoFirmatoSalvatoEMostratoAllaRiapertura()
+        ModuloAccesso.LockPremium.gdprConFirma = True
+        Using modello As New Drawing.Bitmap(600, 400), png As New MemoryStream()
+            modello.Save(png, Drawing.Imaging.ImageFormat.Png)
+            ModuloImpostazioni.AggiornaFileGDPR_Impostazioni(New Data.SqlServerCe.SqlCeConnection(ModuloAccesso.Conn.ConnectionString), png.ToArray())
+        End Using
+        Dim id = NuovoCliente("Anna", "Rossi", "3331112222")
+        Dim g = Modulistica()
+        g.ConsensoButton.PerformClick()
+        Dim consenso = Application.OpenForms.OfType(Of ConsensoInformato).Single()
+        Assert.True(consenso.caricatoDefault)
+        NelDialogo(Of firma)(AddressOf consenso.firmaButton.PerformClick,
+                             Sub(p)
+                                 Schermi.Evento(p.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                                 Schermi.Evento(p.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 90, 40, 0))
+                                 Schermi.Evento(p.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 90, 40, 0))
+                                 p.confermaButton.PerformClick()
+                             End Sub)
+        Dim c As New Cliente
+        c.CaricaDati(id)
+        Assert.StartsWith("Anna_Rossi_", c.gdprFirmatoFileName)
+        Dim firmato = Path.Combine(Application.StartupPath, "gdpr_export", c.gdprFirmatoFileName)
+        Try
+            Assert.Equal(New Drawing.Size(600, 400), Drawing.Image.FromFile(firmato).Size)
+            consenso.Close()
+            Progetto.Forms.RicercaCliente.Button5.PerformClick()
+            g.ConsensoButton.PerformClick()
+            Assert.False(Application.OpenForms.OfType(Of ConsensoInformato).Single().caricatoDefault)
+        Finally
+            Schermi.ChiudiTutto()
+            File.Delete(firmato)
+            If Not Directory.EnumerateFileSystemEntries(Path.GetDirectoryName(firmato)).Any() Then Directory.Delete(Path.GetDirectoryName(firmato))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The privacy text is kept for every client; printing fills in the client's name and leaves the
+    ''' document on the desktop for the program that opens it.
+    ''' </summary>
+    <Fact>
+    Public Sub InformativaPrivacySalvataECompilataColCliente()
+        NuovoCliente("Anna", "Rossi", "3331112222")
+        Dim g = Modulistica()
+        g.PrivacyButton.PerformClick()
+        Dim p = Application.OpenForms.OfType(Of gdpr_form).Single()
+        p.RicherTextBox1.Controls.OfType(Of RichTextBox).Single().Text = "Io sottoscritta [Nome] [Cognome] acconsento."
+        Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Directory.CreateDirectory(desktop)
+        Dim prima = Directory.GetFiles(desktop, "gdpr-*.rtf")
+        Using m As New Messaggi()
+            p.Button1.PerformClick()
+            Assert.True(m.Contiene("Salvataggio effettuato"))
+            p.Button2.PerformClick()
+        End Using
+        Dim stampato = Directory.GetFiles(desktop, "gdpr-*.rtf").Except(prima).Single()
+        Try
+            Assert.Contains("Io sottoscritta Anna Rossi acconsento.", File.ReadAllText(stampato))
+        Finally
+            File.Delete(stampato)
+        End Try
+        p.Close()
+        g.PrivacyButton.PerformClick()
+        Dim testo = Application.OpenForms.OfType(Of gdpr_form).Single().RicherTextBox1.Controls.OfType(Of RichTextBox).Single().Text
+        Assert.Equal("Io sottoscritta [Nome] [Cognome] acconsento.", testo.TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub AllegatoAggiuntoAlClienteEdEliminato()
+        Dim id = NuovoCliente("Anna", "Rossi", "3331112222")
+        Schermi.Clic(Ricerca().DataGridView1, "GEN", 0)
+        Dim a = Application.OpenForms.OfType(Of modEAllegati).Single()
+        Dim sorgente = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".txt")
+        File.WriteAllText(sorgente, "Esami del sangue")
+        Using m As New Messaggi()
+            NelDialogo(Of addAllegato)(AddressOf a.addAll.PerformClick,
+                                       Sub(d)
+                                           d.OK_Button.PerformClick()
+                                           Assert.True(m.Contiene("Selezionare prima un file"))
+                                           Using Schermi.SalvaCome(sorgente)
+                                               d.SfogliaButton.PerformClick()
+                                           End Using
+                                           d.NomeText.Text = "Analisi"
+                                           d.OK_Button.PerformClick()
+                                       End Sub)
+        End Using
+        Assert.Equal({"Analisi.txt"}, Righe(a.DataGridView1, "nomefile"))
+        Dim allegato = CInt(a.DataGridView1.Rows(0).Cells("id").Value)
+        Assert.Equal("Esami del sangue", Text.Encoding.UTF8.GetString(FileCliente.returnByte(allegato)))
+        Using m As New Messaggi(DialogResult.Yes)
+            Schermi.Evento(a.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(a.DataGridView1.Columns("del").Index, 0))
+        End Using
+        Assert.Equal(0, a.DataGridView1.Rows.Count)
+        Assert.Empty(FileCliente.ReturnDTCliente(id).Rows)
     End Sub
 End Class

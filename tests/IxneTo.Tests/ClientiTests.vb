@@ -14,6 +14,8 @@ Public Class ClientiTests
     Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
     Private ReadOnly licenze As Action = Schermi.FotoLicenze()
     Private ReadOnly modelloPrima As Drawing.Image = ModuloImpostazioni.gdprImage
+    Private ReadOnly punteggiPrima As DataTable = modSchedaCl._dtModuloSchedaClientiPublic
+    Private ReadOnly edizionePrima As New Software(IxneTo.Update.SW.ID, IxneTo.Update.SW.NomeSoft, IxneTo.Update.SW.Version, IxneTo.Update.SW.Destination)
 
     Public Sub New()
         TestDb.Apri()
@@ -31,6 +33,8 @@ Public Class ClientiTests
         ModuloAccesso.CentroUtente = centroPrima
         licenze()
         ModuloImpostazioni.gdprImage = modelloPrima
+        modSchedaCl._dtModuloSchedaClientiPublic = punteggiPrima
+        IxneTo.Update.SW = edizionePrima
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String, telefono As String) As Integer
@@ -284,5 +288,180 @@ Public Class ClientiTests
         End Using
         Assert.Equal(0, a.DataGridView1.Rows.Count)
         Assert.Empty(FileCliente.ReturnDTCliente(id).Rows)
+    End Sub
+
+    Private Shared Function Trattamento(nome As String) As Integer
+        Call New CategoriaTrattamento("Viso", ModuloAccesso.CentroUtente).Add()
+        Call New IxneTo.Trattamento(nome, CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 30, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
+        Return ModuloAccesso.RecuparaIdentity("Trattamento")
+    End Function
+
+    ''' <summary>A sale of one treatment, 50 without VAT (61 with it), of which versato is paid.</summary>
+    Private Shared Sub Vendita(cliente As Integer, trattamento As Integer, versato As Decimal)
+        Call New Acq(Today, 50D, 0, versato, versato = 61D, New Cliente With {.ID = cliente}, "Contanti", "", 22D, "").AddToDb(True)
+        Call New Acquisto(CStr(trattamento), Today, New Promo With {.ID = 0}, False, ModuloAccesso.RecuparaIdentity("Acq"), 50D) With {.iva = 22D}.AddToDb(True)
+        dtPublic._DtAcqPublic = Nothing : dtPublic._DtAcquistiPublic = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' The report of what a client bought and still owes is written to the desktop as an Excel file
+    ''' for the program that opens it.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDelClienteConIlDaSaldare()
+        ModuloAccesso.LockPremium.moduloStampaGestPag = True
+        Dim cl = NuovoCliente("Anna", "Rossi", "3331112222")
+        Vendita(cl, Trattamento("Pulizia viso"), 30D)
+        Dim f = Ricerca()
+        Assert.True(f.DataGridView1.Columns("report").Visible)
+        Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Directory.CreateDirectory(desktop)
+        Dim prima = Directory.GetFiles(desktop, "Report - Rossi Anna - *.xlsx")
+        Using New Messaggi()
+            Schermi.Clic(f.DataGridView1, "report", 0)
+        End Using
+        Dim report = Directory.GetFiles(desktop, "Report - Rossi Anna - *.xlsx").Except(prima).Single()
+        Try
+            Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(report))
+                Dim ws = p.Workbook.Worksheets(1)
+                Assert.Equal("Rossi Anna", ws.Cells(2, 1).Text)
+                Assert.Equal({"Pulizia viso", "€61,00", "€30,00", "€31,00"}, {ws.Cells(4, 2).Text, ws.Cells(4, 3).Text, ws.Cells(4, 4).Text, ws.Cells(4, 6).Text})
+                Assert.Equal({"Da saldare:", "€31,00"}, {ws.Cells(8, 5).Text, ws.Cells(8, 6).Text})
+            End Using
+        Finally
+            File.Delete(report)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClientiEsportatiInExcel()
+        ModuloAccesso.LockPremium.moduloEsportaClienti = True
+        NuovoCliente("Anna", "Rossi", "3331112222")
+        NuovoCliente("Bruno", "Bianchi", "3334445555")
+        Dim f = Ricerca()
+        Dim xlsx = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xlsx")
+        Using m As New Messaggi(DialogResult.No), t = Schermi.SalvaCome(xlsx)
+            f.esportaButton.PerformClick()
+            Assert.True(m.Contiene("generato con successo"))
+        End Using
+        Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+            Dim ws = p.Workbook.Worksheets(1)
+            Assert.Equal({"Cognome", "Nome", "Data di nascita"}, {ws.Cells(1, 1).Text, ws.Cells(1, 2).Text, ws.Cells(1, 3).Text})
+            Assert.Equal({"Bianchi", "Rossi", ""}, {ws.Cells(2, 1).Text, ws.Cells(3, 1).Text, ws.Cells(4, 1).Text})
+            Assert.Equal("3331112222", ws.Cells(3, 6).Text)
+        End Using
+        File.Delete(xlsx)
+    End Sub
+
+    ''' <summary>
+    ''' Clients are read from the columns surname, name, mobile; one already in the archive is not
+    ''' added again, and a file read before is reported as such.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientiImportatiDaExcelUnaVolta()
+        ModuloAccesso.LockPremium.moduloImportaClienti = True
+        NuovoCliente("Anna", "Rossi", "3331112222")
+        Dim xlsx = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xlsx")
+        Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+            Dim ws = p.Workbook.Worksheets.Add("Clienti")
+            ws.Cells("A1").LoadFromArrays({New Object() {"Cognome", "Nome", "Cellulare"}, New Object() {"Verdi", "Laura", "3335556666"}, New Object() {"Rossi", "Anna", "3331112222"}})
+            p.Save()
+        End Using
+        Dim f = Ricerca()
+        Using m As New Messaggi()
+            Using Schermi.SalvaCome(xlsx)
+                f.importaButton.PerformClick()
+            End Using
+            Assert.True(m.Contiene("Importazione completata"))
+            Using Schermi.SalvaCome(xlsx)
+                f.importaButton.PerformClick()
+            End Using
+            Assert.True(m.Contiene("già importato"))
+        End Using
+        File.Delete(xlsx)
+        Dim clienti = New Cliente With {.Centro = ModuloAccesso.CentroUtente}.RestituisciDTconEliminati("main").Rows.Cast(Of DataRow)
+        Assert.Equal({"Rossi", "Verdi"}, clienti.Select(Function(r) CStr(r("Cognome"))).OrderBy(Function(s) s))
+        Dim laura As New Cliente
+        laura.CaricaDati(clienti.Single(Function(r) CStr(r("Cognome")) = "Verdi")("ID"))
+        Assert.Equal({"Laura", "3335556666", "F"}, {laura.Nome, laura.Telefono, laura.Sesso})
+    End Sub
+
+    ''' <summary>
+    ''' With the score module, the client lists show each client's spending against the average
+    ''' sale, from 1 to 7: twice the average sale makes 4.
+    ''' </summary>
+    <Fact>
+    Public Sub PunteggioDelClienteNeiMenuDeiClienti()
+        Dim anna = NuovoCliente("Anna", "Rossi", "3331112222")
+        NuovoCliente("Marta", "Bianchi", "3334445555")
+        Dim tr = Trattamento("Pulizia viso")
+        Vendita(anna, tr, 61D)
+        Vendita(anna, tr, 61D)
+        Schermi.ChiudiTutto()
+        ModuloAccesso.LockPremium.moduloSchedaCliente = True
+        ModuloAccesso.LockPremium.moduloArriviDiretti = True
+        modSchedaCl._dtModuloSchedaClientiPublic = Nothing
+        Schermi.ApriHome()
+        Dim attesa = Stopwatch.StartNew()
+        Do While modSchedaCl._dtModuloSchedaClientiPublic Is Nothing AndAlso attesa.ElapsedMilliseconds < 10000
+            Application.DoEvents()
+        Loop
+        Progetto.Forms.Home.ArriviDirettiButton.PerformClick()
+        Dim voci = CType(Progetto.Forms.add_arr_dir.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Cliente")))
+        Assert.Contains("Rossi Anna (4/7)", voci)
+        Assert.Contains("Bianchi Marta (1/7)", voci)
+    End Sub
+
+    ''' <summary>A fixed percentage for the client, set from the client's card.</summary>
+    <Fact>
+    Public Sub ScontoFissoDelClienteDallaScheda()
+        ModuloAccesso.LockPremium.moduloScontoFissoCliente = True
+        Dim id = NuovoCliente("Anna", "Rossi", "3331112222")
+        Dim f = Ricerca()
+        NelDialogo(Of ModCliente)(Sub() Schermi.Clic(f.DataGridView1, "MOD", 0),
+                                  Sub(scheda)
+                                      NelDialogo(Of gestioneSconti)(AddressOf scheda.scontiButton.PerformClick,
+                                                                    Sub(g)
+                                                                        g.NumericUpDown1.Value = 15
+                                                                        g.Button2.PerformClick()
+                                                                    End Sub)
+                                      Assert.Equal(15D, scheda.NumericUpDown1.Value)
+                                  End Sub)
+        Dim c As New Cliente
+        c.CaricaDati(id)
+        Assert.Equal({15, 0}, {c.scontoFisso, c.scontoType})
+    End Sub
+
+    ''' <summary>In the grooming edition, breeds are kept from the treatments list.</summary>
+    <Fact>
+    Public Sub RazzaAggiuntaRinominataEdEliminata()
+        Using cmd As New Data.SqlServerCe.SqlCeCommand("UPDATE Impostazioni SET Ver=@ver", New Data.SqlServerCe.SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
+            cmd.Parameters.AddWithValue("@ver", CInt(Software.DestinatarioSoftware.Toilettatura))
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+            cmd.Connection.Close()
+        End Using
+        Schermi.ApriHome()
+        Progetto.Forms.Home.TrattamentiToolStrip.PerformClick()
+        Progetto.Forms.ListaTrattamenti.gestRazzeButton.PerformClick()
+        Dim g = Progetto.Forms.gestionerazze
+        Using m As New Messaggi()
+            g.Button2.PerformClick()
+            Progetto.Forms.aggiungi_razza.Button1.PerformClick()
+            Assert.True(m.Contiene("Compilare il campo razza"))
+            Progetto.Forms.aggiungi_razza.TextBox1.Text = "Barboncino"
+            Progetto.Forms.aggiungi_razza.Button1.PerformClick()
+            Assert.Equal({"Barboncino"}, Righe(g.DataGridView1, "nome"))
+            Schermi.Clic(g.DataGridView1, "mod", 0)
+            Dim modifica = Application.OpenForms.OfType(Of aggiungi_razza).Single()
+            Assert.Equal("Barboncino", modifica.TextBox1.Text)
+            modifica.TextBox1.Text = "Barboncino toy"
+            modifica.Button1.PerformClick()
+            Assert.Equal({"Barboncino toy"}, Righe(g.DataGridView1, "nome"))
+            m.Risposta = DialogResult.Yes
+            Schermi.Clic(g.DataGridView1, "elimina", 0)
+        End Using
+        Assert.Equal(0, g.DataGridView1.Rows.Count)
+        Assert.Empty(New razza().dt("DEL = 'False'").Rows)
     End Sub
 End Class

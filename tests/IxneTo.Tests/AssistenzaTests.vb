@@ -4,9 +4,9 @@ Imports Progetto = IxneTo.My.MyProject
 
 ''' <summary>
 ''' Help and vendor: the community forum, the support request, the suggestions, About, the vendor's
-''' news and the settings' tests of the mail server and of the phone SMS gateway, driven from the
-''' admin's main window against the vendor-service stand-in, for a centre whose name and VAT number
-''' are filled in.
+''' news, and in the settings the tests of the mail server and of the phone SMS gateway and the SMS
+''' account's credit, driven from the admin's main window against the vendor-service stand-in, for a
+''' centre whose name and VAT number are filled in.
 ''' </summary>
 <Collection("Programma")>
 Public Class AssistenzaTests
@@ -232,5 +232,17 @@ Public Class AssistenzaTests
         End Using
         Dim inviato = servizio.Archivio("SELECT destinatario, testo FROM SmsInviati WHERE canale='gateway'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"3331234567", "SMS di prova inviato dal gestionale."}, {CStr(inviato("destinatario")), CStr(inviato("testo"))})
+    End Sub
+
+    ''' <summary>The SMS account the vendor keeps for the centre's VAT number, with its credit.</summary>
+    <Fact>
+    Public Sub LeImpostazioniMostranoIlCreditoSmsDelConto()
+        servizio.Archivio("INSERT INTO AccountSkebby(piva, username, password, classic_sms, basic_sms) VALUES('01234567890', 'aurora', 'segreta', 120, 80)")
+        ModuloAccesso.LockPremium.SMS_Mail = True
+        Schermi.ApriHome()
+        ' The settings report an error while the processor id cannot be read on Mono.
+        Using New Messaggi()
+            NelleImpostazioni(Sub(f) Assert.Equal({"Servizio attivo", "120 SMS classic disponibili", "80 SMS basic disponibili"}, f.StatoSMSLabel.Text.Split({vbCrLf}, StringSplitOptions.None)))
+        End Using
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports Progetto = IxneTo.My.MyProject
 ''' <summary>
 ''' The clients: search and delete, new clients from the full form and the quick one, consent and
 ''' privacy forms, attachments, the per-client report, Excel export and import, the client score,
-''' fixed prices and breeds, each driven from the admin's main window on a fresh database.
+''' fixed discount and the breeds, each driven from the admin's main window on a fresh database.
 ''' </summary>
 <Collection("Programma")>
 Public Class ClientiTests

@@ -90,7 +90,7 @@ Public Class AssistenzaTests
         discussione.Button1.PerformClick()
         Dim risposta = Progetto.Forms.Risposta
         risposta.TextBox1.Text = "Mandorle dolci, l'ideale"
-        Using m As New Messaggi()
+        Using New Messaggi()
             risposta.Button1.PerformClick()
         End Using
         Assert.Equal({"Mandorle dolci, l'ideale"}, discussione.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("messaggio").Value)))

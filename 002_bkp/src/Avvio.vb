@@ -23,7 +23,7 @@ Module Avvio
             If cs Is Nothing Then cs = "Data Source=" & cartella & "\IxneTo.sdf;Password=YOUR_DB_PASSWORD;Max Database Size=2000;"
             Dim conn As New SqlCeConnection(cs)
             CaricaDatiImpostazioni(conn)
-            If Trim(PIVA) <> "" Then LockPremium.LoadPremiumSub()
+            If Trim(PIVA) <> "" AndAlso File.Exists(Application.StartupPath & "\sub") Then LockPremium.LoadPremiumSub()
             If Not LockPremium.Backup_USB AndAlso Not LockPremium.Backup_Cloud Then
                 MsgBox("Nessun modulo di backup attivo: il backup dei dati non è stato eseguito.", MsgBoxStyle.Exclamation)
                 Exit Sub

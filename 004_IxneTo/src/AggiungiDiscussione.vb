@@ -24,7 +24,7 @@ Public Class AggiungiDiscussione
 
     Private Sub AggiungiDiscussione_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' False leaves out the "All" row (ID 0), so a new topic always gets a real category.
-        CaricaCategorieInCombobox(ComboBox1, False)
+        IxneToCommunity.CommModule.CaricaCategorieInCombobox(ComboBox1, False)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -47,8 +47,7 @@ Public Class AggiungiDiscussione
             Else
                 aacit = ModuloImpostazioni.NomeCliente & " (" & ModuloAccesso.CentroUtente.Città & " - " & ModuloAccesso.CentroUtente.Paese & ")"
             End If
-            ' SelectedValue is a string such as "3", because the category table's ID column is
-            ' untyped. The language is sent as the enum value plus one.
+            ' The category ID and the language (the enum value plus one) are sent as text.
             WebService._WebS.SocialScriviArgomentoPrimoLivello(MexTextBox.Text.Replace("'", "''"), OggTextBox.Text.Replace("'", "''"), CStr(ComboBox1.SelectedValue), aacit, CStr(MultiLangModule.LinguaSelezionata + 1), CStr(IxneTo.Update.SW.ID))
             Me.Close()
             ' The Community list is reloaded only if that form is open, so it shows the new topic.

@@ -29,7 +29,7 @@ Public Class AvvioRapido
             If LockPremium.moduloGestioneMultiCentro Then
                 GroupBox2.Visible = True
                 CaricaCentriInComboBox(CentriComboBox)
-                CentriComboBox.SelectedValue = UtenteLoggato.CodiceCentro
+                CentriComboBox.SelectedValue = CInt(UtenteLoggato.CodiceCentro)
             End If
         End If
 

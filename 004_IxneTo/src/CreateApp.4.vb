@@ -71,7 +71,7 @@ Partial Public Class CreateApp
 
         LabelDurata.Text = tr.Durata & _min
         If tr.idUt <> "" Then
-            OperatriceCombo.SelectedValue = tr.idUt
+            OperatriceCombo.SelectedValue = CInt(tr.idUt)
             OperatriceCombo.Enabled = False
         Else
             OperatriceCombo.Enabled = True

@@ -406,7 +406,7 @@ Partial Public Class Home
             ' backup.
             If noBackup = False AndAlso BackupEnabled = True Then
                 ' The backup executable is expected next to the application executable.
-                Dim pathBKP As String = Application.StartupPath & "\bkp.exe"
+                Dim pathBKP As String = IO.Path.Combine(Application.StartupPath, "bkp.exe")
                 Process.Start(pathBKP)
             End If
 

@@ -12,9 +12,10 @@ Public Class Login
     Private Sub Login_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Settings of the current centre (centre 1 at start): remembered login and access logo.
         CaricaDatiImpostazioni(New SqlCeConnection(Conn.ConnectionString))
-        ' Messages branch on the thread culture's name ("en", "es", "fr", "de").
+        ' Messages branch on the thread culture's name ("en", "es", "fr", "de"); Italian takes its
+        ' specific culture, whose currency is the euro.
         loadLanguageVar()
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(LinguaSelezionata.ToString())
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(If(LinguaSelezionata = LanguageEnum.it, "it-IT", LinguaSelezionata.ToString()))
         Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
 
         If LockPremium.Logo AndAlso AccessLogo AndAlso ModuloImpostazioni.Logo IsNot Nothing Then

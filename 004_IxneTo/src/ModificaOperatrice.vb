@@ -58,7 +58,7 @@ Public Class ModificaOperatrice
         PasswordText.Text = x.Password
         NoteText.Text = x.Note
         ' This has no effect until Load has filled CentroCombo.
-        CentroCombo.SelectedValue = x.CodiceCentro
+        CentroCombo.SelectedValue = CInt(x.CodiceCentro)
         TipoCombo.SelectedIndex = x.CategoriaAccount
         With x.Permessi
             PlannerCheck.Checked = .Planner

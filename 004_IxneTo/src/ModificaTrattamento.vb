@@ -296,7 +296,7 @@ Public Class ModificaTrattamento
     ''' </summary>
     Friend Sub LoadInForm()
         Me.NomeText.Text = TrattamentoLoad.Nome
-        Me.CategoriaText.SelectedValue = TrattamentoLoad.Categoria
+        Me.CategoriaText.SelectedValue = CInt(TrattamentoLoad.Categoria)
         Me.NumericUpDown1.Value = TrattamentoLoad.Durata
         ' Shows the stored net price as gross, rounded to 2 decimals.
         Me.PrezzoText.Text = Math.Round(TrattamentoLoad.Prezzo * (1 + (PercIVA / 100)), 2)
@@ -304,7 +304,7 @@ Public Class ModificaTrattamento
         ' A machine without operator takes precedence over idMacc.
         If TrattamentoLoad.idUt <> "" Then
             Me.SenzaSuppRadio.Checked = True
-            Me.SenzaSuppComboBox.SelectedValue = TrattamentoLoad.idUt
+            Me.SenzaSuppComboBox.SelectedValue = CInt(TrattamentoLoad.idUt)
         ElseIf TrattamentoLoad.idMacc > 0 Then
             Dim Mac As New Macchinario
             Mac.CaricaDati(TrattamentoLoad.idMacc)

@@ -7,7 +7,7 @@ Public Class ModificaTrattamentoToilettatura
     Friend Utenti As DataTable = New Utente With {.CodiceCentro = ModuloAccesso.CentroUtente.ID}.RestituisciDTall
     Friend Sub LoadInForm()
         NomeText.Text = TrattamentoLoad.Nome
-        CategoriaText.SelectedValue = TrattamentoLoad.Categoria
+        CategoriaText.SelectedValue = CInt(TrattamentoLoad.Categoria)
         NumericUpDown1.Value = TrattamentoLoad.Durata
         ' Prices are stored net and shown with VAT. With PercIVA 22, a stored 10 shows as 12.2.
         PrezzoText.Text = Math.Round(TrattamentoLoad.Prezzo * (1 + (ModuloImpostazioni.PercIVA / 100)), 2)

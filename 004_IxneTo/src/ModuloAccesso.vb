@@ -79,8 +79,13 @@ Module ModuloAccesso
     End Function
     Public Function getCPU_ID() As String
         Dim cpuInfo = String.Empty
-        Dim managClass = New ManagementClass("Win32_Processor")
-        Dim managCollec = managClass.GetInstances
+        Dim managCollec As ManagementObjectCollection
+        Try
+            managCollec = New ManagementClass("Win32_Processor").GetInstances
+        Catch ex As NotImplementedException
+            ' No processor information on this system: the id stays empty and matches no licence.
+            Return cpuInfo
+        End Try
         For Each managobj As ManagementObject In managCollec
 
             ' Only the first processor's ID is kept. Returns an empty string when there are none.

@@ -194,8 +194,8 @@ Partial Public Class NuovaFattura
         ' uses the single PercIVA rate instead.
         ImpostaText.Text = FormatNumber(Math.Round(SommaColonnaDGV(DataGridView1, "totiva"), 3), 2) & " " & SimboloValuta
 
-        ' Only a culture named exactly "it" gets this wording. Every other culture uses _diCui.
-        If System.Threading.Thread.CurrentThread.CurrentCulture.Name = "it" Then
+        ' Only an Italian culture gets this wording. Every other culture uses _diCui.
+        If System.Threading.Thread.CurrentThread.CurrentCulture.TwoLetterISOLanguageName = "it" Then
             ImpostaLabel.Text = "Di cui " & FormatNumber(Math.Round(Impostaecplanetario, 3), 2) & " " & SimboloValuta & " di IVA"
         Else
             ImpostaLabel.Text = _diCui & FormatNumber(Math.Round(Impostaecplanetario, 3), 2)

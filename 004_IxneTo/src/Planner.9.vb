@@ -114,7 +114,7 @@ Partial Public Class Planner
             If dRows.Length > 0 AndAlso dRows(0)("DEL") Then
                 Dim dtFake = New DataTable
                 With dtFake
-                    .Columns.Add("ID")
+                    .Columns.Add("ID", GetType(Integer))
                     .Columns.Add("NAME")
                     .Rows.Add(0, My.Resources.planner_39)
                     .Rows.Add(dRows(0)("ID"), dRows(0)("Cognome") & " " & dRows(0)("Nome"))

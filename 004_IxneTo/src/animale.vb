@@ -35,7 +35,7 @@ Public Class animale
                 .AddWithValue("@data", datanascita)
                 .AddWithValue("@note", note)
                 Dim imgConverter As New ImageConverter()
-                Dim imgBytes As Byte() = DirectCast(imgConverter.ConvertTo(Me.pic, GetType(Byte())), Byte())
+                Dim imgBytes As Byte() = If(Me.pic Is Nothing, New Byte() {}, DirectCast(imgConverter.ConvertTo(Me.pic, GetType(Byte())), Byte()))
                 .AddWithValue("@pic", imgBytes)
             End With
             sql.ConvertSqlCeToInterface(cmd)
@@ -58,7 +58,7 @@ Public Class animale
                 .AddWithValue("@data", datanascita)
                 .AddWithValue("@note", note)
                 Dim imgConverter As New ImageConverter()
-                Dim imgBytes As Byte() = DirectCast(imgConverter.ConvertTo(Me.pic, GetType(Byte())), Byte())
+                Dim imgBytes As Byte() = If(Me.pic Is Nothing, New Byte() {}, DirectCast(imgConverter.ConvertTo(Me.pic, GetType(Byte())), Byte()))
                 .AddWithValue("@pic", imgBytes)
             End With
             sql.ConvertSqlCeToInterface(cmd)

@@ -120,10 +120,10 @@ Public Class modMovimento
                     Else
                         CaricaPianoContiInComboBox(ComboBox1, Movimento.PianoConti.Ricavo, False, True)
                     End If
-                    ComboBox1.SelectedValue = movLoad.pw
+                    ComboBox1.SelectedValue = CInt(movLoad.pw)
                 ElseIf movLoad.Tipo = Movimento.TipoMovimento.Uscita Then
                     CaricaPianoContiInComboBox(ComboBox1, Movimento.PianoConti.Costo, False, False)
-                    ComboBox1.SelectedValue = movLoad.pw
+                    ComboBox1.SelectedValue = CInt(movLoad.pw)
                 End If
                 If movLoad.Incasso.ID > 0 Then
                     ComboBox1.Enabled = False

@@ -58,8 +58,7 @@ Module CommModule
             AltroStr = "Sonstige"
         End If
         Dim t As New DataTable
-        ' Columns added without a type hold strings, so ValueMember yields "1" rather than 1.
-        t.Columns.Add("ID")
+        t.Columns.Add("ID", GetType(Integer))
         t.Columns.Add("Categoria")
         ' IDs 1 to 7 are the category values sent to the community service, so each ID must stay
         ' tied to its meaning.
@@ -95,7 +94,7 @@ Module CommModule
             TutteStr = "Alle"
         End If
         Dim t As New DataTable
-        t.Columns.Add("ID")
+        t.Columns.Add("ID", GetType(Integer))
         t.Columns.Add("Lingua")
         ' Language IDs 1 to 5 are fixed, and 0 always means "All", which is always present.
         t.Rows.Add(1, "Italiano")

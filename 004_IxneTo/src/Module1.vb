@@ -12,6 +12,9 @@ Module Module1
     Private PathNewDB As String = Path.GetTempPath()
 
     Sub Main()
+        ' The database the program has opened (StringText.txt, or IxneTo.sdf beside the exe).
+        FileDBExist = Conn.DataSource
+        PathDBSource = Path.GetDirectoryName(FileDBExist) & "\"
         Dim a As String
         a = Application.StartupPath.Replace("\IxneToUpdater\IxneTo", "")
         Dim s As String() = a.Split("\"c)

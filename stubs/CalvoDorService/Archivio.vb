@@ -1,6 +1,7 @@
 ' Stands in for the vendor's server database: a SQLite file (CalvoDor.db3) in the data folder,
-' its tables created when the host starts. The vendor's own rows (SMS accounts, cloud backup
-' subscriptions, enabled apps, news, gallery, software versions) are put in with any SQLite client.
+' its tables created when the host starts, with what the vendor's server holds for the released
+' program. The vendor's other rows (SMS accounts, cloud backup subscriptions, enabled apps, news,
+' gallery) are put in with any SQLite client.
 Imports Mono.Data.Sqlite
 
 Public Module Archivio
@@ -32,9 +33,30 @@ Public Module Archivio
         "CREATE TABLE IF NOT EXISTS Notifiche(ID INTEGER PRIMARY KEY AUTOINCREMENT, Data DATETIME, Notifica TEXT, Url TEXT, lingua TEXT, idSoftware TEXT);" &
         "CREATE TABLE IF NOT EXISTS Software(id TEXT, versione TEXT, link TEXT);"
 
-    ''' <summary>Creates the tables missing from the store; the host runs it at start.</summary>
-    Public Sub Prepara()
+    ''' <summary>
+    ''' Creates the tables missing from the store; the host runs it at start. What the vendor's server
+    ''' offers for the released program is put in where missing: the empty database of a new
+    ''' installation (update/IxneTo/IxneTo.zip, a database file made from the program's schema), the
+    ''' setup beside it and the software rows of the program's editions, with the build's version and
+    ''' the setup's address on this host's port.
+    ''' </summary>
+    Public Sub Prepara(porta As String)
         Esegui(Schema)
+        Dim sito = IO.Path.GetDirectoryName(IO.Path.GetDirectoryName(GetType(Archivio).Assembly.Location))
+        Dim modello = IO.Path.Combine(CartellaDati, "update", "IxneTo", "IxneTo.zip")
+        If Not IO.File.Exists(modello) Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(modello))
+            Using c As New SqliteConnection("Data Source=" & modello), cmd As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(sito, "..", "..", "004_IxneTo", "src", "IxneTo.sql")), c)
+                c.Open()
+                cmd.ExecuteNonQuery()
+            End Using
+        End If
+        Dim setup = IO.Path.Combine(CartellaDati, "update", "IxneTo", "IxneTo - setup.exe")
+        If Not IO.File.Exists(setup) Then IO.File.Copy(IO.Path.Combine(sito, "..", "IxneToSetup", "bin", "IxneToSetup.exe"), setup)
+        For Each id In {"8", "10", "12"}
+            Esegui("INSERT INTO Software(id, versione, link) SELECT @p0, @p1, @p2 WHERE NOT EXISTS (SELECT 1 FROM Software WHERE id = @p0)",
+                   id, GetType(Archivio).Assembly.GetName().Version.ToString(), "http://127.0.0.1:" & porta & "/update/IxneTo/IxneTo%20-%20setup.exe")
+        Next
     End Sub
 
     Private Function Apri() As SqliteConnection

@@ -52,7 +52,8 @@ Namespace My
 
             If Not File.Exists(Application.Info.DirectoryPath & "\IxneTo.sdf") Then
 
-                If Not File.Exists(IxneTo_path_temp) Then
+                ' A database already put in place at an earlier start is kept.
+                If Not File.Exists(IxneTo_path_temp) AndAlso Not File.Exists(IxneTo_path) Then
                     If IsConnectionAvailable() Then
 
                         Dim MyWebReque2 As New WebClient()
@@ -65,11 +66,13 @@ Namespace My
                     End If
                 End If
 
-                My.Computer.FileSystem.MoveFile(IxneTo_path_temp, IxneTo_path, True)
+                If Not File.Exists(IxneTo_path) Then My.Computer.FileSystem.MoveFile(IxneTo_path_temp, IxneTo_path, True)
 
                 If File.Exists(Path.Combine(Application.Info.DirectoryPath, "newInst.txt")) Then
                     My.Computer.FileSystem.DeleteFile(Path.Combine(Application.Info.DirectoryPath, "newInst.txt"))
                 End If
+                ' The start goes on with the database just put in place.
+                Conn.ConnectionString = "Data Source=" & IxneTo_path & ";Password=YOUR_DB_PASSWORD;Max Database Size=2000;"
 
             Else
                 If Not IsNothing(StringConnectionTxt) Then
@@ -82,35 +85,34 @@ Namespace My
                 If LockPremium.IxneTo_USB Then
                     Conn.ConnectionString = "Data Source=" & Application.Info.DirectoryPath & "\IxneTo.sdf;Password=YOUR_DB_PASSWORD;Max Database Size=2000;"
                 End If
+            End If
 
-                Conn.ConnectionString = Conn.ConnectionString
+            Conn.ConnectionString = Conn.ConnectionString
 
-                CaricaDatiImpostazioniMinimale(New SqlCeConnection(Conn.ConnectionString))
+            CaricaDatiImpostazioniMinimale(New SqlCeConnection(Conn.ConnectionString))
 
-                Try
-                    LockPremium.FilldtUnlock()
+            Try
+                LockPremium.FilldtUnlock()
 
-                    If Not Trim(PIVA) = "" Then
-                        LockPremium.LoadPremiumSub()
-                    End If
-                Catch ex As Exception
-                    CatchError(ex, Nothing, "")
-                End Try
-
-                If UpdaterDB.AggiornamentoSiNo() Then
-                    UpdaterDB.ShowDialog()
-                    If stoprunning Then
-                        e.Cancel = True
-                    End If
+                If Not Trim(PIVA) = "" Then
+                    LockPremium.LoadPremiumSub()
                 End If
+            Catch ex As Exception
+                CatchError(ex, Nothing, "")
+            End Try
 
-                ' First start for this account: the edition, then the licence contract; the start
-                ' goes on only once the contract is accepted.
-                If Not e.Cancel AndAlso Not New ChiaveReg().ChiaveExist() Then
-                    SelezionaSw.ShowDialog()
-                    e.Cancel = Not New ChiaveReg().ChiaveExist()
+            If UpdaterDB.AggiornamentoSiNo() Then
+                UpdaterDB.ShowDialog()
+                If stoprunning Then
+                    e.Cancel = True
                 End If
+            End If
 
+            ' First start for this account: the edition, then the licence contract; the start
+            ' goes on only once the contract is accepted.
+            If Not e.Cancel AndAlso Not New ChiaveReg().ChiaveExist() Then
+                SelezionaSw.ShowDialog()
+                e.Cancel = Not New ChiaveReg().ChiaveExist()
             End If
 
         End Sub

@@ -55,6 +55,33 @@ Public Class MonoTests
     End Sub
 
     <Fact>
+    Public Sub ConPartitaIvaESenzaFileDiLicenzaIlBackupAvvisaCheNessunModuloÈAttivo()
+        Dim cartella = Path.GetDirectoryName(TestDb.Crea().Substring("Data Source=".Length))
+        File.WriteAllText(Path.Combine(cartella, "StringText.txt"), "")
+        Using c As New SqlCeConnection("Data Source=" & Path.Combine(cartella, "IxneTo.sdf")), cmd As New SqlCeCommand("UPDATE Impostazioni SET PIVA = '01234567890', BackupEnabled = 1", c)
+            c.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        bkp.Avvio.EseguiBackup(cartella)
+        Application.DoEvents()
+        Assert.True(m.Contiene("Nessun modulo di backup attivo"), String.Join(" / ", m.Testi))
+        Assert.False(m.Contiene("errore"))
+    End Sub
+
+    <Fact>
+    Public Sub LaModificaDellOperatoreMostraIlSuoCentro()
+        Call New Utente("Giulia", "Bianchi", New Date(1990, 1, 1), "F", "3330001111", "", "", "", "", "", "", "giulia", "giulia1", "", Utente.TipoDiAccount.OperatoreConAccesso, "1").AggiungiUtenteDB(False)
+        Dim id = ModuloAccesso.RecuparaIdentity("Utenti")
+        Using f As New ModificaOperatrice With {.id = id}
+            ' As the operators' list opens it.
+            f.Show()
+            f.x.CaricaDati(id)
+            f.riempicampi(f.x)
+            Assert.Equal(1, f.CentroCombo.SelectedValue)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnAnimaleSenzaFotoSiSalvaSiElencaESiModifica()
         Call New Cliente("Anna", "Rossi", New Date(1900, 1, 1), "", "F", "", "", "", "3331112222", "", "", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
         Call New razza("Barboncino").addtodb()

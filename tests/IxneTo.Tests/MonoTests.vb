@@ -62,6 +62,9 @@ Public Class MonoTests
             c.Open()
             cmd.ExecuteNonQuery()
         End Using
+        ' Every module locked, as on a fresh install.
+        bkp.publicVar.LockPremium.Backup_USB = False
+        bkp.publicVar.LockPremium.Backup_Cloud = False
         bkp.Avvio.EseguiBackup(cartella)
         Application.DoEvents()
         Assert.True(m.Contiene("Nessun modulo di backup attivo"), String.Join(" / ", m.Testi))

@@ -242,7 +242,6 @@ Public Class ClientiTests
         Dim p = Application.OpenForms.OfType(Of gdpr_form).Single()
         p.RicherTextBox1.Controls.OfType(Of RichTextBox).Single().Text = "Io sottoscritta [Nome] [Cognome] acconsento."
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-        Directory.CreateDirectory(desktop)
         Dim prima = Directory.GetFiles(desktop, "gdpr-*.rtf")
         Using m As New Messaggi()
             p.Button1.PerformClick()
@@ -315,7 +314,6 @@ Public Class ClientiTests
         Dim f = Ricerca()
         Assert.True(f.DataGridView1.Columns("report").Visible)
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-        Directory.CreateDirectory(desktop)
         Dim prima = Directory.GetFiles(desktop, "Report - Rossi Anna - *.xlsx")
         Using New Messaggi()
             Schermi.Clic(f.DataGridView1, "report", 0)

@@ -16,6 +16,8 @@ Public Class AvvioTest
         MyBase.New(messageSink)
         Dim testo = Path.Combine(Windows.Forms.Application.StartupPath, "StringText.txt")
         If Not File.Exists(testo) Then File.WriteAllText(testo, "")
+        ' The program writes its exports on the user's desktop, which a user account has.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
     End Sub
 End Class
 

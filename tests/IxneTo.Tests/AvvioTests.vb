@@ -143,22 +143,22 @@ Public Class AvvioTests
                                                     f.opSwitchComboBox.SelectedIndex = f.opSwitchComboBox.FindStringExact("Giulia Verdi")
                                                     f.Button1.PerformClick()
                                                 End Sub)
+            ' The operator chosen is offered from the administrator's next login.
+            Progetto.Forms.Home.RichiediPasswordAllaperturaDiIxneToToolStripMenuItem.PerformClick()
+            Accedi("admin", "admin")
+            Dim home = Progetto.Forms.Home
+            Assert.True(home.SwitchToolStripMenuItem.Available)
+            home.SwitchToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.True(home.IsDisposed)
+            Assert.Equal("giulia", ModuloAccesso.UtenteLoggato.Username)
+            Assert.Equal(Utente.TipoDiAccount.OperatoreConAccesso, ModuloAccesso.UtenteLoggato.CategoriaAccount)
+            ' And back to the administrator.
+            home = Progetto.Forms.Home
+            Assert.True(home.SwitchToolStripMenuItem.Available)
+            home.SwitchToolStripMenuItem.PerformClick()
+            Application.DoEvents()
         End Using
-        ' The operator chosen is offered from the administrator's next login.
-        Progetto.Forms.Home.RichiediPasswordAllaperturaDiIxneToToolStripMenuItem.PerformClick()
-        Accedi("admin", "admin")
-        Dim home = Progetto.Forms.Home
-        Assert.True(home.SwitchToolStripMenuItem.Available)
-        home.SwitchToolStripMenuItem.PerformClick()
-        Application.DoEvents()
-        Assert.True(home.IsDisposed)
-        Assert.Equal("giulia", ModuloAccesso.UtenteLoggato.Username)
-        Assert.Equal(Utente.TipoDiAccount.OperatoreConAccesso, ModuloAccesso.UtenteLoggato.CategoriaAccount)
-        ' And back to the administrator.
-        home = Progetto.Forms.Home
-        Assert.True(home.SwitchToolStripMenuItem.Available)
-        home.SwitchToolStripMenuItem.PerformClick()
-        Application.DoEvents()
         Assert.Equal("admin", ModuloAccesso.UtenteLoggato.Username)
         Assert.Single(Application.OpenForms.OfType(Of Home))
     End Sub

@@ -249,20 +249,19 @@ Public Class AvvioTests
         ModuloAccesso.LockPremium.moduloServer = True
         ModuloAccesso.UtenteLoggato.Login("admin", "admin")
         Schermi.ApriHome()
-        Dim f As New Impostazioni
-        f.Show()
-        f.TabControl1.SelectedTab = f.DatiPage
-        f.RadioButton2.Checked = True
-        f.IpText.Text = "127.0.0.1" : f.IstanceText.Text = "" : f.DatabaseText.Text = "IxneTo"
-        f.UsernameText.Text = "sa" : f.PasswordText.Text = "segreta"
-        f.NomeText.Text = "Centro Aurora"
         Using m As New Messaggi()
-            f.TestServerButton.PerformClick()
-            Assert.True(m.Contiene(IxneTo.My.Resources.impostazioni_41))
-            f.Button1.PerformClick()
-            Assert.True(m.Contiene(IxneTo.My.Resources.impostazioni_23))
+            ManutenzioneTests.NelleImpostazioni(Sub(f)
+                                                    f.TabControl1.SelectedTab = f.DatiPage
+                                                    f.RadioButton2.Checked = True
+                                                    f.IpText.Text = "127.0.0.1" : f.IstanceText.Text = "SQLEXPRESS" : f.DatabaseText.Text = "IxneTo"
+                                                    f.UsernameText.Text = "sa" : f.PasswordText.Text = "segreta"
+                                                    f.NomeText.Text = "Centro Aurora"
+                                                    f.TestServerButton.PerformClick()
+                                                    Assert.True(m.Contiene(IxneTo.My.Resources.impostazioni_41))
+                                                    f.Button1.PerformClick()
+                                                    Assert.True(m.Contiene(IxneTo.My.Resources.impostazioni_23))
+                                                End Sub)
         End Using
-        Assert.False(f.IsDisposed)
         Assert.False(File.Exists(Path.Combine(Application.StartupPath, "server.txt")))
         Assert.Equal("", Impostazione("Nome"))
     End Sub

@@ -753,7 +753,7 @@ Public Class AppuntamentiRicorrenti
                 .ShowDialog()
             End With
         ElseIf DataGridView1.Columns.Item("elimina").Index = e.ColumnIndex Then
-            DataGridView1.Rows.RemoveAt(e.RowIndex)
+            CType(DataGridView1.Rows(e.RowIndex).DataBoundItem, DataRowView).Delete()
 
         End If
     End Sub

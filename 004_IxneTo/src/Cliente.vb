@@ -420,6 +420,7 @@ Public Class Cliente
                 ElseIf CType(sender, Button).Name = "sendAppLinkiPhoneButton" Then
                     weblink = weblink & linkApp
                 End If
+                If telnum.Length = 10 Then telnum = "39" & telnum
                 Process.Start("https://api.whatsapp.com/send?phone=" & telnum & "&text=" & weblink)
             End If
         End If

@@ -11,9 +11,7 @@ Public Class AgendaRicorrentiTests
     Implements IDisposable
 
     Private ReadOnly orari As Integer() = {ModuloImpostazioni.OrarioApertura, ModuloImpostazioni.OrarioChiusura}
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     ''' <summary>A Monday of the coming week.</summary>
     Private ReadOnly giorno As Date = Today.AddDays(8 - Today.DayOfWeek)
     Private ReadOnly op, cliente, piega As Integer
@@ -24,10 +22,7 @@ Public Class AgendaRicorrentiTests
         dtPublic._dtAcqTrPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic._DtTrattPublic = Nothing
         dtPublic._dtOpPublic = Nothing : dtPublic._dtCabinePublic = Nothing : dtPublic.dtTurniPublic = Nothing
         dtPublic.dtFeriePublic = Nothing : dtPublic._DtPromoPublic = Nothing : dtPublic._dtCategoriePublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
         ModuloImpostazioni.OrarioApertura = 8
         ModuloImpostazioni.OrarioChiusura = 20
         LockPremium.moduloPrenotazioniMassive = True
@@ -41,12 +36,9 @@ Public Class AgendaRicorrentiTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         ModuloImpostazioni.OrarioApertura = orari(0)
         ModuloImpostazioni.OrarioChiusura = orari(1)
-        licenze()
     End Sub
 
     ''' <summary>

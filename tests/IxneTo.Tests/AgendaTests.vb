@@ -19,9 +19,7 @@ Public Class AgendaTests
     Implements IDisposable, IClassFixture(Of ServizioCalvoDor)
 
     Private ReadOnly orari As Integer() = {ModuloImpostazioni.OrarioApertura, ModuloImpostazioni.OrarioChiusura}
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly promemoria As String = ModuloImpostazioni.RemAppText
     Private ReadOnly impostazioni As Object() = {ModuloImpostazioni.PIVA, ModuloImpostazioni.MailComp, ModuloImpostazioni.PassComp, ModuloImpostazioni.SMTPServerComp, ModuloImpostazioni.SMTPPortComp, ModuloImpostazioni.smsGatewayActive, ModuloImpostazioni.GatewaySmsIP, GatewaySMS.LogInviiTxt._path}
     Private ReadOnly servizio As ServizioCalvoDor
@@ -38,10 +36,7 @@ Public Class AgendaTests
         dtPublic._dtOpPublic = Nothing : dtPublic._dtCabinePublic = Nothing : dtPublic.dtTurniPublic = Nothing
         dtPublic.dtFeriePublic = Nothing : dtPublic._dtHighlightedCellsPublic = Nothing : dtPublic._DtPromoPublic = Nothing
         dtPublic._dtCategoriePublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
         ModuloImpostazioni.OrarioApertura = 8
         ModuloImpostazioni.OrarioChiusura = 20
         ModuloImpostazioni.PIVA = "01234567890"
@@ -54,16 +49,13 @@ Public Class AgendaTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         ModuloImpostazioni.OrarioApertura = orari(0)
         ModuloImpostazioni.OrarioChiusura = orari(1)
         ModuloImpostazioni.RemAppText = promemoria
         ModuloImpostazioni.PIVA = impostazioni(0) : ModuloImpostazioni.MailComp = impostazioni(1) : ModuloImpostazioni.PassComp = impostazioni(2)
         ModuloImpostazioni.SMTPServerComp = impostazioni(3) : ModuloImpostazioni.SMTPPortComp = impostazioni(4)
         ModuloImpostazioni.smsGatewayActive = impostazioni(5) : ModuloImpostazioni.GatewaySmsIP = impostazioni(6) : GatewaySMS.LogInviiTxt._path = impostazioni(7)
-        licenze()
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String, telefono As String) As Integer

@@ -10,8 +10,7 @@ Public Class AggiornamentoProgrammaTests
     Implements IClassFixture(Of ServizioCalvoDor), IDisposable
 
     Private ReadOnly servizio As ServizioCalvoDor
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
+    Private ReadOnly esci As Action
     ''' <summary>Where the update puts the setup it downloads.</summary>
     Private ReadOnly scaricato As String = Path.Combine(Path.GetTempPath(), "IxneTo_-_Update.exe")
 
@@ -19,17 +18,12 @@ Public Class AggiornamentoProgrammaTests
         servizio = s
         File.Delete(scaricato)
         TestDb.Apri()
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
+        esci()
         File.Delete(scaricato)
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
     End Sub
 
     ''' <summary>

@@ -13,11 +13,9 @@ Public Class AssistenzaTests
     Implements IClassFixture(Of ServizioCalvoDor), IDisposable
 
     Private ReadOnly servizio As ServizioCalvoDor
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
+    Private ReadOnly esci As Action
     Private ReadOnly nomePrima As String = ModuloImpostazioni.NomeCliente
     Private ReadOnly pivaPrima As String = ModuloImpostazioni.PIVA
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
     Private ReadOnly logSmsPrima As String = GatewaySMS.LogInviiTxt._path
 
     Public Sub New(s As ServizioCalvoDor)
@@ -25,19 +23,14 @@ Public Class AssistenzaTests
         GatewaySMS.LogInviiTxt._path = Path.Combine(s.Dati, "logInviiTxt.txt")
         TestDb.Apri()
         Anagrafica("Centro Aurora")
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        esci = Schermi.AccediAdmin(home:=False)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         ModuloImpostazioni.NomeCliente = nomePrima
         ModuloImpostazioni.PIVA = pivaPrima
         GatewaySMS.LogInviiTxt._path = logSmsPrima
-        licenze()
     End Sub
 
     ''' <summary>The centre's name and VAT number, as the first login's form and the settings save them.</summary>

@@ -10,25 +10,17 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class CatalogoTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
 
     Public Sub New()
         TestDb.Apri()
         dtPublic._DtTrattPublic = Nothing : dtPublic._dtCategoriePublic = Nothing : dtPublic._dtOpPublic = Nothing
         dtPublic._DtProdPublic = Nothing : dtPublic._dtMacchinariPublic = Nothing : dtPublic._dtAppPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
-        licenze()
+        esci()
     End Sub
 
     Private Shared Function Riga(sql As String) As DataRow
@@ -297,6 +289,26 @@ Friend Module Schermi
                    For i = 0 To flag.Count - 1
                        flag(i).SetValue(ModuloAccesso.LockPremium, valori(i))
                    Next
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' The admin logged in on the test's database as the login leaves it, with the main window when
+    ''' home is True. The returned action puts back the licence flags (first: closing the main window
+    ''' with a backup module starts the backup program), closes every window and puts back the user
+    ''' and the centre.
+    ''' </summary>
+    Function AccediAdmin(Optional home As Boolean = True) As Action
+        Dim utente = ModuloAccesso.UtenteLoggato, centro = ModuloAccesso.CentroUtente, licenze = FotoLicenze()
+        ModuloAccesso.UtenteLoggato = New Utente
+        ModuloAccesso.CentroUtente = New Centro
+        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        If home Then ApriHome()
+        Return Sub()
+                   licenze()
+                   ChiudiTutto()
+                   ModuloAccesso.UtenteLoggato = utente
+                   ModuloAccesso.CentroUtente = centro
                End Sub
     End Function
 

@@ -9,25 +9,19 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class ClientiAppTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
+    Private ReadOnly esci As Action
     Private ReadOnly appPrima As Boolean = dtPublic.appEnabled
     Private Const Testo As String = "&text=Salve, ecco il link per prenotare i tuoi appuntamenti online: "
 
     Public Sub New()
         TestDb.Apri()
         dtPublic._dtClientiPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
         dtPublic.appEnabled = True
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         dtPublic.appEnabled = appPrima
     End Sub
 

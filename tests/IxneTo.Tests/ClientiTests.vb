@@ -10,9 +10,7 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class ClientiTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly modelloPrima As Drawing.Image = ModuloImpostazioni.gdprImage
     Private ReadOnly punteggiPrima As DataTable = modSchedaCl._dtModuloSchedaClientiPublic
     Private ReadOnly edizionePrima As New Software(IxneTo.Update.SW.ID, IxneTo.Update.SW.NomeSoft, IxneTo.Update.SW.Version, IxneTo.Update.SW.Destination)
@@ -21,17 +19,11 @@ Public Class ClientiTests
         TestDb.Apri()
         dtPublic._dtClientiPublic = Nothing : dtPublic._DtAcqPublic = Nothing : dtPublic._DtTrattPublic = Nothing
         dtPublic._dtCategoriePublic = Nothing : dtPublic._dtOpPublic = Nothing : dtPublic._dtAppPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
-        licenze()
+        esci()
         ModuloImpostazioni.gdprImage = modelloPrima
         modSchedaCl._dtModuloSchedaClientiPublic = punteggiPrima
         IxneTo.Update.SW = edizionePrima

@@ -11,12 +11,7 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class CollegamentiTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly fatturazione As Boolean = ModuloAccesso.LockPremium.Fatturazione
-    Private ReadOnly incassi As Boolean = ModuloAccesso.LockPremium.Incassi
-    Private ReadOnly massive As Boolean = ModuloAccesso.LockPremium.moduloPrenotazioniMassive
-    Private ReadOnly conFirma As Boolean = ModuloAccesso.LockPremium.gdprConFirma
+    Private ReadOnly esci As Action
     Private ReadOnly risposte As New Messaggi(DialogResult.Yes)
 
     Public Sub New()
@@ -25,9 +20,7 @@ Public Class CollegamentiTests
         dtPublic._dtAppPublic = Nothing : dtPublic._DtTrattPublic = Nothing : dtPublic._dtOpPublic = Nothing
         dtPublic._dtAcqTrPublic = Nothing : dtPublic._dtCabinePublic = Nothing : dtPublic.dtTurniPublic = Nothing
         dtPublic.dtFeriePublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        esci = Schermi.AccediAdmin(home:=False)
         ' The settings that the login loads before it opens the main window.
         CaricaDatiImpostazioni(New SqlCeConnection(ModuloAccesso.Conn.ConnectionString))
         ModuloAccesso.LockPremium.Fatturazione = True
@@ -35,16 +28,8 @@ Public Class CollegamentiTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.IsDisposed Then f.Close()
-        Next
+        esci()
         risposte.Dispose()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
-        ModuloAccesso.LockPremium.Fatturazione = fatturazione
-        ModuloAccesso.LockPremium.Incassi = incassi
-        ModuloAccesso.LockPremium.moduloPrenotazioniMassive = massive
-        ModuloAccesso.LockPremium.gdprConFirma = conFirma
         ModuloImpostazioni.gdprImage = Nothing
     End Sub
 

@@ -15,7 +15,7 @@ Public Class CrescitaTests
 
     Private Const PartitaIva As String = "01234567890"
     Private ReadOnly servizio As ServizioCalvoDor
-    Private ReadOnly flag As Dictionary(Of String, Boolean)
+    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
     Private ReadOnly skebby As String()
     Private ReadOnly logTxt As String = GatewaySMS.LogInviiTxt._path
     Private ReadOnly impostazioni As Object()
@@ -27,7 +27,6 @@ Public Class CrescitaTests
         servizio = s
         TestDb.Apri()
         GatewaySMS.LogInviiTxt._path = Path.Combine(s.Dati, "logInviiTxt.txt")
-        flag = GetType(Premium).GetProperties().Where(Function(p) p.PropertyType Is GetType(Boolean) AndAlso p.CanWrite).ToDictionary(Function(p) p.Name, Function(p) CBool(p.GetValue(ModuloAccesso.LockPremium)))
         skebby = {GatewaySMS.UniversalSend.Skebby.usrSkebby, GatewaySMS.UniversalSend.Skebby.pswSkebby}
         GatewaySMS.UniversalSend.Skebby.usrSkebby = "" : GatewaySMS.UniversalSend.Skebby.pswSkebby = ""
         impostazioni = {PIVA, NomeCliente, MailComp, PassComp, SMTPServerComp, SMTPPortComp, TipoSMS, showMex1, showMex2, _notifyService, PuntiAttivo, GuadagnaPunti, GuadagnaPremio}
@@ -51,9 +50,7 @@ Public Class CrescitaTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         sessione?.Dispose()
-        For Each f In flag
-            GetType(Premium).GetProperty(f.Key).SetValue(ModuloAccesso.LockPremium, f.Value)
-        Next
+        licenze()
         GatewaySMS.UniversalSend.Skebby.usrSkebby = skebby(0) : GatewaySMS.UniversalSend.Skebby.pswSkebby = skebby(1)
         GatewaySMS.LogInviiTxt._path = logTxt
         PIVA = impostazioni(0) : NomeCliente = impostazioni(1) : MailComp = impostazioni(2) : PassComp = impostazioni(3)

@@ -1,57 +1,30 @@
-Imports System.Globalization
-Imports System.Threading
 Imports System.Windows.Forms
 
 ''' <summary>
 ''' Controls that the code shows only under a licence module start hidden. After a login as
 ''' admin/admin with no module on, Home has no centres, prima nota or user-switch entries, and
 ''' with PrimaNota on the prima nota section appears. The other screens open with their gated
-''' controls hidden. Every dialog is answered Yes.
+''' controls hidden. The admin logs in through the Login form (Sessione).
 ''' </summary>
 <Collection("Programma")>
 Public Class LicenzaVisibilitaTests
     Implements IDisposable
 
-    Private ReadOnly risposte As New System.Windows.Forms.Timer With {.Interval = 100}
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly trial As Boolean = GestioneTrial.variabiliTrial.trialActive
     Private ReadOnly primaNotaPrima As Boolean = ModuloAccesso.LockPremium.PrimaNota
-    Private ReadOnly cultura As CultureInfo = Thread.CurrentThread.CurrentCulture
-    Private ReadOnly culturaUI As CultureInfo = Thread.CurrentThread.CurrentUICulture
+    Private sessione As Sessione
 
     Public Sub New()
         TestDb.Apri()
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro With {.ID = 0}
-        AddHandler risposte.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                          If f.Modal Then f.DialogResult = DialogResult.Yes : f.Close()
-                                      Next
-                                  End Sub
-        risposte.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        risposte.Dispose()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.IsDisposed Then f.Close()
-        Next
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
-        GestioneTrial.variabiliTrial.trialActive = trial
+        sessione?.Dispose()
         ModuloAccesso.LockPremium.PrimaNota = primaNotaPrima
-        Thread.CurrentThread.CurrentCulture = cultura
-        Thread.CurrentThread.CurrentUICulture = culturaUI
     End Sub
 
-    Private Shared Function Accedi() As Home
-        Dim f As New Login
-        f.Show()
-        f.UsernameTextBox.Text = "admin"
-        f.PasswordTextBox.Text = "admin"
-        f.OK.PerformClick()
-        Return Application.OpenForms.OfType(Of Home).Single()
+    Private Function Accedi() As Home
+        sessione = New Sessione()
+        Return sessione.Home
     End Function
 
     Private Shared Function VociPrimaNota(h As Home) As ToolStripItem()

@@ -11,26 +11,18 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class ManutenzioneTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly impostazioni As Action = Avvio.FotoImpostazioni()
 
     Public Sub New()
         TestDb.Apri()
         dtPublic._dtClientiPublic = Nothing : dtPublic._DtTrattPublic = Nothing : dtPublic._dtOpPublic = Nothing
         dtPublic._DtAcqPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic._dtCategoriePublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        esci = Schermi.AccediAdmin(home:=False)
     End Sub
 
-    ''' <summary>The modules go first: closing the main window with a backup module starts the backup program.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        licenze()
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         impostazioni()
     End Sub
 
@@ -266,9 +258,7 @@ Public Class ManutenzioneCloudTests
     Implements IClassFixture(Of ServizioCalvoDor), IDisposable
 
     Private ReadOnly servizio As ServizioCalvoDor
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly impostazioni As Action = Avvio.FotoImpostazioni()
 
     Public Sub New(s As ServizioCalvoDor)
@@ -276,18 +266,12 @@ Public Class ManutenzioneCloudTests
         servizio.Archivio("DELETE FROM ServizioBak")
         TestDb.Apri()
         Call New SQLQuery().EseguiNonQuery("UPDATE Impostazioni SET PIVA='01234567890'")
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        esci = Schermi.AccediAdmin(home:=False)
         ModuloAccesso.LockPremium.moduloBackupCloud = True
     End Sub
 
-    ''' <summary>The modules go first: closing the main window with a backup module starts the backup program.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        licenze()
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         impostazioni()
     End Sub
 

@@ -11,28 +11,20 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class PersonaleTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
+    Private ReadOnly esci As Action
     Private ReadOnly trial As Boolean = GestioneTrial.variabiliTrial.trialActive
     Private ReadOnly cultura As CultureInfo = Thread.CurrentThread.CurrentCulture
     Private ReadOnly culturaUI As CultureInfo = Thread.CurrentThread.CurrentUICulture
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
 
     Public Sub New()
         TestDb.Apri()
         dtPublic._dtOpPublic = Nothing : dtPublic._DtTrattPublic = Nothing : dtPublic._dtCategoriePublic = Nothing
         dtPublic._dtMacchinariPublic = Nothing : dtPublic._dtCabinePublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        licenze()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         GestioneTrial.variabiliTrial.trialActive = trial
         Thread.CurrentThread.CurrentCulture = cultura
         Thread.CurrentThread.CurrentUICulture = culturaUI

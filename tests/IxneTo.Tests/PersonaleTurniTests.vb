@@ -11,9 +11,7 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class PersonaleTurniTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly giulia As Integer
     ''' <summary>A Monday of the coming weeks.</summary>
     Private ReadOnly lunedi As Date = Today.AddDays(8 - CInt(Today.DayOfWeek) + If(Today.DayOfWeek = DayOfWeek.Sunday, -7, 0))
@@ -22,19 +20,14 @@ Public Class PersonaleTurniTests
         TestDb.Apri()
         dtPublic._dtOpPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic.dtTurniPublic = Nothing
         dtPublic.dtFeriePublic = Nothing : dtPublic._DtTrattPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
+        esci = Schermi.AccediAdmin(home:=False)
         Call New Utente("Giulia", "Bianchi", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", "giulia", "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
         giulia = ModuloAccesso.RecuparaIdentity("Utenti")
         Schermi.ApriHome()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        licenze()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
     End Sub
 
     Private Shared Function Ore(h As Integer, m As Integer) As Date
@@ -298,26 +291,18 @@ Public Class PersonaleValutazioniTests
     Implements IClassFixture(Of ServizioCalvoDor), IDisposable
 
     Private ReadOnly servizio As ServizioCalvoDor
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
+    Private ReadOnly esci As Action
     Private ReadOnly posta As String() = {ModuloImpostazioni.PIVA, ModuloImpostazioni.MailComp, ModuloImpostazioni.PassComp, ModuloImpostazioni.SMTPServerComp, ModuloImpostazioni.SMTPPortComp}
 
     Public Sub New(s As ServizioCalvoDor)
         servizio = s
         TestDb.Apri()
         dtPublic._dtOpPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic._DtTrattPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        licenze()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
+        esci()
         ModuloImpostazioni.PIVA = posta(0) : ModuloImpostazioni.MailComp = posta(1) : ModuloImpostazioni.PassComp = posta(2)
         ModuloImpostazioni.SMTPServerComp = posta(3) : ModuloImpostazioni.SMTPPortComp = posta(4)
     End Sub

@@ -9,31 +9,20 @@ Imports Progetto = IxneTo.My.MyProject
 Public Class VenditeTests
     Implements IDisposable
 
-    Private ReadOnly utentePrima As Utente = ModuloAccesso.UtenteLoggato
-    Private ReadOnly centroPrima As Centro = ModuloAccesso.CentroUtente
-    Private ReadOnly licenze As Action = Schermi.FotoLicenze()
-    ''' <summary>The settings' values as they are before the test, put back after it.</summary>
-    Private ReadOnly impostazioni As Dictionary(Of Reflection.FieldInfo, Object) = GetType(ModuloImpostazioni).GetFields().Where(Function(c) Not c.IsInitOnly AndAlso Not c.IsLiteral).ToDictionary(Function(c) c, Function(c) c.GetValue(Nothing))
+    Private ReadOnly esci As Action
+    Private ReadOnly impostazioni As Action = Avvio.FotoImpostazioni()
 
     Public Sub New()
         TestDb.Apri()
         dtPublic._dtClientiPublic = Nothing : dtPublic._DtAcqPublic = Nothing : dtPublic._DtAcquistiPublic = Nothing
         dtPublic._dtAcqTrPublic = Nothing : dtPublic._dtAppPublic = Nothing : dtPublic._DtTrattPublic = Nothing
         dtPublic._dtOpPublic = Nothing : dtPublic._DtPromoPublic = Nothing : dtPublic._DtProdPublic = Nothing
-        ModuloAccesso.UtenteLoggato = New Utente
-        ModuloAccesso.CentroUtente = New Centro
-        ModuloAccesso.UtenteLoggato.Login("admin", "admin")
-        Schermi.ApriHome()
+        esci = Schermi.AccediAdmin()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Schermi.ChiudiTutto()
-        ModuloAccesso.UtenteLoggato = utentePrima
-        ModuloAccesso.CentroUtente = centroPrima
-        licenze()
-        For Each c In impostazioni
-            c.Key.SetValue(Nothing, c.Value)
-        Next
+        esci()
+        impostazioni()
     End Sub
 
     Private Shared Function Leggi(sql As String) As DataRow()

@@ -44,8 +44,8 @@ Public Class AgendaTests
         opA = NuovoOperatore("Giulia")
         cliente = NuovoCliente("Anna", "Rossi", "333 111-2222")
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()
-        piega = NuovoTrattamento("Piega", 30)
-        colore = NuovoTrattamento("Colore", 45)
+        piega = PlannerTests.NuovoTrattamento("Piega", 30)
+        colore = PlannerTests.NuovoTrattamento("Colore", 45)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -63,14 +63,10 @@ Public Class AgendaTests
         Return ModuloAccesso.RecuparaIdentity("Cliente")
     End Function
 
+    ''' <summary>An operator without login, with a mail address of her own.</summary>
     Private Shared Function NuovoOperatore(nome As String) As Integer
         Call New Utente(nome, "Prova", New Date(1990, 1, 1), "F", "", "", nome.ToLower() & "@prova.example", "", "", "", "", nome, "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
         Return ModuloAccesso.RecuparaIdentity("Utenti")
-    End Function
-
-    Private Shared Function NuovoTrattamento(nome As String, durata As Integer) As Integer
-        Call New Trattamento(nome, CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), durata, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
-        Return ModuloAccesso.RecuparaIdentity("Trattamento")
     End Function
 
     Private Shared Function Righe(sql As String) As DataRow()
@@ -85,14 +81,9 @@ Public Class AgendaTests
         p.DateTimePicker1.Value = giorno
     End Sub
 
-    ''' <summary>The hidden column whose row 0 holds the operator ID.</summary>
-    Private Shared Function Colonna(g As Grid, idOp As Integer) As Integer
-        Return Enumerable.Range(0, g.ColumnsCount).Single(Function(c) Not g.Columns(c).Visible AndAlso g(0, c).DisplayText = CStr(idOp))
-    End Function
-
     ''' <summary>The day view's cell of the appointment at ora, made the active one.</summary>
     Private Function Cella(ora As String) As Cells.Cell
-        Dim c = Colonna(p.Grid5, opA)
+        Dim c = PlannerTests.Colonna(p.Grid5, opA)
         Dim r = Enumerable.Range(1, p.Grid5.RowsCount - 1).Single(Function(i) p.Grid5(i, c + 1).DisplayText = ora)
         p.Grid5.Selection.Focus(New Position(r, c - 2), True)
         Return p.Grid5(r, c - 2)
@@ -101,16 +92,7 @@ Public Class AgendaTests
     ''' <summary>Books with the "+" of operator A's slot at ora, as in the day view.</summary>
     Private Function Prenota(tratt As Integer, ora As String) As Integer
         If p Is Nothing Then ApriPlanner()
-        p.Button2.PerformClick()
-        Dim c = Colonna(p.Grid1, opA)
-        Dim r = Enumerable.Range(1, p.Grid1.RowsCount - 1).First(Function(i) p.Grid1(i, c - 2).DisplayText.StartsWith(ora))
-        p.Grid1.Selection.Focus(New Position(r, c - 1), True)
-        p.CellButton_Click()
-        Dim f = Progetto.Forms.CreateApp
-        f.ClienteCombo.SelectedValue = cliente
-        f.TrattamentoCombo.SelectedValue = tratt
-        f.ComboBox2_SelectedIndexChanged()
-        f.InsButton.PerformClick()
+        PlannerTests.Prenota(p, opA, cliente, tratt, ora)
         Return ModuloAccesso.RecuparaIdentity("Appuntamento")
     End Function
 

@@ -323,6 +323,25 @@ Friend Module Schermi
         Next
     End Sub
 
+    ''' <summary>
+    ''' Works in the first dialog of type T that apri shows modally, then closes it; a failed check
+    ''' inside is raised once the dialog is gone.
+    ''' </summary>
+    Sub NelDialogo(Of T As Form)(apri As Action, azione As Action(Of T))
+        Dim errore As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Using AllApertura(Of T)(Sub(f)
+                                   Try
+                                       azione(f)
+                                   Catch ex As Exception
+                                       errore = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                   End Try
+                                   If Not f.IsDisposed Then f.Close()
+                               End Sub)
+            apri()
+        End Using
+        errore?.Throw()
+    End Sub
+
     ''' <summary>A click on the button cell of a grid row.</summary>
     Sub Clic(grid As DataGridView, colonna As String, riga As Integer)
         GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(colonna).Index, riga)})

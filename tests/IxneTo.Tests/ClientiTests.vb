@@ -62,25 +62,6 @@ Public Class ClientiTests
         Assert.Equal({"Bianchi", "Rossetti"}, Righe(f.DataGridView1, "Cognome"))
     End Sub
 
-    ''' <summary>
-    ''' Works in the first dialog of type T that apri shows modally, then closes it; a failed check
-    ''' inside is raised once the dialog is gone.
-    ''' </summary>
-    Private Shared Sub NelDialogo(Of T As Form)(apri As Action, azione As Action(Of T))
-        Dim errore As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
-        Using Schermi.AllApertura(Of T)(Sub(f)
-                                           Try
-                                               azione(f)
-                                           Catch ex As Exception
-                                               errore = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
-                                           End Try
-                                           If Not f.IsDisposed Then f.Close()
-                                       End Sub)
-            apri()
-        End Using
-        errore?.Throw()
-    End Sub
-
     <Fact>
     Public Sub NuovoClienteSalvatoCompareNellaRicerca()
         Dim f = Ricerca()

@@ -28,18 +28,7 @@ Public Class ManutenzioneTests
 
     ''' <summary>Opens the settings from the main window and works in them while they are open.</summary>
     Friend Shared Sub NelleImpostazioni(azione As Action(Of Impostazioni))
-        Dim errore As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
-        Using Schermi.AllApertura(Of Impostazioni)(Sub(f)
-                                                      Try
-                                                          azione(f)
-                                                      Catch ex As Exception
-                                                          errore = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
-                                                      End Try
-                                                      If Not f.IsDisposed Then f.Close()
-                                                  End Sub)
-            Progetto.Forms.Home.ImpostazioniToolStripMenuItem1.PerformClick()
-        End Using
-        errore?.Throw()
+        Schermi.NelDialogo(Sub() Progetto.Forms.Home.ImpostazioniToolStripMenuItem1.PerformClick(), azione)
     End Sub
 
     ''' <summary>The centre's address, which every save asks for.</summary>

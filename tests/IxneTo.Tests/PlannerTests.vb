@@ -62,23 +62,23 @@ Public Class PlannerTests
         ModuloImpostazioni.OrarioChiusura = orari(1)
     End Sub
 
-    Private Shared Function NuovoCliente(nome As String, cognome As String) As Integer
+    Friend Shared Function NuovoCliente(nome As String, cognome As String) As Integer
         Call New Cliente(nome, cognome, New Date(1990, 1, 1), "", "F", "", "", "", "3331112222", "", "", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
         Return ModuloAccesso.RecuparaIdentity("Cliente")
     End Function
 
-    Private Shared Function NuovoOperatore(nome As String) As Integer
+    Friend Shared Function NuovoOperatore(nome As String) As Integer
         Call New Utente(nome, "Prova", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", nome, "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
         Return ModuloAccesso.RecuparaIdentity("Utenti")
     End Function
 
-    Private Shared Function NuovoTrattamento(nome As String, durata As Integer) As Integer
+    Friend Shared Function NuovoTrattamento(nome As String, durata As Integer) As Integer
         Call New Trattamento(nome, CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), durata, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
         Return ModuloAccesso.RecuparaIdentity("Trattamento")
     End Function
 
     ''' <summary>The hidden column whose row 0 holds the operator ID.</summary>
-    Private Shared Function Colonna(g As Grid, idOp As Integer) As Integer
+    Friend Shared Function Colonna(g As Grid, idOp As Integer) As Integer
         Return Enumerable.Range(0, g.ColumnsCount).Single(Function(c) Not g.Columns(c).Visible AndAlso g(0, c).DisplayText = CStr(idOp))
     End Function
 
@@ -88,7 +88,7 @@ Public Class PlannerTests
     End Function
 
     ''' <summary>Clicks the "+" of the operator's slot at ora in the classic view, then books.</summary>
-    Private Sub Prenota(op As Integer, idCliente As Integer, tratt As Integer, ora As String)
+    Friend Shared Sub Prenota(p As Planner, op As Integer, idCliente As Integer, tratt As Integer, ora As String)
         p.Button2.PerformClick()
         Dim c = Colonna(p.Grid1, op)
         Dim r = Enumerable.Range(1, p.Grid1.RowsCount - 1).First(Function(i) p.Grid1(i, c - 2).DisplayText.StartsWith(ora))
@@ -109,7 +109,7 @@ Public Class PlannerTests
     Public Sub LAppuntamentoStaNellaColonnaDellOperatoreDallInizioPerLaDurata()
         p.Button2.PerformClick()
         Assert.True(p.Grid1Panel.Visible)
-        Prenota(opA, cliente, piega, "10:00")
+        Prenota(p, opA, cliente, piega, "10:00")
         Dim g = p.Grid5
         Dim c = Colonna(g, opA)
         Dim r = RigaGiorno(c, "10:00")
@@ -129,7 +129,7 @@ Public Class PlannerTests
 
     <Fact>
     Public Sub SpostarloSalvaIlNuovoOrarioELOperatore()
-        Prenota(opA, cliente, piega, "10:00")
+        Prenota(p, opA, cliente, piega, "10:00")
         Dim c = Colonna(p.Grid5, opA)
         p.Grid5.Selection.Focus(New Position(RigaGiorno(c, "10:00"), c - 2), True)
         p.SpostaAppuntamentoContext()
@@ -148,19 +148,19 @@ Public Class PlannerTests
 
     <Fact>
     Public Sub UnAppuntamentoSovrappostoPerLaStessaOperatriceERifiutato()
-        Prenota(opA, cliente, piega, "10:00")
+        Prenota(p, opA, cliente, piega, "10:00")
         Dim altro = NuovoCliente("Marta", "Bianchi")
         ' 09:45 is free, but 45 minutes run into the 10:00 appointment.
-        Prenota(opA, altro, colore, "09:45")
+        Prenota(p, opA, altro, colore, "09:45")
         Assert.True(FunzioniFormMDI.VerificaFormAperto("CreateApp"))
         Progetto.Forms.CreateApp.Close()
-        Prenota(opB, altro, colore, "09:45")
+        Prenota(p, opB, altro, colore, "09:45")
         Assert.Equal({opA, opB}, Appuntamenti().Select(Function(a) CInt(a("Operatrice"))).OrderBy(Function(o) o))
     End Sub
 
     <Fact>
     Public Sub EditAppCambiaTrattamentoEFine()
-        Prenota(opA, cliente, piega, "10:00")
+        Prenota(p, opA, cliente, piega, "10:00")
         Dim c = Colonna(p.Grid5, opA)
         p.Grid5.Selection.Focus(New Position(RigaGiorno(c, "10:00"), c - 2), True)
         p.ModificaClick(Nothing, EventArgs.Empty)

@@ -93,40 +93,22 @@ Public Class SchermatePlannerTests
 
     <Fact>
     Public Sub LaPrenotazioneConVenditaProvvisoriaERiportataDaIncassare()
-        Call New Utente("Giulia", "Prova", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", "Giulia", "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
-        Dim op = ModuloAccesso.RecuparaIdentity("Utenti")
-        Call New Cliente("Anna", "Rossi", New Date(1990, 1, 1), "", "F", "", "", "", "3331112222", "", "", "", "", "", "", "", "", "", ModuloAccesso.CentroUtente).addnewcliente(False)
-        Dim cliente = ModuloAccesso.RecuparaIdentity("Cliente")
+        Dim op = PlannerTests.NuovoOperatore("Giulia")
+        Dim cliente = PlannerTests.NuovoCliente("Anna", "Rossi")
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()
-        Call New Trattamento("Piega", CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 30, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
-        Dim piega = ModuloAccesso.RecuparaIdentity("Trattamento")
+        Dim piega = PlannerTests.NuovoTrattamento("Piega", 30)
         Dim p = Progetto.Forms.Planner
         Using New Messaggi(DialogResult.Yes)
             p.Show()
             Application.DoEvents()
             p.DateTimePicker1.Value = Today.AddDays(8 - Today.DayOfWeek)
-            ' The "+" of the operator's 10:00 slot in the classic view, then CreateApp books.
-            p.Button2.PerformClick()
-            Dim c = Colonna(p.Grid1, op)
-            Dim r = Enumerable.Range(1, p.Grid1.RowsCount - 1).First(Function(i) p.Grid1(i, c - 2).DisplayText.StartsWith("10:00"))
-            p.Grid1.Selection.Focus(New Position(r, c - 1), True)
-            p.CellButton_Click()
-            Dim f = Progetto.Forms.CreateApp
-            f.ClienteCombo.SelectedValue = cliente
-            f.TrattamentoCombo.SelectedValue = piega
-            f.ComboBox2_SelectedIndexChanged()
-            f.InsButton.PerformClick()
+            PlannerTests.Prenota(p, op, cliente, piega, "10:00")
         End Using
         Dim g = p.Grid5
-        Dim c5 = Colonna(g, op)
+        Dim c5 = PlannerTests.Colonna(g, op)
         Dim cella = Enumerable.Range(1, g.RowsCount - 1).Select(Function(i) g(i, c5 - 2)).First(Function(x) x IsNot Nothing AndAlso x.DisplayText.Contains("Rossi Anna"))
         Assert.Contains("da incassare", cella.DisplayText, StringComparison.OrdinalIgnoreCase)
         Assert.Contains("provvisori", cella.ToolTipText, StringComparison.OrdinalIgnoreCase)
     End Sub
-
-    ''' <summary>The hidden column whose row 0 holds the operator ID.</summary>
-    Private Shared Function Colonna(g As Grid, idOp As Integer) As Integer
-        Return Enumerable.Range(0, g.ColumnsCount).Single(Function(c) Not g.Columns(c).Visible AndAlso g(0, c).DisplayText = CStr(idOp))
-    End Function
 
 End Class

@@ -37,8 +37,9 @@ Public Module Archivio
     ''' Creates the tables missing from the store; the host runs it at start. What the vendor's server
     ''' offers for the released program is put in where missing: the empty database of a new
     ''' installation (update/IxneTo/IxneTo.zip, a database file made from the program's schema), the
-    ''' setup beside it and the software rows of the program's editions, with the build's version and
-    ''' the setup's address on this host's port.
+    ''' setup beside it with its variant for the portable program (_USB, which that one asks for) and
+    ''' the software rows of the program's editions, with the build's version and the setup's address
+    ''' on this host's port.
     ''' </summary>
     Public Sub Prepara(porta As String)
         Esegui(Schema)
@@ -51,8 +52,10 @@ Public Module Archivio
                 cmd.ExecuteNonQuery()
             End Using
         End If
-        Dim setup = IO.Path.Combine(CartellaDati, "update", "IxneTo", "IxneTo - setup.exe")
-        If Not IO.File.Exists(setup) Then IO.File.Copy(IO.Path.Combine(sito, "..", "IxneToSetup", "bin", "IxneToSetup.exe"), setup)
+        For Each nome In {"IxneTo - setup.exe", "IxneTo - setup_USB.exe"}
+            Dim setup = IO.Path.Combine(CartellaDati, "update", "IxneTo", nome)
+            If Not IO.File.Exists(setup) Then IO.File.Copy(IO.Path.Combine(sito, "..", "IxneToSetup", "bin", "IxneToSetup.exe"), setup)
+        Next
         For Each id In {"8", "10", "12"}
             Esegui("INSERT INTO Software(id, versione, link) SELECT @p0, @p1, @p2 WHERE NOT EXISTS (SELECT 1 FROM Software WHERE id = @p0)",
                    id, GetType(Archivio).Assembly.GetName().Version.ToString(), "http://127.0.0.1:" & porta & "/update/IxneTo/IxneTo%20-%20setup.exe")

@@ -44,12 +44,13 @@ Namespace System.Data.SqlServerCe
 
         ''' <summary>
         ''' The value as SQLite stores it: NULL for Nothing, dates as text 'yyyy-MM-dd HH:mm:ss',
-        ''' Boolean as 1/0, enums as integers, Decimal as a double. A DbType set by the caller converts
-        ''' the value first.
+        ''' Boolean as 1/0 and so the strings 'True'/'False' (the bit values, as in the text of a query),
+        ''' enums as integers, Decimal as a double. A DbType set by the caller converts the value first.
         ''' </summary>
         Friend Function PerSqlite() As Object
-            Dim v = Value
+            Dim v = Value, bit As Boolean
             If v Is Nothing OrElse IsDBNull(v) Then Return DBNull.Value
+            If TypeOf v Is String AndAlso Boolean.TryParse(CStr(v), bit) Then v = bit
             If _tipoDato Then
                 ' As ADO.NET converts it: True is 1 (VB's CDbl/CLng would give -1).
                 If TypeOf v Is Boolean Then v = If(CBool(v), 1, 0)

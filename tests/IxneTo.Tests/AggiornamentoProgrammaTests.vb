@@ -32,8 +32,20 @@ Public Class AggiornamentoProgrammaTests
     ''' </summary>
     <Fact>
     Public Sub AggiornaScaricaIlSetupPubblicatoLoAvviaEChiudeIlProgramma()
+        Aggiorna("IxneTo - setup.exe")
+    End Sub
+
+    ''' <summary>The portable program (lang.ns beside it) downloads and starts the setup's portable variant.</summary>
+    <Fact>
+    Public Sub PortatileScaricaIlSetupUSBELoAvvia()
+        ModuloAccesso.LockPremium.IxneTo_USB = True
+        Aggiorna("IxneTo - setup_USB.exe")
+    End Sub
+
+    ''' <summary>Updates from the main window: the setup downloaded is the server's file of that name, started once.</summary>
+    Private Sub Aggiorna(setupPubblicato As String)
         Progetto.Forms.Home.AggiornaIxneToToolStripMenuItem.PerformClick()
-        Assert.Equal(File.ReadAllBytes(Path.Combine(servizio.Dati, "update", "IxneTo", "IxneTo - setup.exe")), File.ReadAllBytes(scaricato))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(servizio.Dati, "update", "IxneTo", setupPubblicato)), File.ReadAllBytes(scaricato))
         Dim setup = Process.GetProcesses().Where(Function(p) RigaDiComando(p).Contains("IxneTo_-_Update.exe") AndAlso RigaDiComando(p).Contains(Path.GetTempPath())).ToList()
         setup.ForEach(Sub(p) p.Kill())
         Assert.Single(setup)

@@ -3,7 +3,8 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' bkp.exe, which Home starts when the program closes, run on a fresh database in a folder of its
-''' own as the program's folder. The message boxes it shows are counted and closed.
+''' own as the program's folder. The message boxes it shows are counted and closed. And the
+''' folder for the copies as the settings save it.
 ''' </summary>
 Public Class BackupTests
     Implements IDisposable
@@ -58,6 +59,34 @@ Public Class BackupTests
         bkp.Avvio.EseguiBackup(cartella)
         Assert.Empty(Directory.GetFiles(destinazione))
         Assert.Equal(1, avvisi)
+    End Sub
+
+    ''' <summary>
+    ''' The desktop (the default folder) chosen in the settings in place of a folder of one's own is
+    ''' what they read back. The settings window is modal: the closing of modal windows above is
+    ''' stopped and the program's boxes are answered as in the other settings tests.
+    ''' </summary>
+    <Fact>
+    Public Sub CartellaPredefinitaSceltaNelleImpostazioniRiletta()
+        risposte.Stop()
+        Dim impostazioni = Avvio.FotoImpostazioni()
+        ModuloAccesso.Conn.ConnectionString = "Data Source=" & Path.Combine(cartella, "IxneTo.sdf")
+        Dim esci = Schermi.AccediAdmin()
+        Try
+            ModuloAccesso.LockPremium.Backup_USB = True
+            Using New Messaggi()
+                ManutenzioneTests.NelleImpostazioni(Sub(f)
+                                                        Assert.True(f.BackCustomPathRadio.Checked)
+                                                        ManutenzioneTests.Indirizzo(f)
+                                                        f.BackPathDefaultRadio.Checked = True
+                                                        f.Button1.PerformClick()
+                                                    End Sub)
+            End Using
+            ManutenzioneTests.NelleImpostazioni(Sub(f) Assert.True(f.BackPathDefaultRadio.Checked))
+        Finally
+            esci()
+            impostazioni()
+        End Try
     End Sub
 
 End Class

@@ -4,15 +4,16 @@ Public Class PrenotazioneDialog
 
     ''' <summary>
     ''' Set to False while a message box is open, because the box takes focus and would otherwise
-    ''' trigger Deactivate and close the dialog.
+    ''' trigger Deactivate and close the dialog. Also set to False once the totals are updated, so
+    ''' a Deactivate that comes on closing does not update them twice.
     ''' </summary>
     Dim _closepermission As Object = True
     Friend _totalePassato As Decimal = 0 'totale del conto
 
 
     ''' <summary>
-    ''' Losing focus refreshes the parent's totals and closes the dialog, since it has no border or
-    ''' control box.
+    ''' Losing focus, or the OK button, refreshes the parent's totals and closes the dialog, since it
+    ''' has no border or control box.
     ''' </summary>
     Private Sub Form_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
 
@@ -29,6 +30,7 @@ Public Class PrenotazioneDialog
 
             End If
 
+            _closepermission = False
             Me.Close()
 
         End If
@@ -115,7 +117,7 @@ Public Class PrenotazioneDialog
 
         End If
 
-        Me.Close()
+        Form_Deactivate(sender, e)
 
     End Sub
 

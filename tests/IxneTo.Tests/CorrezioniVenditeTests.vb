@@ -4,7 +4,8 @@ Imports Progetto = IxneTo.My.MyProject
 
 ''' <summary>
 ''' Sales on a fresh database, through the forms a user works with: a product picked on a sale and
-''' on a quote, a repeated receipt number, a fixed price for a client, the operator of a fiche.
+''' on a quote, a repeated receipt number, a fixed price for a client, the operator of a fiche, a
+''' partial booking on a walk-in sale.
 ''' </summary>
 <Collection("Programma")>
 Public Class CorrezioniVenditeTests
@@ -141,6 +142,32 @@ Public Class CorrezioniVenditeTests
         End Using
         Assert.Equal(op, CInt(New fiches_ogg().returndt().Rows.Cast(Of DataRow).Single()("idOp")))
     End Sub
+
+    <Fact>
+    Public Sub LaPrenotazioneParzialeSiToglieDalVersato()
+        ModuloAccesso.LockPremium.moduloFrienPay = True
+        Dim cl = Correzioni.NuovoCliente("Anna", "Rossi")
+        Dim tr = Correzioni.NuovoTrattamento("Massaggio", 73.77D) ' 90 with VAT at 22%
+        Call New Utente("Giulia", "Prova", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", "Giulia", "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
+        ' A walk-in sale, 20 of it booked from the partial booking dialog.
+        Progetto.Forms.Home.ArriviDirettiButton.PerformClick()
+        Dim v = Progetto.Forms.add_arr_dir
+        v.ComboBox1.SelectedValue = cl
+        v.ComboBox2.SelectedValue = tr & "-0"
+        v.ComboBox3.SelectedValue = ModuloAccesso.RecuparaIdentity("Utenti")
+        v.Button3.PerformClick()
+        Assert.Equal("90", v.TotaleText.Text)
+        v.PrenotazioneButton.PerformClick()
+        Dim d = Progetto.Forms.PrenotazioneDialog
+        d.TotaleText.Text = "20"
+        d.Button1.PerformClick()
+        Using New Messaggi()
+            v.Button2.PerformClick()
+        End Using
+        Dim vendita As New Acq
+        vendita.LoadFromID(ModuloAccesso.RecuparaIdentity("Acq"))
+        Assert.Equal({70D, 20D}, {vendita.Versato, vendita.AmiciziaValue})
+    End Sub
 End Class
 
 ''' <summary>
@@ -151,7 +178,7 @@ Friend Module Correzioni
 
     ''' <summary>Opens the main window on a fresh database; the returned action closes every window and puts back what it changed.</summary>
     Function Stato() As Action
-        Dim utente = ModuloAccesso.UtenteLoggato, centro = ModuloAccesso.CentroUtente, intro = ModuloImpostazioni.SkipIntro
+        Dim utente = ModuloAccesso.UtenteLoggato, centro = ModuloAccesso.CentroUtente, intro = ModuloImpostazioni.SkipIntro, licenze = Schermi.FotoLicenze()
         TestDb.Apri()
         dtPublic._DtProdPublic = Nothing : dtPublic._DtTrattPublic = Nothing : dtPublic._DtPromoPublic = Nothing
         dtPublic._dtClientiPublic = Nothing : dtPublic._DtAcqPublic = Nothing : dtPublic._dtOpPublic = Nothing
@@ -169,6 +196,7 @@ Friend Module Correzioni
                    ModuloAccesso.UtenteLoggato = utente
                    ModuloAccesso.CentroUtente = centro
                    ModuloImpostazioni.SkipIntro = intro
+                   licenze()
                End Sub
     End Function
 
@@ -182,9 +210,9 @@ Friend Module Correzioni
         Return ModuloAccesso.RecuparaIdentity("Cliente")
     End Function
 
-    Function NuovoTrattamento(nome As String) As Integer
+    Function NuovoTrattamento(nome As String, Optional prezzo As Decimal = 50D) As Integer
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()
-        Call New Trattamento(nome, CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 30, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
+        Call New Trattamento(nome, CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 30, prezzo, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
         dtPublic._DtTrattPublic = Nothing
         Return ModuloAccesso.RecuparaIdentity("Trattamento")
     End Function

@@ -99,4 +99,34 @@ Public Class CorrezioniClientiTests
         End Using
         Assert.Empty(Application.OpenForms.OfType(Of ConsensoInformato))
     End Sub
+
+    ''' <summary>
+    ''' The sold items of a client (Home's sold-items button) saved for signing: the file on the
+    ''' desktop is written from the template beside the program and lists the session still available.
+    ''' </summary>
+    <Fact>
+    Public Sub IlVendutoDelClienteSiSalvaDalModello()
+        Dim id = Correzioni.NuovoCliente("Bea", "Verdi")
+        Dim tr = Correzioni.NuovoTrattamento("Pulizia viso")
+        Call New Acq(Today, 50D, 0, 61D, True, New Cliente With {.ID = id}, "Contanti", "", 22D, "1", False, False, False, "Pulizia viso", "", 0, 0).AddToDb(False)
+        Call New Acquisto(CStr(tr), Today, New Promo With {.ID = 0}, False, ModuloAccesso.RecuparaIdentity("Acq"), 50D).AddToDb(True)
+        Call New AcqTr(New Trattamento With {.ID = tr}, New Promo, New Appuntamento, New Acquisto With {.ID = ModuloAccesso.RecuparaIdentity("Acquisti")}).AddToDB()
+        Progetto.Forms.Home.ListaAcquistiButton.PerformClick()
+        Dim g = Progetto.Forms.GiacenzaCliente
+        g.DataGridView2.Rows(0).Selected = True
+        Schermi.Evento(g.DataGridView2, "OnCellClick", New DataGridViewCellEventArgs(0, 0))
+        ' The program reads its templates beside the running executable, here the test host; the
+        ' tests' output holds them.
+        Dim modelli = Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Modelli")).FullName
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Modelli", "FirmaTratt.xlsx"), Path.Combine(modelli, "FirmaTratt.xlsx"), True)
+        Dim xlsx = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Consenso informato - Verdi Bea.xlsx")
+        File.Delete(xlsx)
+        Using New Messaggi(DialogResult.No)
+            g.Button2.PerformClick()
+        End Using
+        Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+            Dim foglio = p.Workbook.Worksheets(1)
+            Assert.Equal({"Verdi Bea", "Pulizia viso"}, {foglio.Cells(3, 1).Text, foglio.Cells(3, 2).Text})
+        End Using
+    End Sub
 End Class

@@ -261,15 +261,11 @@ Partial Public Class Planner
                 ' RunWorkerAsync throws on a busy worker, so a run still in progress is left to
                 ' finish and fill the grid itself.
                 If BackgroundWorker2.IsBusy <> True Then
-                    ' Clearing the columns first stops the VIS and MOD button columns from being
-                    ' added twice when the tab is entered again.
-                    DataGridView1.Columns.Clear()
                     ProgressBar1.Visible = True
                     BackgroundWorker2.RunWorkerAsync()
                 End If
 
                 If BackgroundWorker3.IsBusy <> True Then
-                    DataGridView3.Columns.Clear()
                     ProgressBar2.Visible = True
                     BackgroundWorker3.RunWorkerAsync()
                 End If
@@ -283,6 +279,11 @@ Partial Public Class Planner
     ''' </summary>
     Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         ProgressBar1.Visible = False
+        ' Clearing the columns first stops the VIS and MOD button columns from being added twice
+        ' when the tab is entered again. It is done right before the new binding: on Mono a grid
+        ' left without columns while the data loads throws when painted, once a click on a
+        ' button has moved its first shown column.
+        DataGridView1.Columns.Clear()
         DataGridView1.DataSource = dtChiDevePagare
         If DataGridView1.Columns.Count = 0 Then Exit Sub
         formatta(DataGridView1)
@@ -322,6 +323,7 @@ Partial Public Class Planner
     Private Sub BackgroundWorker3_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
         ProgressBar2.Visible = False
         Dim pagamento As String = My.Resources.planner_61
+        DataGridView3.Columns.Clear()
         DataGridView3.DataSource = dtChiDevePagareParz
         ' No columns means no data, so the notice is shown instead of the grid.
         If DataGridView3.Columns.Count = 0 Then
@@ -363,6 +365,63 @@ Partial Public Class Planner
         Else
             AvvisoIncLabel.Visible = False
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The VIS and MOD buttons of both grids, as in SituazioneVendite. MOD takes the payment of a
+    ''' sale still to be collected through its appointment, as "Registra incasso" does, shows a
+    ''' settled sale and edits any other; VIS shows the appointments of the sale.
+    ''' </summary>
+    Private Sub ChiDevePagare_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick, DataGridView3.CellContentClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        Dim riga As DataGridViewRow = CType(sender, DataGridView).Rows(e.RowIndex)
+        ' The same test that labels the MOD button "Incassa".
+        Dim daIncassare As Boolean = CStr(riga.Cells("Acquisto").FormattedValue).Contains(My.Resources.planner_63)
+        Select Case CType(sender, DataGridView).Columns(e.ColumnIndex).Name
+            Case "MOD"
+                If daIncassare Then
+                    Dim app As New Appuntamento
+                    app.CaricaDati(CInt(riga.Cells("idApp").Value))
+                    RegistraIncassoSingolo(app)
+                ElseIf riga.Cells("Saldo").Value = 0 Then
+                    ApriForm(DettagliVendita, Home)
+                    DettagliVendita.versato = riga.Cells("Versato").Value
+                    DettagliVendita.AcqCaricato.LoadFromID(riga.Cells("ID").Value)
+                    DettagliVendita.loadinform()
+                Else
+                    ApriForm(ModificaAcquisto, Home)
+                    ModificaAcquisto._Acquisto.LoadFromID(riga.Cells("ID").Value)
+                    ModificaAcquisto.Versato = riga.Cells("Versato").Value
+                    ModificaAcquisto.DaversareLabel.Text = My.Resources.situazionevendite_20 & " " & riga.Cells("Saldo").FormattedValue
+                    ModificaAcquisto.VersatoLabel.Text = My.Resources.situazionevendite_21 & " " & riga.Cells("Versato").FormattedValue
+                    ModificaAcquisto.TextBox1.Text = CStr(riga.Cells("Acquisto").FormattedValue)
+                    ModificaAcquisto.loadinform(False)
+                End If
+            Case "VIS"
+                GiacenzaCliente.clear = False
+                If daIncassare Then
+                    ' A sale to be collected shows the client's appointments for its treatment.
+                    If IsDBNull(riga.Cells("Trattamento").Value) Then
+                        MsgBox(My.Resources.situazionevendite_22, 48)
+                        Exit Sub
+                    End If
+                    ApriForm(GiacenzaCliente, Home)
+                    GiacenzaCliente.gruppoLaterale.Visible = False
+                    GiacenzaCliente.Button2.Visible = False
+                    GiacenzaCliente.GroupBox2.Location = New System.Drawing.Point(8, 8)
+                    GiacenzaCliente.GroupBox2.Size = New System.Drawing.Size(705, 555)
+                    GiacenzaCliente.Label1.Visible = False
+                    GiacenzaCliente.Label7.Visible = False
+                    GiacenzaCliente.DataGridView3.Visible = False
+                    SituazioneCliente.ClienteCaricato = New Cliente With {.ID = riga.Cells("ID_Cliente").Value}
+                    SituazioneCliente.LoadAppuntamentiClientiAssociabili(GiacenzaCliente.DataGridView3, riga.Cells("Trattamento").Value, If(CStr(riga.Cells("idPromo").FormattedValue) <> "", CInt(riga.Cells("idPromo").Value), 0), False, True)
+                    GiacenzaCliente.GroupBox2.Text = My.Resources.situazionevendite_23
+                Else
+                    ApriForm(GiacenzaCliente, Home)
+                    SituazioneCliente.AppuntamentiAcquisto(GiacenzaCliente.DataGridView1, riga.Cells("ID").Value, False, False, False)
+                End If
+                GiacenzaCliente.DataGridView3.ClearSelection()
+        End Select
     End Sub
 
     Private Sub BackgroundWorker2_DoWork() Handles BackgroundWorker2.DoWork

@@ -6,7 +6,8 @@ Imports Progetto = IxneTo.My.MyProject
 ''' The planner on a fresh database with two operators, driven as a user would: a booking made
 ''' from the day view's "+" and CreateApp appears in its operator's column, moves to another
 ''' operator and time, refuses an overlapping booking for the same operator, and changes treatment
-''' and end in EditApp. Every message box is answered Yes.
+''' and end in EditApp. The "who must pay" tab lists today's unpaid booking, also when entered
+''' again, and its button takes the payment. Every message box is answered Yes.
 ''' </summary>
 <Collection("Programma")>
 Public Class PlannerTests
@@ -52,7 +53,7 @@ Public Class PlannerTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each nome In {"EditApp", "CreateApp", "Planner"}
+        For Each nome In {"NuovaFattura", "EditApp", "CreateApp", "Planner", "Home"}
             FunzioniFormMDI.VerificaEChiudiFormAperto(nome)
         Next
         risposte.Dispose()
@@ -178,6 +179,54 @@ Public Class PlannerTests
         Assert.Equal("11:15", p.ReturnFineApp(app, dt, True))
         ' The provisional sale follows the new treatment.
         Assert.Equal(CStr(colore), New Acquisto().ReturnDTTot("main").Select("ID_Acq=" & app("ID_Acq")).Single()("BLOG"))
+    End Sub
+
+    ''' <summary>
+    ''' Enters the "who must pay" tab from the main one and waits for its lists; the first one is
+    ''' drawn while it loads, as the screen does.
+    ''' </summary>
+    Private Sub EntraInChiDevePagare()
+        p.TabControl1.SelectedTab = p.PrincipalePAge
+        p.TabControl1.SelectedTab = p.TabControl1.TabPages("ChiDevePagareTabPage")
+        Using b As New Drawing.Bitmap(p.DataGridView1.Width, p.DataGridView1.Height)
+            p.DataGridView1.DrawToBitmap(b, p.DataGridView1.ClientRectangle)
+        End Using
+        Mani.Attendi(Function() Not p.ProgressBar1.Visible AndAlso Not p.ProgressBar2.Visible)
+    End Sub
+
+    ''' <summary>Books today at 10:00 and enters the "who must pay" tab.</summary>
+    Private Function ChiDevePagare() As Integer
+        p.DateTimePicker1.Value = Today
+        Prenota(p, opA, cliente, piega, "10:00")
+        EntraInChiDevePagare()
+        Return ModuloAccesso.RecuparaIdentity("Appuntamento")
+    End Function
+
+    <Fact>
+    Public Sub ChiDevePagareRiapertoRestaPieno()
+        ChiDevePagare()
+        ' Pressing the row's button makes its cell the current one.
+        p.DataGridView1.CurrentCell = p.DataGridView1("MOD", 0)
+        EntraInChiDevePagare()
+        Assert.Equal(1, p.DataGridView1.RowCount)
+        Assert.Equal("Incassa", p.DataGridView1("MOD", 0).FormattedValue)
+        Assert.Equal(1, p.DataGridView3.Columns.Cast(Of DataGridViewColumn).Count(Function(c) c.Name = "MOD"))
+    End Sub
+
+    <Fact>
+    Public Sub IncassaDiChiDevePagareSaldaLaVenditaDellAppuntamento()
+        Dim id = ChiDevePagare()
+        ' The main window, in which the program opens the sale.
+        Schermi.ApriHome()
+        Schermi.Clic(p.DataGridView1, "MOD", 0)
+        Dim f = Progetto.Forms.NuovaFattura
+        Assert.True(f.Visible)
+        Assert.Equal(id, f.app.ID)
+        Using m As New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+            Application.DoEvents()
+        End Using
+        Assert.False(CBool(New SQLQuery().RestituisciDataTable("SELECT Acq.Provvisorio FROM Acq INNER JOIN Appuntamento ON Appuntamento.ID_Acq = Acq.ID WHERE Appuntamento.ID=" & id).Rows(0)(0)))
     End Sub
 
 End Class

@@ -55,7 +55,6 @@ Partial Class ClientiSettings
         Me.Button1.TabIndex = 43
         Me.Button1.Text = "Salva"
         Me.Button1.UseVisualStyleBackColor = False
-        Me.Button1.Visible = False
         '
         'AnnullaButton
         '

@@ -16,6 +16,7 @@ Public Class ClientiSettings
             ' The form closes only if saving succeeded; on error the message shows and the form
             ' stays open.
             CaricaDatiImpostazioni(New SqlServerCe.SqlCeConnection(Conn.ConnectionString))
+            Home.AddClToolStripButton.Visible = _showNuovoClienteInMenu
             Me.Close()
         Catch ex As Exception
             MsgBox(ex.Message, 48)

@@ -17,6 +17,7 @@ Public Class AssistenzaTests
     Private ReadOnly nomePrima As String = ModuloImpostazioni.NomeCliente
     Private ReadOnly pivaPrima As String = ModuloImpostazioni.PIVA
     Private ReadOnly logSmsPrima As String = GatewaySMS.LogInviiTxt._path
+    Private ReadOnly gatewayPrima As Object() = {ModuloImpostazioni.smsGatewayActive, ModuloImpostazioni.GatewaySmsIP}
 
     Public Sub New(s As ServizioCalvoDor)
         servizio = s
@@ -31,6 +32,7 @@ Public Class AssistenzaTests
         ModuloImpostazioni.NomeCliente = nomePrima
         ModuloImpostazioni.PIVA = pivaPrima
         GatewaySMS.LogInviiTxt._path = logSmsPrima
+        ModuloImpostazioni.smsGatewayActive = gatewayPrima(0) : ModuloImpostazioni.GatewaySmsIP = gatewayPrima(1)
     End Sub
 
     ''' <summary>The centre's name and VAT number, as the first login's form and the settings save them.</summary>
@@ -225,6 +227,24 @@ Public Class AssistenzaTests
         End Using
         Dim inviato = servizio.Archivio("SELECT destinatario, testo FROM SmsInviati WHERE canale='gateway'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"3331234567", "SMS di prova inviato dal gestionale."}, {CStr(inviato("destinatario")), CStr(inviato("testo"))})
+    End Sub
+
+    ''' <summary>
+    ''' Sends one after the other, each after the check of the phone as the reminders, birthdays and
+    ''' marketing make it, all reach the phone.
+    ''' </summary>
+    <Fact>
+    Public Sub TreSmsDiFilaArrivanoTuttiAlGateway()
+        Schermi.ApriHome()
+        ModuloAccesso.LockPremium.moduloSmsGateway = True
+        ModuloImpostazioni.smsGatewayActive = True : ModuloImpostazioni.GatewaySmsIP = "127.0.0.1"
+        Using New Messaggi()
+            For i = 1 To 3
+                Assert.True(GatewaySMS.UniversalSend.smsUniversalFunction.universalCheck(1))
+                Assert.True(GatewaySMS.UniversalSend.smsUniversalFunction.universalSendSms("Promemoria " & i, "333 7654321"))
+            Next
+        End Using
+        Assert.Equal({"Promemoria 1", "Promemoria 2", "Promemoria 3"}, servizio.Archivio("SELECT testo FROM SmsInviati WHERE destinatario='3337654321' ORDER BY id").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
 
     ''' <summary>The SMS account the vendor keeps for the centre's VAT number, with its credit.</summary>

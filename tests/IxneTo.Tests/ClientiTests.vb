@@ -13,6 +13,7 @@ Public Class ClientiTests
     Private ReadOnly esci As Action
     Private ReadOnly modelloPrima As Drawing.Image = ModuloImpostazioni.gdprImage
     Private ReadOnly punteggiPrima As DataTable = modSchedaCl._dtModuloSchedaClientiPublic
+    Private ReadOnly nuovoClientePrima As Boolean = ModuloImpostazioni._showNuovoClienteInMenu
     Private ReadOnly edizionePrima As New Software(IxneTo.Update.SW.ID, IxneTo.Update.SW.NomeSoft, IxneTo.Update.SW.Version, IxneTo.Update.SW.Destination)
 
     Public Sub New()
@@ -27,6 +28,7 @@ Public Class ClientiTests
         ModuloImpostazioni.gdprImage = modelloPrima
         modSchedaCl._dtModuloSchedaClientiPublic = punteggiPrima
         IxneTo.Update.SW = edizionePrima
+        ModuloImpostazioni._showNuovoClienteInMenu = nuovoClientePrima
     End Sub
 
     Private Shared Function NuovoCliente(nome As String, cognome As String, telefono As String) As Integer
@@ -60,6 +62,19 @@ Public Class ClientiTests
         Assert.Equal({"Rossetti"}, Righe(f.DataGridView1, "Cognome"))
         f.CognomeText.Text = ""
         Assert.Equal({"Bianchi", "Rossetti"}, Righe(f.DataGridView1, "Cognome"))
+    End Sub
+
+    ''' <summary>The list's own settings put the "new client" shortcut in the main window's toolbar.</summary>
+    <Fact>
+    Public Sub ImpostazioniDeiClientiMostranoNuovoClienteNellaBarra()
+        Dim f = Ricerca()
+        Assert.False(Progetto.Forms.Home.AddClToolStripButton.Available)
+        NelDialogo(Of ClientiSettings)(AddressOf f.impostazioniButton.PerformClick,
+                                       Sub(s)
+                                           s.nuovoClienteCheckBox.Checked = True
+                                           s.Button1.PerformClick()
+                                       End Sub)
+        Assert.True(Progetto.Forms.Home.AddClToolStripButton.Available)
     End Sub
 
     <Fact>

@@ -22,12 +22,13 @@ Public Module SMSGatewayModule
         Try
 
             httpRequest.Timeout = 5000
-            Dim httpResponse As WebResponse = httpRequest.GetResponse()
+            Using httpResponse As WebResponse = httpRequest.GetResponse()
 
-            If Not IsNothing(httpResponse) Then
-                LogInviiTxt.Write(System.Reflection.MethodBase.GetCurrentMethod.Name & ": " & gatewayAddr & " -> True")
-                Return True
-            End If
+                If Not IsNothing(httpResponse) Then
+                    LogInviiTxt.Write(System.Reflection.MethodBase.GetCurrentMethod.Name & ": " & gatewayAddr & " -> True")
+                    Return True
+                End If
+            End Using
 
         Catch errore As WebException
 
@@ -81,7 +82,8 @@ Public Module SMSGatewayModule
             ' Any response within 3 seconds counts as sent, whatever its content. Any exception
             ' shows a message box and returns False.
             request.Timeout = 3000
-            Dim response As WebResponse = request.GetResponse()
+            Using response As WebResponse = request.GetResponse()
+            End Using
             request.Abort()
             errorCheck = True
 

@@ -20,9 +20,10 @@ Public Class Notifica2
     End Sub
 
     Public Sub CaricaNotifiche() Handles Me.Shown
-        ' Empties the grid while the list is rebuilt; RunWorkerCompleted recreates the columns
-        ' from the DataTable.
-        DataGridView1.Columns.Clear()
+        ' Empties the bound list while it is rebuilt, keeping the columns: Mono paints a grid left
+        ' scrolled to its link column (as a click on it leaves it) out of range once the columns
+        ' are gone. RunWorkerCompleted recreates the columns from the new DataTable.
+        If Not IsNothing(_dtDaRestituire) Then _dtDaRestituire.Clear()
         ProgressBar1.Visible = True
         ' RunWorkerAsync throws InvalidOperationException while the worker is busy, so this must
         ' not run again before RunWorkerCompleted.

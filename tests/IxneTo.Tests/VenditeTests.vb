@@ -290,6 +290,48 @@ Public Class VenditeTests
     End Sub
 
     ''' <summary>
+    ''' The panel shown at Home's start lists the appointments of past days still to be charged: one
+    ''' hidden there leaves the list, which is read again, and "Registra incasso" on the other opens
+    ''' the sale window with the booking's line; saving records the payment.
+    ''' </summary>
+    <Fact>
+    Public Sub IlPannelloDaIncassareRegistraLIncassoDellaPrenotazione()
+        Dim tr = NuovoTrattamento("Pulizia viso", 50D)
+        Dim app = Provvisorio(NuovoCliente("Anna", "Rossi"), tr, Today.AddDays(-2))
+        Provvisorio(NuovoCliente("Marta", "Bianchi"), tr, Today.AddDays(-2))
+        ' Home's start, with the sales not yet read as a new start finds them.
+        dtPublic._DtAcqPublic = Nothing
+        Progetto.Forms.Home.IntroIxneTo()
+        Application.DoEvents()
+        Dim n = Progetto.Forms.Notifica2
+        ' Clicks the client's link once the list is loaded (the click makes its cell the current
+        ' one), answers the dialog with tasto, and returns the messages shown meanwhile.
+        Dim scegli = Function(cliente As String, tasto As Func(Of DialogoNotifica, Button))
+                         Do While n.ProgressBar1.Visible
+                             Application.DoEvents()
+                         Loop
+                         Dim riga = n.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("link").Value).Contains(cliente)).Index
+                         n.DataGridView1.CurrentCell = n.DataGridView1("link", riga)
+                         Using m As New Messaggi(DialogResult.OK), t = Schermi.AllApertura(Of DialogoNotifica)(Sub(d) tasto(d).PerformClick())
+                             Schermi.Clic(n.DataGridView1, "link", riga)
+                             n.Refresh()
+                             Application.DoEvents()
+                             Return m.Testi
+                         End Using
+                     End Function
+        Assert.Equal({"Vendita annullata con successo!"}, scegli("Bianchi", Function(d) d.IgnoraButton))
+        Assert.Empty(scegli("Rossi", Function(d) d.SiButton))
+        Dim f = Progetto.Forms.NuovaFattura
+        Assert.Equal({"Pulizia viso", "61,00"}, {CStr(f.DataGridView1("Descrizione", 0).Value), CDec(f.DataGridView1("PrezzoTot", 0).Value).ToString("0.00")})
+        Using m As New Messaggi(DialogResult.Yes)
+            f.SalvaButton.PerformClick()
+            Assert.Contains("Incasso registrato correttamente!", m.Testi)
+        End Using
+        Dim acq = Leggi("SELECT Acq.* FROM Acq INNER JOIN Appuntamento ON Appuntamento.ID_Acq = Acq.ID WHERE Appuntamento.ID=" & app).Single()
+        Assert.Equal({"True", "False", "61"}, {CStr(acq("Pagato")), CStr(acq("Provvisorio")), CDec(acq("Versato")).ToString("0.##")})
+    End Sub
+
+    ''' <summary>
     ''' The sold items of a client (Home's sold-items button): a session bought and not yet booked,
     ''' one bought and done, and an appointment still to be charged.
     ''' </summary>

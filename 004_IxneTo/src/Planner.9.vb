@@ -383,19 +383,8 @@ Partial Public Class Planner
                     Dim app As New Appuntamento
                     app.CaricaDati(CInt(riga.Cells("idApp").Value))
                     RegistraIncassoSingolo(app)
-                ElseIf riga.Cells("Saldo").Value = 0 Then
-                    ApriForm(DettagliVendita, Home)
-                    DettagliVendita.versato = riga.Cells("Versato").Value
-                    DettagliVendita.AcqCaricato.LoadFromID(riga.Cells("ID").Value)
-                    DettagliVendita.loadinform()
                 Else
-                    ApriForm(ModificaAcquisto, Home)
-                    ModificaAcquisto._Acquisto.LoadFromID(riga.Cells("ID").Value)
-                    ModificaAcquisto.Versato = riga.Cells("Versato").Value
-                    ModificaAcquisto.DaversareLabel.Text = My.Resources.situazionevendite_20 & " " & riga.Cells("Saldo").FormattedValue
-                    ModificaAcquisto.VersatoLabel.Text = My.Resources.situazionevendite_21 & " " & riga.Cells("Versato").FormattedValue
-                    ModificaAcquisto.TextBox1.Text = CStr(riga.Cells("Acquisto").FormattedValue)
-                    ModificaAcquisto.loadinform(False)
+                    SituazioneVendite.ApriVendita(riga)
                 End If
             Case "VIS"
                 GiacenzaCliente.clear = False

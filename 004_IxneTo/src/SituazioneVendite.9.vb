@@ -56,6 +56,27 @@ Partial Public Class SituazioneVendite
     End Sub
 
     ''' <summary>
+    ''' A settled sale of a grid row opens its details, any other sale its edit form (the MOD button
+    ''' of the sales grids, here and in the planner).
+    ''' </summary>
+    Friend Shared Sub ApriVendita(riga As DataGridViewRow)
+        If riga.Cells("Saldo").Value = 0 Then
+            ApriForm(DettagliVendita, Home)
+            DettagliVendita.versato = riga.Cells("Versato").Value
+            DettagliVendita.AcqCaricato.LoadFromID(riga.Cells("ID").Value)
+            DettagliVendita.loadinform()
+        Else
+            ApriForm(ModificaAcquisto, Home)
+            ModificaAcquisto._Acquisto.LoadFromID(riga.Cells("ID").Value)
+            ModificaAcquisto.Versato = riga.Cells("Versato").Value
+            ModificaAcquisto.DaversareLabel.Text = My.Resources.situazionevendite_20 & " " & riga.Cells("Saldo").FormattedValue
+            ModificaAcquisto.VersatoLabel.Text = My.Resources.situazionevendite_21 & " " & riga.Cells("Versato").FormattedValue
+            ModificaAcquisto.TextBox1.Text = CType(riga.Cells("Acquisto").FormattedValue, String)
+            ModificaAcquisto.loadinform(False)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The button columns that the load adds to the sales grid: Storia, VIS, MOD and stornaBtn.
     ''' </summary>
     Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
@@ -69,19 +90,8 @@ Partial Public Class SituazioneVendite
                     Else
                         RegistraIncasso(e, DataGridView1)
                     End If
-                ElseIf riga.Cells("Saldo").Value = 0 Then
-                    ApriForm(DettagliVendita, Home)
-                    DettagliVendita.versato = riga.Cells("Versato").Value
-                    DettagliVendita.AcqCaricato.LoadFromID(riga.Cells("ID").Value)
-                    DettagliVendita.loadinform()
                 Else
-                    ApriForm(ModificaAcquisto, Home)
-                    ModificaAcquisto._Acquisto.LoadFromID(riga.Cells("ID").Value)
-                    ModificaAcquisto.Versato = riga.Cells("Versato").Value
-                    ModificaAcquisto.DaversareLabel.Text = My.Resources.situazionevendite_20 & " " & riga.Cells("Saldo").FormattedValue
-                    ModificaAcquisto.VersatoLabel.Text = My.Resources.situazionevendite_21 & " " & riga.Cells("Versato").FormattedValue
-                    ModificaAcquisto.TextBox1.Text = CType(riga.Cells("Acquisto").FormattedValue, String)
-                    ModificaAcquisto.loadinform(False)
+                    ApriVendita(riga)
                 End If
             Case "VIS"
                 GiacenzaCliente.clear = False

@@ -10,7 +10,6 @@ Partial Public Class SituazioneVendite
 
     Friend Sub VisualizzaVendite2(Optional idTrFilter As Integer = 0, Optional idPrFilter As Integer = 0)
         ImmediataCheck.Checked = True
-        DataGridView1.Columns.Clear()
         Dim dtAcquisti As DataTable = New Acq().ReturnDTClienteAcquistiAll(True, False, False, "")
         ' For this account type the stored totals are replaced by returnSaldoFake, taken from the
         ' parent purchase when idAcq is set. For example, a fake total of 100 with Versato 30

@@ -10,7 +10,6 @@ Partial Public Class SituazioneVendite
     ''' BackgroundWorker2 runs it off the UI thread.
     ''' </summary>
     Friend Sub VisualizzaVenditeParziali2()
-        DataGridView3.Columns.Clear()
         Dim dAcq As DataTable = New Acq().ReturnDTClienteAcquistiAll(True, False, False, "")
         ' This restricted view applies only when the module is active, the user is not an
         ' administrator, visFriendPay is off and visAllCheck is unchecked. The same test guards
@@ -349,8 +348,6 @@ Partial Public Class SituazioneVendite
         If Me.BackgroundWorker2.IsBusy Then
             Exit Sub
         End If
-        DataGridView1.Columns.Clear()
-        DataGridView3.Columns.Clear()
         ProgressBar1.Visible = True
         ProgressBar2.Visible = True
         RicercaRadio.Enabled = False

@@ -13,6 +13,10 @@ Partial Public Class SituazioneVendite
             RicercaRadio.Enabled = True
             TuttiRadio.Enabled = True
         End If
+        ' The old columns go right before the new binding, as in the planner's "who must pay" tab:
+        ' on Mono a grid left without columns while the data loads throws when painted, once a
+        ' click on a button has moved its first shown column.
+        DataGridView1.Columns.Clear()
         DataGridView1.DataSource = dtVendite2
 
         ' With no columns there is nothing to format or add buttons to. The data source yields no
@@ -69,6 +73,7 @@ Partial Public Class SituazioneVendite
         Dim modTxt = My.Resources.situazionevendite_01
 
         '' popola datagrid3 con i risutati
+        DataGridView3.Columns.Clear()
         DataGridView3.DataSource = dtVenditeParziali2
         If DataGridView3.Columns.Count = 0 Then Exit Sub
 

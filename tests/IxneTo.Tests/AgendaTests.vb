@@ -158,6 +158,25 @@ Public Class AgendaTests
         Assert.Equal(1, f.DataGridView1.Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' The payments list reloads (as after a payment taken from it) with a row's button pressed
+    ''' before, and is drawn while it loads.
+    ''' </summary>
+    <Fact>
+    Public Sub IPagamentiSiRicaricanoDopoIlClicSulBottoneDiUnaRiga()
+        Prenota(piega, "10:00")
+        Menu("10:00", "Visualizza pagamenti")
+        Dim f = Progetto.Forms.SituazioneVendite
+        Mani.Attendi(Function() Not f.ProgressBar1.Visible AndAlso Not f.ProgressBar2.Visible)
+        f.DataGridView1.CurrentCell = f.DataGridView1("stornaBtn", 0)
+        f.startProcessVenditeRadio()
+        Using b As New Drawing.Bitmap(f.DataGridView1.Width, f.DataGridView1.Height)
+            f.DataGridView1.DrawToBitmap(b, f.DataGridView1.ClientRectangle)
+        End Using
+        Mani.Attendi(Function() Not f.ProgressBar1.Visible AndAlso Not f.ProgressBar2.Visible)
+        Assert.True(f.DataGridView1.Columns.Contains("MOD"))
+    End Sub
+
     <Fact>
     Public Sub NonPresentatoSiSegnaUnaVoltaSola()
         LockPremium.moduloClienteNonPresentato = True

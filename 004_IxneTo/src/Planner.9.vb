@@ -394,17 +394,7 @@ Partial Public Class Planner
                         MsgBox(My.Resources.situazionevendite_22, 48)
                         Exit Sub
                     End If
-                    ApriForm(GiacenzaCliente, Home)
-                    GiacenzaCliente.gruppoLaterale.Visible = False
-                    GiacenzaCliente.Button2.Visible = False
-                    GiacenzaCliente.GroupBox2.Location = New System.Drawing.Point(8, 8)
-                    GiacenzaCliente.GroupBox2.Size = New System.Drawing.Size(705, 555)
-                    GiacenzaCliente.Label1.Visible = False
-                    GiacenzaCliente.Label7.Visible = False
-                    GiacenzaCliente.DataGridView3.Visible = False
-                    SituazioneCliente.ClienteCaricato = New Cliente With {.ID = riga.Cells("ID_Cliente").Value}
-                    SituazioneCliente.LoadAppuntamentiClientiAssociabili(GiacenzaCliente.DataGridView3, riga.Cells("Trattamento").Value, If(CStr(riga.Cells("idPromo").FormattedValue) <> "", CInt(riga.Cells("idPromo").Value), 0), False, True)
-                    GiacenzaCliente.GroupBox2.Text = My.Resources.situazionevendite_23
+                    SituazioneVendite.ApriAppuntamentiDaIncassare(riga)
                 Else
                     ApriForm(GiacenzaCliente, Home)
                     SituazioneCliente.AppuntamentiAcquisto(GiacenzaCliente.DataGridView1, riga.Cells("ID").Value, False, False, False)

@@ -285,24 +285,7 @@ Partial Public Class SituazioneVendite
                     MsgBox(My.Resources.situazionevendite_22, 48)
                     Exit Sub
                 Else
-                    ApriForm(GiacenzaCliente, Home)
-                    GiacenzaCliente.gruppoLaterale.Visible = False
-                    GiacenzaCliente.Button2.Visible = False
-                    GiacenzaCliente.GroupBox2.Location = New System.Drawing.Point(8, 8)
-                    GiacenzaCliente.GroupBox2.Size = New System.Drawing.Size(705, 555)
-                    GiacenzaCliente.Label1.Visible = False
-                    GiacenzaCliente.Label7.Visible = False
-                    GiacenzaCliente.DataGridView3.Visible = False
-                    ' When the row has no package, promoId stays 0.
-                    Dim promoId = 0
-                    If DataGridView3("idPromo", e.RowIndex).FormattedValue <> "" Then
-                        promoId = DataGridView3("idPromo", e.RowIndex).Value
-                    End If
-
-                    SituazioneCliente.ClienteCaricato = New Cliente With {.ID = DataGridView3("ID_Cliente", e.RowIndex).Value}
-                    SituazioneCliente.LoadAppuntamentiClientiAssociabili(GiacenzaCliente.DataGridView3, DataGridView3("Trattamento", e.RowIndex).Value, promoId, False, True)
-
-                    GiacenzaCliente.GroupBox2.Text = My.Resources.situazionevendite_23
+                    ApriAppuntamentiDaIncassare(DataGridView3.Rows(e.RowIndex))
                 End If
             Else
                 If DataGridView3.RowCount = 0 Then

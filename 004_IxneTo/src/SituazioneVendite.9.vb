@@ -77,6 +77,31 @@ Partial Public Class SituazioneVendite
     End Sub
 
     ''' <summary>
+    ''' The VIS button of a sale still to be collected (here and in the planner): the client's
+    ''' appointments for the row's treatment and package, in the stock form laid out for them alone.
+    ''' </summary>
+    Friend Shared Sub ApriAppuntamentiDaIncassare(riga As DataGridViewRow)
+        ApriForm(GiacenzaCliente, Home)
+        GiacenzaCliente.gruppoLaterale.Visible = False
+        GiacenzaCliente.Button2.Visible = False
+        GiacenzaCliente.GroupBox2.Location = New System.Drawing.Point(8, 8)
+        GiacenzaCliente.GroupBox2.Size = New System.Drawing.Size(705, 555)
+        GiacenzaCliente.Label1.Visible = False
+        GiacenzaCliente.Label7.Visible = False
+        GiacenzaCliente.DataGridView3.Visible = False
+        ' When the row has no package, promoId stays 0.
+        Dim promoId = 0
+        If riga.Cells("idPromo").FormattedValue <> "" Then
+            promoId = riga.Cells("idPromo").Value
+        End If
+
+        SituazioneCliente.ClienteCaricato = New Cliente With {.ID = riga.Cells("ID_Cliente").Value}
+        SituazioneCliente.LoadAppuntamentiClientiAssociabili(GiacenzaCliente.DataGridView3, riga.Cells("Trattamento").Value, promoId, False, True)
+
+        GiacenzaCliente.GroupBox2.Text = My.Resources.situazionevendite_23
+    End Sub
+
+    ''' <summary>
     ''' The button columns that the load adds to the sales grid: Storia, VIS, MOD and stornaBtn.
     ''' </summary>
     Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick

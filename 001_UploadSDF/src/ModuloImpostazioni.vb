@@ -89,7 +89,7 @@ Module ModuloImpostazioni
     ''' </summary>
     Public Sub CaricaDatiImpostazioni(ByVal Conn As SqlCeConnection)
         Dim cmdPuntiSMS As New SqlCeCommand("SELECT Impostazioni.* FROM Impostazioni", Conn)
-        Dim rdr As SqlCeDataReader
+        Dim rdr As SqlCeDataReader = Nothing
         Try
             If Conn.State <> ConnectionState.Open Then Conn.Open()
             rdr = cmdPuntiSMS.ExecuteReader
@@ -305,6 +305,8 @@ Module ModuloImpostazioni
             MsgBox(ex.Message)
         Finally
             ' This runs on success and on failure alike.
+            If rdr IsNot Nothing Then rdr.Close()
+            cmdPuntiSMS.Dispose()
             If Conn.State = ConnectionState.Open Then Conn.Close()
         End Try
 

@@ -34,7 +34,7 @@ Public Class Acq
     End Sub
 
     Sub New(ByVal data As Date, ByVal totale As Decimal, ByVal sconto As Integer, ByVal versato As Decimal, ByVal pagato As Boolean,
-            ByVal cliente As Cliente, ByVal pagamento As String, ByVal note As String, ByVal iva As Decimal, ByVal nRic As String, Optional ByVal id As Boolean = False,
+            ByVal cliente As Cliente, ByVal pagamento As String, ByVal note As String, ByVal iva As Decimal, ByVal nRic As String, Optional ByVal id As Integer = 0,
             Optional ByVal Provvisorio As Boolean = False, Optional ByVal _magAgg As Boolean = False, Optional ByVal _blogTxt As String = "", Optional ByVal _idAcq As String = "",
             Optional amiciziaValue As Decimal = 0, Optional idRegalato As Integer = 0)
         Me.ID = id
@@ -1159,6 +1159,7 @@ FROM Acq WHERE ID=@ID"
     Function ReturnSaldoCliente(ByVal IDCliente As Integer) As Decimal
         Dim saldo As Decimal = 0
         Dim dt As DataTable = ReturnDTCliente(IDCliente)
+        If dt Is Nothing Then Return saldo
         Dim rows() As DataRow = dt.Select("idAcq IS NULL or idAcq=''")
         Dim dtAcconti As New DataTable
         For Each dColumn As DataColumn In dt.Columns
@@ -1256,6 +1257,7 @@ FROM Acq WHERE ID=@ID"
     Function ReturnVersatoCliente(ByVal IDCliente As Integer) As Decimal
         Dim saldo As Decimal = 0
         Dim dt As DataTable = ReturnDTCliente(IDCliente)
+        If dt Is Nothing Then Return saldo
         Dim rows As DataRow() = dt.Select("idAcq IS NULL or idAcq=''")
         Dim dtAcconti As New DataTable
         For Each dColumn As DataColumn In dt.Columns
@@ -1281,6 +1283,7 @@ FROM Acq WHERE ID=@ID"
     Function ReturnVersatoCliente(ByVal IDCliente As Integer, ByVal daData As Date) As Decimal
         Dim saldo As Decimal = 0
         Dim dt As DataTable = ReturnDTCliente(IDCliente)
+        If dt Is Nothing Then Return saldo
         Dim rows As DataRow() = dt.Select("idAcq IS NULL or idAcq=''")
         Dim dtAcconti As New DataTable
         For Each dColumn As DataColumn In dt.Columns
@@ -1308,6 +1311,7 @@ FROM Acq WHERE ID=@ID"
     Function ReturnSaldoClienteDatoAcq(ByVal IDCliente As Integer, idAcq As Integer) As Decimal
         Dim saldo As Decimal = 0
         Dim dt As DataTable = ReturnDTCliente(IDCliente, " AND (idAcq=" & idAcq & " OR ID=" & idAcq & ")")
+        If dt Is Nothing Then Return saldo
         Dim rows() As DataRow = dt.Select("idAcq IS NULL or idAcq=''")
         Dim dtAcconti As New DataTable
         For Each dColumn As DataColumn In dt.Columns

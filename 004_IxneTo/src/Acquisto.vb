@@ -153,9 +153,10 @@ VALUES(@BLOG,@Data,@Promo,@Prodotto,@ID_Acq,@prezzo,@iva,@sconto,@idop,@idAcquis
                 End If
                 Me.sconto = CInt(dr.Item("sconto"))
                 Me.idAcquisto = CInt(dr.Item("idAcquisto"))
-                ' iva is not read from PercIva, so it keeps the settings percentage assigned by
-                ' the constructor, not the stored one.
+                ' iva is read from PercIva; if that is null it keeps the settings percentage
+                ' assigned by the constructor.
                 Me.idOp = CInt(dr.Item("idOp"))
+                If Not IsDBNull(dr.Item("PercIva")) Then Me.iva = CDec(dr.Item("PercIva"))
 
             End If
 
@@ -427,7 +428,7 @@ VALUES(@BLOG,@Data,@Promo,@Prodotto,@ID_Acq,@prezzo,@iva,@sconto,@idop,@idAcquis
 
 
         Dim da As SqlCeDataAdapter = Nothing
-        Dim com As New SqlCeCommand("SELECT Acquisti.*, Totale-Versato AS Saldo FROM Acquisti WHERE ID_Cliente=@ID_Cliente ORDER BY Data", New SqlCeConnection(Conn.ConnectionString))
+        Dim com As New SqlCeCommand("SELECT Acquisti.*, Acq.Totale-Acq.Versato AS Saldo FROM Acquisti INNER JOIN Acq ON Acquisti.ID_Acq = Acq.ID WHERE Acq.ID_Cliente=@ID_Cliente ORDER BY Acquisti.Data", New SqlCeConnection(Conn.ConnectionString))
 
         com.Parameters.AddWithValue("@ID_Cliente", IDCliente)
         da = New SqlCeDataAdapter(com)

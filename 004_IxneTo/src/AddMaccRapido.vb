@@ -8,7 +8,9 @@ Public Class AddMaccRapido
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If Trim(TextBox1.Text) = "" Then
+            _closepermission = False
             MsgBox(My.Resources.addmaccrapido_01, vbExclamation)
+            _closepermission = True
         Else
             ' If the caller never set tipoMacc, it holds the enum's zero value, and that decides
             ' which branch and list are used below.

@@ -60,7 +60,15 @@ Public Class AggiornaIxneTo
     End Sub
 
     ' This event will be fired when the async download is completed
-    Private Sub download_DownloadCompleted() Handles download.DownloadFileCompleted
+    Private Sub download_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles download.DownloadFileCompleted
+
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
+            Time.Stop()
+            If e.Error IsNot Nothing Then
+                Stack.CatchError(e.Error, Nothing, "")
+            End If
+            Exit Sub
+        End If
 
         downloadCompleted = True
     End Sub

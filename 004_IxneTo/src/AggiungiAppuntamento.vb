@@ -214,8 +214,7 @@ Public Class AggiungiAppuntamento
     Private Sub Panel1_Paint() Handles Panel1.DoubleClick
 
         Dim Cd As New ColorDialog
-        Cd.ShowDialog()
-        Panel1.BackColor = Cd.Color
+        If Cd.ShowDialog() = DialogResult.OK Then Panel1.BackColor = Cd.Color
     End Sub
 
     ''' <summary>
@@ -244,7 +243,7 @@ Public Class AggiungiAppuntamento
         TrattamentoInCombo = Tr
         LabelDurata.Text = Tr.Durata & _min
         ' Rounds the duration up to whole quarters. For example, 40 minutes gives 3 and 60 gives
-        ' 4. A duration over 60 matches no branch and keeps the previous value, which starts at 1.
+        ' 4. A duration over 60 is rounded up to whole quarters the same way.
         If Tr.Durata <= 15 Then
             QuantiQuarti = 1
         ElseIf Tr.Durata <= 30 Then
@@ -253,6 +252,8 @@ Public Class AggiungiAppuntamento
             QuantiQuarti = 3
         ElseIf Tr.Durata <= 60 Then
             QuantiQuarti = 4
+        Else
+            QuantiQuarti = CInt(Math.Ceiling(Tr.Durata / 15))
         End If
     End Sub
     Private Sub AggiungiAppuntamento_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -45,14 +45,14 @@ Public Class aggiungianimale
                 Exit Sub
             End If
             'Verificare esistenza data di nascita nel calendario
-            If CInt(Me.MeseText.Text) > 12 Or CInt(Me.GiornoText.Text) > 31 Then
+            If CDbl(Me.MeseText.Text) > 12 Or CDbl(Me.GiornoText.Text) > 31 Then
                 Call funzioni_pubbliche.MsgBox(My.Resources.nuovocliente_03, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
 
             ' Years up to 1900 are refused, so an entered date can never equal the 1 Jan 1900
             ' value that is stored when no birth date is given.
-            If CInt(Me.AnnoText.Text) <= 1900 Then
+            If CDbl(Me.AnnoText.Text) <= 1900 Then
                 Call funzioni_pubbliche.MsgBox(My.Resources.nuovocliente_04, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -121,7 +121,9 @@ Public Class aggiungianimale
         If OpenFileDialog1.FileName <> "" Then
             ' Bitmap.FromFile keeps the file open for as long as the image exists. Cancelling
             ' leaves FileName empty, so the photo is unchanged.
+            Dim vecchiaImmagine As Image = Me.PictureBox1.Image
             Me.PictureBox1.Image = Bitmap.FromFile(OpenFileDialog1.FileName)
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         End If
     End Sub
 End Class

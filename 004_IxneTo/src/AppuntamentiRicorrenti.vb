@@ -138,6 +138,10 @@ Public Class AppuntamentiRicorrenti
         ' End = start + treatment duration, stored in the hidden Ora2/Min2 controls that later
         ' checks read. For example, 9:30 with 50 minutes gives 10:20.
         Dim dateOrarioFinePrimo As Date = DateAdd(DateInterval.Minute, tr.Durata, dateorariostartprimo)
+        If dateOrarioFinePrimo.Hour > Ora2UpDown.Maximum Then
+            MsgBox("Appuntamento oltre l'orario di chiusura", 48)
+            Exit Sub
+        End If
         Ora2UpDown.Value = dateOrarioFinePrimo.Hour
         Min2UpDown.Value = dateOrarioFinePrimo.Minute
 
@@ -347,8 +351,8 @@ Public Class AppuntamentiRicorrenti
                 tr.CaricaDati(selrows(0), True)
             End If
 
-            Dim dataorariostart As Date = New DateTime(Param.Year, Param.Month, Param.Day, Ora1UpDown.Value, Min1UpDown.Value, 0)
-            Dim dataorariofine As Date = New DateTime(Param.Year, Param.Month, Param.Day, Ora2UpDown.Value, Min2UpDown.Value, 0)
+            Dim dataorariostart As Date = New DateTime(Param.Year, Param.Month, Param.Day, CInt(r.Cells("ora1").Value), CInt(r.Cells("min1").Value), 0)
+            Dim dataorariofine As Date = New DateTime(Param.Year, Param.Month, Param.Day, CInt(r.Cells("ora2").Value), CInt(r.Cells("min2").Value), 0)
 
             Dim minTrattamento As Integer = DateDiff(DateInterval.Minute, dataorariostart, dataorariofine)
 
@@ -361,7 +365,7 @@ Public Class AppuntamentiRicorrenti
             End While
 
 
-            Dim strrecord = ControlloIntersezioneConAltriAppInGrid(dataorariostart, minTrattamentoArr, opretaoreComboBox.SelectedValue, tr.ID, tr.AssMacc, tr, cabinaComboBox.SelectedValue, clienteComboBox.SelectedValue, r.Cells("ID").Value)
+            Dim strrecord = ControlloIntersezioneConAltriAppInGrid(dataorariostart, minTrattamentoArr, r.Cells("op").Value, tr.ID, tr.AssMacc, tr, r.Cells("cab").Value, clienteComboBox.SelectedValue, r.Cells("ID").Value)
             If Not strrecord = "" Then
                 r.Cells("Problema").Value = strrecord
                 Exit Sub
@@ -380,8 +384,8 @@ Public Class AppuntamentiRicorrenti
             tr.CaricaDati(selrows(0), True)
         End If
 
-        Dim dataorariostart As Date = New DateTime(Param.Year, Param.Month, Param.Day, Ora1UpDown.Value, Min1UpDown.Value, 0)
-        Dim dataorariofine As Date = New DateTime(Param.Year, Param.Month, Param.Day, Ora2UpDown.Value, Min2UpDown.Value, 0)
+        Dim dataorariostart As Date = New DateTime(Param.Year, Param.Month, Param.Day, CInt(r.Cells("ora1").Value), CInt(r.Cells("min1").Value), 0)
+        Dim dataorariofine As Date = New DateTime(Param.Year, Param.Month, Param.Day, CInt(r.Cells("ora2").Value), CInt(r.Cells("min2").Value), 0)
 
         Dim minTrattamento As Integer = DateDiff(DateInterval.Minute, dataorariostart, dataorariofine)
 
@@ -893,8 +897,9 @@ Public Class AppuntamentiRicorrenti
         Dim _dtG As DataTable = Appuntamento.DataTableDay(dataorariostartModified.Date, "")
         Dim strCheck As String = ControlloIntersezioneConAltriApp(dataorariostartModified, minTrattamentoArr, idOp, tr.ID, tr.AssMacc, _dtG, tr, idCab, clienteComboBox.SelectedValue)
         ' The slot is rechecked against the database because earlier rows of the same batch were
-        ' saved after the grid was built. A slot that now clashes is skipped without a message.
+        ' saved after the grid was built. A slot that now clashes is skipped and its problem shown.
         If Not strCheck = "Nessun problema" Then
+            MsgBox(dataorariostartModified.ToString & ": " & strCheck, 48)
             Exit Sub
         End If
 
@@ -905,7 +910,7 @@ Public Class AppuntamentiRicorrenti
 
         Dim op As New Utente With {.ID = idOp}
 
-        Dim app As New Appuntamento(Now, cliente, tr, dataApp, "", Ora1UpDown.Value, CentroUtente, op, UtenteLoggato, False, 0, New Cabina With {.ID = idCab}, False, 0)
+        Dim app As New Appuntamento(Now, cliente, tr, dataApp, "", ora1, CentroUtente, op, UtenteLoggato, False, 0, New Cabina With {.ID = idCab}, False, 0)
         If app.ControllaDisponibilitàAppuntamento() Then
 
             'questo serve perchè in questa route i minuti del primo sono stati messi in minTrattamentoArr(), ad ogni variazioe di orario o creazione nuova app principale si deve prendere il riferimento da lì
@@ -913,7 +918,7 @@ Public Class AppuntamentiRicorrenti
             ' Block k of the appointment covers indices 12k to 12k+11, one per 5-minute slot of
             ' hour k counted from the start hour. The treatment's slots are copied in from the
             ' start minute's position.
-            Dim idxdi As Integer = CInt(UtilityPlanner.MinInizioToNofBool(Min1UpDown.Value.ToString("00")))
+            Dim idxdi As Integer = CInt(UtilityPlanner.MinInizioToNofBool(min1.ToString("00")))
             Dim idxmin As Integer = 0
             While minTrattamentoArr(idxmin)
                 disponibilita(idxdi - 1) = True
@@ -1036,7 +1041,7 @@ Public Class AppuntamentiRicorrenti
             ' 0–17 (18 slots, 90 minutes) writes one extra block, since index 12 is set and index
             ' 24 is not.
             While disponibilita(12 * conto)
-                Dim appnonprincipale As New Appuntamento(Now, cliente, tr, dataApp, "", Ora1UpDown.Value + conto, CentroUtente, op, UtenteLoggato, False, 0, New Cabina With {.ID = idCab}, False, 0)
+                Dim appnonprincipale As New Appuntamento(Now, cliente, tr, dataApp, "", ora1 + conto, CentroUtente, op, UtenteLoggato, False, 0, New Cabina With {.ID = idCab}, False, 0)
                 appnonprincipale = UtilityPlanner.SetMinToApp(disponibilita, appnonprincipale, 12 * conto)
 
                 appnonprincipale.InserisciAppuntamentoHide(idtempinserito, True)

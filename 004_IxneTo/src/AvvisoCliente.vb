@@ -59,6 +59,7 @@ Public Class AvvisoCliente
             End If
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
+            Return
         End Try
 
         Dim sql As String = "INSERT INTO [AvvisoCliente] ([Cliente] ,[Trattamento] ,[Data] ,[da] ,[a], [aggiuntaDate], [note], [noNotification],[stato],[centro], [data_a], [BLOG]) 

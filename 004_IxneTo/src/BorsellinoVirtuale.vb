@@ -64,6 +64,7 @@ Public Class BorsellinoVirtuale
             End If
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
 
         Dim qrg As String = "INSERT INTO Borsellino (idCliente, amount, Note, data, value, pagamento, centro, valPagato,clcheregala,borsPadre,idProBono) VALUES (@idCl,@amount,@note,@data,@val,@p,@centro,@pagvalue,@clcheregala,@borsPadre,@idProBono)"

@@ -37,6 +37,7 @@ Public Class Cabina
             End If
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
 
 

@@ -656,7 +656,7 @@ Module CaricaInComboBox
         Dim connCb As New SqlServerCe.SqlCeConnection(ModuloAccesso.Conn.ConnectionString)
 
         Dim Cmd As New SqlServerCe.SqlCeCommand("SELECT " & _
-                                                " Trattamento.Nome AS NAME, " & _
+                                                " Trattamento.Nome " & trMultiLang & " AS NAME, " & _
                                                 "Trattamento.ID, CategoriaTrattamento.Nome AS Categoria, CONVERT(nvarchar, Trattamento.Durata) + ' minuti' AS Durata, Trattamento.Prezzo + Trattamento.Prezzo * Impostazioni.IVA / 100 AS Prezzo, 'A' AS ORDINE " & _
                                                 "FROM Trattamento CROSS JOIN Impostazioni INNER JOIN " & _
                                                 "CategoriaTrattamento ON Trattamento.Categoria = CategoriaTrattamento.ID " & _
@@ -666,7 +666,7 @@ Module CaricaInComboBox
                                                 "AND (Trattamento.LANG=@LANG) " & _
                                                 catComand & _
                                                 "UNION ALL " & _
-                                                "SELECT Trattamento_1.Nome AS NAME, Trattamento_1.ID, CategoriaTrattamento_1.Nome AS Categoria, CONVERT(nvarchar, Trattamento_1.Durata) + ' minuti' AS Durata, Trattamento_1.Prezzo + Trattamento_1.Prezzo * " & _
+                                                "SELECT Trattamento_1.Nome " & durataMultiLang & " AS NAME, Trattamento_1.ID, CategoriaTrattamento_1.Nome AS Categoria, CONVERT(nvarchar, Trattamento_1.Durata) + ' minuti' AS Durata, Trattamento_1.Prezzo + Trattamento_1.Prezzo * " & _
                                                 "Impostazioni_1.IVA / 100 AS Prezzo, 'B' AS ORDINE " & _
                                                 "FROM Trattamento AS Trattamento_1 CROSS JOIN " & _
                                                  "Impostazioni AS Impostazioni_1 INNER JOIN  " & _
@@ -676,7 +676,7 @@ Module CaricaInComboBox
                                                 "AND (Trattamento_1.Version =@Version) " & _
                                                 "AND (Trattamento_1.LANG=@LANG) " & _
                                                 catComand2 & _
-                                                "ORDER BY ORDINE, Trattamento.Nome", connCb)
+                                                "ORDER BY ORDINE, NAME", connCb)
         Cmd.Parameters.AddWithValue("@Centro", CentroUtente.ID)
         Cmd.Parameters.AddWithValue("@Version", Update.SW.Destination)
         Cmd.Parameters.AddWithValue("@LANG", MultiLangModule.LinguaSelezionata)
@@ -1231,7 +1231,7 @@ Module CaricaInComboBox
         Dim connCb As New SqlServerCe.SqlCeCommand
 
         ' Users referenced by any Trattamento.idUt are left out.
-        Dim str As String = "SELECT     Utenti.ID, Utenti.Nome + ' ' + Utenti.Cognome AS NAME " & _
+        Dim str As String = "SELECT DISTINCT    Utenti.ID, Utenti.Nome + ' ' + Utenti.Cognome AS NAME " & _
             "FROM         Utenti LEFT OUTER JOIN " & _
                 "Macchinario ON Macchinario.idUt = Utenti.ID LEFT OUTER JOIN " & _
                   "Trattamento ON Trattamento.idUt = Utenti.ID " & _

@@ -9,13 +9,15 @@ Module CaricamentoFile
         ' Length is read before opening, so only that many bytes are returned even if the file
         ' grows.
         Dim numBytes As Long = file.Length 'Find the length of the file to be converted 
-        Dim fStream As New IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim br As New IO.BinaryReader(fStream)
-        Dim data As Byte() = br.ReadBytes(numBytes)
-        br.Dispose()
-        fStream.Dispose()
-        br.Close()
-        fStream.Close()
-        Return data 'Returned Byte Array
+        Using fStream As New IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
+            Using br As New IO.BinaryReader(fStream)
+                Dim data As Byte() = br.ReadBytes(numBytes)
+                br.Dispose()
+                fStream.Dispose()
+                br.Close()
+                fStream.Close()
+                Return data 'Returned Byte Array
+            End Using
+        End Using
     End Function
 End Module

@@ -94,7 +94,7 @@ Public Class Centro
     Public Sub AggiungiADB()
         ' DEL is stored as the text 'True' or 'False'. EliminaLogico and RestituisciDataSet use
         ' the same literals, so all three must change together.
-        Dim CommandString As String = "INSERT INTO Centro (CodiceCentro, Indirizzo, Provincia, Città, CAP, Civico, Telefono1, Telefono2, Email, DEL) VALUES (@Param1,@Param2,@Param3,@Param4,@Param5,@Param6,@Param7,@Param8,@Param9,'False')"
+        Dim CommandString As String = "INSERT INTO Centro (CodiceCentro, Indirizzo, Provincia, Città, CAP, Civico, Telefono1, Telefono2, Email, Paese, DEL) VALUES (@Param1,@Param2,@Param3,@Param4,@Param5,@Param6,@Param7,@Param8,@Param9,@Paese,'False')"
         Dim cmd As New SqlServerCe.SqlCeCommand(CommandString, Conn)
         Try
             Dim Param1 As New SqlServerCe.SqlCeParameter
@@ -151,6 +151,7 @@ Public Class Centro
             Param9.Direction = ParameterDirection.Input
             Param9.Value = Email
             cmd.Parameters.Add(Param9)
+            cmd.Parameters.AddWithValue("@Paese", Paese)
             sqlengine.EseguiNonQuery(cmd)
 
             MsgBox("Centro aggiunto con successo!", 64)

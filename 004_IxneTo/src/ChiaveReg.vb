@@ -91,6 +91,7 @@ Public Class ChiaveReg
         reg = Registry.CurrentUser.OpenSubKey("Software\IxneTo_Installer", True)
 
         Lang = reg.GetValue("Language")
+        reg.Close()
 
         Return Lang
 
@@ -106,6 +107,7 @@ Public Class ChiaveReg
         If reg Is Nothing Then  'Chiave di registro non esiste
             Return False
         End If
+        reg.Close()
         Return True
     End Function
 

@@ -130,7 +130,7 @@ Public Class Cliente
     
     'Versione con tutti i parametri passabili
     Sub New(ByVal nome As String, ByVal cognome As String, ByVal datanascita As Date, ByVal luogonascita As String, ByVal sesso As String, ByVal ragionesociale As String, ByVal cf As String, ByVal piva As String, ByVal telefono As String, ByVal telefono2 As String, ByVal email As String, ByVal indirizzo As String, ByVal città As String, ByVal provincia As String, ByVal cap As String, ByVal professione As String, ByVal allergie As String, ByVal note As String, ByVal centro As Centro, Optional ByVal ID As Integer = 0)
-        Me.ID = 0
+        Me.ID = ID
         Me.Nome = nome
         Me.Cognome = cognome
         Me.DataNascita = datanascita
@@ -158,7 +158,9 @@ Public Class Cliente
         Return Nome & " " & Cognome
     End Function
     Public Function GetEtà() As Integer
-        Return DateDiff(DateInterval.Year, DataNascita, Today.Date)
+        Dim età As Integer = CInt(DateDiff(DateInterval.Year, DataNascita, Today.Date))
+        If DataNascita.Date.AddYears(età) > Today.Date Then età -= 1
+        Return età
     End Function
     Public Function gdprDataCheck() As Boolean
         If Nome = String.Empty Or Cognome = String.Empty Then
@@ -433,13 +435,13 @@ Public Class Cliente
                             "RagioneSociale, Centro, PIVA, DEL, Punti, InvioDefault, DataInserimento, tipocapello,spesscapello, altrotipcap, altrospesscap, sconto, idCampagna, pic, barcode, " &
                             "altezza, comeConosciuto, fumatrice, operazioniRecenti, " &
                               "farmaci, disturbiGenerali, sport, diuresi, gravidanza, menopausa, cicloIrr, anticoncezionali, fototipo, pelle_grassa, pelle_secca, pelle_lipidica, " &
-                              "pelle_sensibile, pelle_acneica, inesViso, inesCorpo, tipoAlim, pianoAlim, assDrenStr, assIntStr, noteAlim, " &
+                              "pelle_impura, pelle_sensibile, pelle_acneica, inesViso, inesCorpo, tipoAlim, pianoAlim, assDrenStr, assIntStr, noteAlim, " &
                               "pianoAlim_daQuando, patologie, lampade, diuresi_lacqua, pelle_mista, pelle_couperose, pelle_rugosa, pelle_discromia, " &
                               "pelle_asfittica, celluliteBit, celluliteStr, intestino, cremaCorpoBit, cremaCorpoStr, cremaVisoBit, cremaVisoStr, " &
                               "esteticaAvanzata, adipe, relax_cutaneo, teleangectasia, color, idColore, idSfumatura, idColoreOld, idSfumaturaOld, storicoColori, " &
                               "artrosi, placche, malattie, vaccinatocovid, placcheText, malattieText,mesiGravidanza, civico, provinciaNascita, straniero ) " &
                               "VALUES (@Param1,@Param2,@Param3,@Param4,@Param5,@Param6,@Param7,@Param8,@Param9,@Param10,@Param11,@Param12,@Param13,@Param14,@Param15,@Param16,@Param17,@Centro,@PIVA,'False', 0, @invio, GETDATE(), " &
-                              "@tipocapello, @spesscapello, @altrotipcap, @altrospesscap, @sconto, @idCampagna, @pic, @barcode, @altezza, @comeConosciuto, @fumatrice, @operazioniRecenti, @farmaci, @disturbiGenerali, @sport, @diuresi, @gravidanza, @menopausa, @cicloIrr, @anticoncezionali, @fototipo, @pelle_grassa, @pelle_secca, @pelle_lipidica, @pelle_sensibile, @pelle_acneica, @inesViso, @inesCorpo, @tipoAlim, @seguePiano, @assDren, @assInt, @noteAlim, @daquando, @patologie, @lampade, @diuresiacqua, @pelle_mista, @pelle_couperose, @pelle_rugosa, @pelle_discromia, @pelle_asfittica, @celluliteBit, @celluliteStr, @intestino, @cremaCorpoBit, @cremaCorpoStr, @cremaVisoBit, @cremaVisoStr, @esteticaAvanzata, @adipe, @relax_cutaneo, @teleangectasia, @color, @idColore, @idSfumatura, @idColoreOld, @idSfumaturaOld, @storicoColori, " &
+                              "@tipocapello, @spesscapello, @altrotipcap, @altrospesscap, @sconto, @idCampagna, @pic, @barcode, @altezza, @comeConosciuto, @fumatrice, @operazioniRecenti, @farmaci, @disturbiGenerali, @sport, @diuresi, @gravidanza, @menopausa, @cicloIrr, @anticoncezionali, @fototipo, @pelle_grassa, @pelle_secca, @pelle_lipidica, @pelle_impura, @pelle_sensibile, @pelle_acneica, @inesViso, @inesCorpo, @tipoAlim, @seguePiano, @assDren, @assInt, @noteAlim, @daquando, @patologie, @lampade, @diuresiacqua, @pelle_mista, @pelle_couperose, @pelle_rugosa, @pelle_discromia, @pelle_asfittica, @celluliteBit, @celluliteStr, @intestino, @cremaCorpoBit, @cremaCorpoStr, @cremaVisoBit, @cremaVisoStr, @esteticaAvanzata, @adipe, @relax_cutaneo, @teleangectasia, @color, @idColore, @idSfumatura, @idColoreOld, @idSfumaturaOld, @storicoColori, " &
                               "@artrosi, @placche, @malattie, @vaccinatocovid, @placcheText, @malattieText,@mesiGravidanza, @civico, @provinciaNascita, @straniero )"
         Dim cmdins As New SqlCeCommand(qry, New SqlCeConnection(Conn.ConnectionString))
 
@@ -757,7 +759,7 @@ Note =@Param15, LuogoNascita =@Param17, RagioneSociale =@Param18, PIVA=@PIVA, Pu
 tipocapello=@tipocapello, spesscapello=@spesscapello, altrotipcap=@altrotipcap, altrospesscap=@altrospesscap, pic=@pic, 
 barcode=@barcode, idCampagna=@idC, altezza=@altezza, comeConosciuto=@comeConosciuto, fumatrice=@fumatrice, 
 operazioniRecenti=@operazioniRecenti, farmaci=@farmaci, disturbiGenerali=@disturbiGenerali, sport=@sport, diuresi=@diuresi, gravidanza=@gravidanza, menopausa=@menopausa, cicloIrr=@cicloIrr, anticoncezionali=@anticoncezionali,  
-fototipo=@fototipo, pelle_grassa=@pelle_grassa, pelle_secca=@pelle_secca, pelle_lipidica=@pelle_lipidica, pelle_sensibile=@pelle_sensibile, pelle_acneica=@pelle_acneica, inesViso=@inesViso, inesCorpo=@inesCorpo,   
+fototipo=@fototipo, pelle_grassa=@pelle_grassa, pelle_secca=@pelle_secca, pelle_lipidica=@pelle_lipidica, pelle_impura=@pelle_impura, pelle_sensibile=@pelle_sensibile, pelle_acneica=@pelle_acneica, inesViso=@inesViso, inesCorpo=@inesCorpo,   
 tipoAlim=@tipoAlim, pianoAlim=@seguePiano, assDrenStr=@assDren, assIntStr=@assInt, noteAlim=@noteAlim, pianoAlim_daQuando=@daquando, patologie=@patologie, lampade=@lampade, diuresi_lacqua=@diuresiacqua, 
 pelle_mista=@pelle_mista, pelle_couperose=@pelle_couperose, pelle_rugosa=@pelle_rugosa, pelle_discromia=@pelle_discromia, pelle_asfittica=@pelle_asfittica, celluliteBit=@celluliteBit, celluliteStr=@celluliteStr, intestino=@intestino, 
 cremaCorpoBit=@cremaCorpoBit, cremaCorpoStr=@cremaCorpoStr, cremaVisoBit=@cremaVisoBit, cremaVisoStr=@cremaVisoStr, esteticaAvanzata=@esteticaAvanzata, adipe=@adipe, relax_cutaneo=@relax_cutaneo, teleangectasia=@teleangectasia, color=@color,
@@ -1078,9 +1080,11 @@ WHERE ID=@Param16"
             Dim ClientiDt As DataTable = Convalidate.ConvertSqlCeToInterfaceDataTable(cmdSel)
 
             If ClientiDt.Rows.Count > 0 Then
-                If ClientiDt.Rows(0).Item(0) <> "" Then
-                    result &= ClientiDt.Rows(0).Item(0) & ";"
-                End If
+                For Each row As DataRow In ClientiDt.Rows
+                    If row.Item(0) <> "" Then
+                        result &= row.Item(0) & ";"
+                    End If
+                Next
             End If
 
         Catch ex As Exception
@@ -1099,7 +1103,7 @@ WHERE ID=@Param16"
 
         Dim result As Boolean = False
         Dim Convalidate As New dbInterface.dbInterface
-        Dim Qry As String = "SELECT COUNT(*) AS EXPR FROM Cliente WHERE DATEPART(day, DataNascita) = DATEPART(day, GETDATE()) AND DATEPART(month, DataNascita) = DATEPART(month, GETDATE()) AND DATEPART(year, DataNascita) < DATEPART(year, GETDATE()) - 2 AND Centro = @Centro AND DEL='False'"
+        Dim Qry As String = "SELECT COUNT(*) AS EXPR FROM Cliente WHERE DATEPART(day, DataNascita) = DATEPART(day, GETDATE()) AND DATEPART(month, DataNascita) = DATEPART(month, GETDATE()) AND DATEPART(year, DataNascita) < DATEPART(year, GETDATE()) - 2 AND DATEPART(year, DataNascita) > 1900 AND Centro = @Centro AND DEL='False'"
         Dim cmdSel As New SqlCeCommand(Qry, New SqlCeConnection(Conn.ConnectionString))
         cmdSel.Parameters.AddWithValue("@Centro", UtenteLoggato.CodiceCentro)
         Try
@@ -1174,11 +1178,12 @@ WHERE ID=@Param16"
             ClientiDt = Convalidate.ConvertSqlCeToInterfaceDataTable(cmdSel)
             For Each row As DataRow In ClientiDt.Rows
                 Dim datapPrenotazione As Date = Convert.ToDateTime(row("Data"))
-                If DateDiff(DateInterval.Day, Today.Date, datapPrenotazione.Date) > 60 Then
+                If DateDiff(DateInterval.Day, datapPrenotazione.Date, Today.Date) > 60 Then
                     result = Stato1
                 Else
                     result = Stato0
                 End If
+                Exit For
 
             Next
             If ClientiDt.Rows.Count = 0 Then
@@ -1463,7 +1468,7 @@ Cognome + ' ' + Nome AS Cliente, FLOOR(DATEDIFF(DAY, DataNascita, GETDATE()) / 3
         End Try
     End Sub
     Public Sub UpdateFileToDB(ByVal FileByte() As Byte, ByVal Data As Date, ByVal Cliente As Integer, ByVal Descrizione As String, ByVal NomeFile As String, ByVal ID As Integer, Optional ByVal ReturnMessage As Boolean = True)
-        Dim cmdins As New SqlCeCommand("UPDATE ArchivioFile SET ByteFile= @FileToLoad,Data = @Data,ID_Cliente = @Cliente, NomeFile=@NomeFile WHERE ID=@ID", New SqlCeConnection(Conn.ConnectionString))
+        Dim cmdins As New SqlCeCommand("UPDATE ArchivioFile SET ByteFile= @FileToLoad,Data = @Data,ID_Cliente = @Cliente, Descrizione=@Descrizione, NomeFile=@NomeFile WHERE ID=@ID", New SqlCeConnection(Conn.ConnectionString))
 
         With cmdins.Parameters
             .AddWithValue("@FileToLoad", FileByte)

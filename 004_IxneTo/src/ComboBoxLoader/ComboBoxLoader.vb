@@ -4,10 +4,11 @@ Imports System.Data.SqlServerCe
 Namespace ComboBoxLoader
 Public Class ComboBoxLoader
     ''' <summary>
-    ''' Loaded on the first call and reused by every later call, so the prompt rows and the duration
-    ''' suffix follow the flags of that first call only.
+    ''' Loaded on the first call and reused by later calls with the same flags; a call with different
+    ''' flags reloads it, so the prompt rows and the duration suffix follow the flags of each call.
     ''' </summary>
     Protected dtTrattamenti As DataTable = Nothing
+    Private _flagsTrattamenti As String = Nothing
     Private _tuttistring As Object = My.Resources.modulocombo_01
     Private _tuttestring As Object = My.Resources.modulocombo_02
     Private _selezionastring As Object = My.Resources.modulocombo_03
@@ -84,6 +85,7 @@ Public Class ComboBoxLoader
             End If
         End Try
 
+        If ds.Tables.Count = 0 Then Return Nothing
         Return ds.Tables(0)
 
     End Function
@@ -94,9 +96,12 @@ Public Class ComboBoxLoader
                                            Optional motore As Boolean = False)
 
         Try
-            If IsNothing(dtTrattamenti) Then
+            Dim flags As String = ricerca & "|" & seleziona & "|" & motore
+            If IsNothing(dtTrattamenti) OrElse flags <> _flagsTrattamenti Then
                 dtTrattamenti = getDtTrattamenti(ricerca, seleziona, motore)
+                _flagsTrattamenti = flags
             End If
+            If IsNothing(dtTrattamenti) Then Exit Sub
             ' Each combo box binds to its own copy, so changes through one binding do not reach
             ' the cache or other combo boxes.
             ComboBox1.DataSource = dtTrattamenti.Copy
@@ -124,9 +129,12 @@ Public Class ComboBoxLoader
                                             Optional motore As Boolean = False)
 
         Try
-            If IsNothing(dtTrattamenti) Then
+            Dim flags As String = ricerca & "|" & seleziona & "|" & motore
+            If IsNothing(dtTrattamenti) OrElse flags <> _flagsTrattamenti Then
                 dtTrattamenti = getDtTrattamenti(ricerca, seleziona, motore)
+                _flagsTrattamenti = flags
             End If
+            If IsNothing(dtTrattamenti) Then Exit Sub
             Dim dt As DataTable
             Dim dr As DataRow
             Dim tempDr As DataRow()

@@ -158,14 +158,14 @@ Public Class Community
             e.Paint(e.CellBounds, DataGridViewPaintParts.All)
 
             Dim p As Bitmap = My.Resources.Eye
-            Dim i As Icon = Icon.FromHandle(p.GetHicon)
 
             'Calculate the location to place the images
             Dim x1 As Integer = e.CellBounds.X + 3
             Dim y1 As Integer = CInt((e.CellBounds.Height / 2) - (My.Resources.cross.Height / 2)) + e.CellBounds.Y
 
             'Place the images at these locations
-            e.Graphics.DrawIcon(i, x1, y1)
+            e.Graphics.DrawImageUnscaled(p, x1, y1)
+            p.Dispose()
             ' Without this the grid would paint the cell again over the icon.
             e.Handled = True
 

@@ -22,7 +22,9 @@ Public Class ConsensoInformato
         End If
         Dim gdprFile As String = IO.Path.Combine(gdprPath, _cl.gdprFirmatoFileName)
         If IO.File.Exists(gdprFile) Then
-            PictureBox1.Image = Image.FromFile(gdprFile).Clone()
+            Using fileImage As Image = Image.FromFile(gdprFile)
+                PictureBox1.Image = fileImage.Clone()
+            End Using
             caricatoDefault = False
         Else
             caricatoDefault = True
@@ -99,13 +101,16 @@ Public Class ConsensoInformato
         Dim tmpImage As Bitmap = ModuloImpostazioni.gdprImage.Clone
         Dim gr As Graphics = Graphics.FromImage(tmpImage)
         scriviCampi(gr)
+        gr.Dispose()
         scriviJpg = tmpImage
     End Function
 
     Private Sub scriviStringa(ByRef gr As Graphics, _toWrite As String, pointW As Integer, pointH As Integer, sizeW As Integer, Optional sizeH As Integer = 50)
-        gr.DrawString(_toWrite, New Font("Arial", 32.0F, FontStyle.Bold), Brushes.Black, New RectangleF(
-            New PointF(pointW, pointH), New SizeF(sizeW, sizeH)
-        ))
+        Using fnt As New Font("Arial", 32.0F, FontStyle.Bold)
+            gr.DrawString(_toWrite, fnt, Brushes.Black, New RectangleF(
+                New PointF(pointW, pointH), New SizeF(sizeW, sizeH)
+            ))
+        End Using
     End Sub
 
     Friend Sub storeOnDB(_image As Image)

@@ -436,7 +436,11 @@ Partial Public Class CreateApp
                         cliente111.CaricaDati(ClienteCombo.SelectedValue)
                     Else
                         Dim drRes As DataRow() = dtPublic._dtClientiPublic.Select($"ID='{ClienteCombo.SelectedValue}'")
-                        cliente111.CaricaDati(drRes(0))
+                        If drRes.Length > 0 Then
+                            cliente111.CaricaDati(drRes(0))
+                        Else
+                            cliente111.CaricaDati(ClienteCombo.SelectedValue)
+                        End If
                     End If
                     If cliente111.Telefono <> Trim(nTelClText.Text) Then
 

@@ -79,6 +79,7 @@ Partial Public Class CreateApp
 
 
             Dim index2 As Integer = 1
+            Dim hiddenApps As New List(Of Appuntamento)
             ' Slot 12*index2 is the first five-minute slot of hour dataNewApp.Hour + index2 (12
             ' slots per hour). Each later hour the treatment reaches gets its own hidden
             ' appointment tied to lastAppId.
@@ -96,7 +97,9 @@ Partial Public Class CreateApp
                 completeApp.ID_Acq = newApp.ID_Acq
                 ' RecuparaIdentity must run right after InserisciAppuntamentoHide, since it takes
                 ' the hidden row just inserted as the row to update.
-                completeApp.ModificaAppuntamento(RecuparaIdentity("Appuntamento"), True)
+                completeApp.ID = RecuparaIdentity("Appuntamento")
+                completeApp.ModificaAppuntamento(completeApp.ID, True)
+                hiddenApps.Add(completeApp)
                 index2 = index2 + 1
 
                 indexVector5MinPS = indexVector5MinPS + 12
@@ -167,6 +170,13 @@ Partial Public Class CreateApp
 
                 End If
             End If
+
+            For Each hiddenApp As Appuntamento In hiddenApps
+                If hiddenApp.ID_Acq <> newApp.ID_Acq Then
+                    hiddenApp.ID_Acq = newApp.ID_Acq
+                    hiddenApp.ModificaAppuntamento(hiddenApp.ID, True)
+                End If
+            Next
 
             'sposto della durata del trattamento
             dataFineFirstApp = DateAdd(DateInterval.Minute, tr.Durata, dataFineFirstApp)

@@ -40,12 +40,12 @@ Public Class Email
     ''' mail from a failed one.
     ''' </summary>
     Public Sub sendmail()
+        Dim Message As New MailMessage
+        Dim SMTP As New SmtpClient
         Try
             Dim from As New MailAddress(Mittente)
-            Dim Message As New MailMessage
             ' Mittente is both the From address and the SMTP login name.
             Dim Credentials As New Net.NetworkCredential(Mittente, Password)
-            Dim SMTP As New SmtpClient
 
 
             Message.From = from
@@ -82,11 +82,11 @@ Public Class Email
             SMTP.Port = SMTPPort
             SMTP.Send(Message)
 
-            SMTP.Dispose()
-            Message.Dispose()
-
         Catch ex As Exception
 
+        Finally
+            SMTP.Dispose()
+            Message.Dispose()
         End Try
     End Sub
 End Class

@@ -34,6 +34,9 @@ Public Class EmailCustomer
 
         mail.From = New MailAddress(MailMittente)
         mail.To.Add(MailDestinatario)
+        If Not MailCc = "" Then
+            mail.CC.Add(MailCc)
+        End If
 
         mail.Subject = OggettoMail
         mail.Body = TestoMail
@@ -45,6 +48,11 @@ Public Class EmailCustomer
             mail.Attachments.Add(allegato)
         End If
 
-        smtp.Send(mail)
+        Try
+            smtp.Send(mail)
+        Finally
+            mail.Dispose()
+            smtp.Dispose()
+        End Try
     End Sub
 End Class

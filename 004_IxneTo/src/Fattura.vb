@@ -132,8 +132,8 @@ Public Class Fattura
         Dim mParam1 As SqlServerCe.SqlCeParameter
         Dim mParam2 As SqlServerCe.SqlCeParameter
         Dim mReader As SqlServerCe.SqlCeDataReader
-        SQLCMD.Connection.Open()
         Try
+            SQLCMD.Connection.Open()
 
             mParam1 = New SqlServerCe.SqlCeParameter
             mParam1.ParameterName = "@Param1"
@@ -219,7 +219,7 @@ Public Class Fattura
             SQLCMD.Parameters.Add(mParam8)
             mParam9 = New SqlServerCe.SqlCeParameter
             mParam9.ParameterName = "@Param9"
-            mParam9.DbType = DbType.Decimal
+            mParam9.DbType = DbType.Boolean
             mParam9.Direction = ParameterDirection.Input
             mParam9.Value = Me.FatturaCliente
             SQLCMD.Parameters.Add(mParam9)

@@ -85,7 +85,12 @@ Public Class FatturaAcquisto
 
         Me.Cursor = Cursors.WaitCursor
 
-        GeneraFoglioFattura()
+        Try
+            GeneraFoglioFattura()
+        Catch
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
 
         Me.Cursor = Cursors.Default
 
@@ -104,7 +109,7 @@ Public Class FatturaAcquisto
         ' The totals are read back from the text boxes, so they depend on the format
         ' AggiornaTotali writes there.
         Dim totale As Decimal = Convert.ToDecimal(Replace(TotaleText.Text, " " + SimboloValuta, ""))
-        Dim imposta As Decimal = Convert.ToDecimal(Replace(ImpostaText.Text, "  " + SimboloValuta, ""))
+        Dim imposta As Decimal = Convert.ToDecimal(Replace(ImpostaText.Text, " " + SimboloValuta, ""))
 
         Dim fattura As New Fattura(CInt(FatturaText.Text), DateTimePicker1.Value.Date, ClienteCombo.SelectedValue, PagamentoCombo.Text, NoteText.Text, totale, imposta, False, fileByteSource, CentroUtente)
 
@@ -127,7 +132,7 @@ Public Class FatturaAcquisto
                         If Not IsNothing(riga.Cells("ID").Value) Then
                             oCodice.CaricaDati(riga.Cells("ID").Value)
 
-                            Dim quantFinale As Decimal = oCodice.Quantità + riga.Cells("Quantità").Value
+                            Dim quantFinale As Decimal = oCodice.Quantità + CDec(riga.Cells("Quantità").FormattedValue)
                             oCodice.AggiornaQuantità(CInt(riga.Cells("ID").Value), quantFinale, False, True)
 
                         End If
@@ -224,9 +229,10 @@ Public Class FatturaAcquisto
 
         Catch ex As Exception
 
-            ' If an error is caught here, no file is written, yet the save handler still reads the
-            ' file by its expected name.
+            ' If an error is caught here, it is logged and passed on, so the save handler stops
+            ' before reading the file.
             Stack.CatchError(ex, Nothing, "")
+            Throw
 
         Finally
 
@@ -263,8 +269,8 @@ Public Class FatturaAcquisto
 
             foglio.Cells(j, 1).Value = riga.Cells("Cod").FormattedValue
             foglio.Cells(j, 2).Value = riga.Cells("Descrizione").FormattedValue
-            ' CInt rounds fractional quantities to the nearest even integer, so 2.5 becomes 2.
-            foglio.Cells(j, 3).Value = CInt(riga.Cells("Quantità").FormattedValue)
+            ' CDec keeps fractional quantities, so 2.5 stays 2.5.
+            foglio.Cells(j, 3).Value = CDec(riga.Cells("Quantità").FormattedValue)
             foglio.Cells(j, 4).Value = riga.Cells("Prezzo").Value
             j = j + 1
 

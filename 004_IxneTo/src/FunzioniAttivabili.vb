@@ -87,7 +87,7 @@ Public Class FunzioniAttivabili
         FunzLabel.Text = ss
         ' The grid has only the Funzioni column, so this copies the short feature name shown in
         ' the row, not the long description shown in the label.
-        Assistenza.MotivoText.Text = CStr(DataGridView1(e.ColumnIndex, e.RowIndex).Value)
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then Assistenza.MotivoText.Text = CStr(DataGridView1(e.ColumnIndex, e.RowIndex).Value)
     End Sub
     ''' <summary>
     ''' Returns the same text that DataGridView1_CellClick shows for each index, and the two Select

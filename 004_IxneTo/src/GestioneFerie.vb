@@ -117,6 +117,7 @@ Public Class GestioneFerie
         ' carica la data d'inizio della pausa pranzo
         Dim pRes() As DataRow = dt.Select("tipo=2")
         ' With several lunch-break rows, the last one sets the checkbox and pickers.
+        pCheck.Checked = False
         For Each r As DataRow In pRes
             If r("check") = True Then
                 Dim dal As DateTime = CDate(r("dal"))
@@ -155,6 +156,10 @@ Public Class GestioneFerie
             End If
             If alledatetime.Value.Minute Mod 5 <> 0 Then
                 MsgBox("Attenzione, i minuti della pausa pranzo devono essere un multiplo di 5!", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+            If alledatetime.Value.Hour * 60 + alledatetime.Value.Minute < dalledatetime.Value.Hour * 60 + dalledatetime.Value.Minute Then
+                MsgBox("Attenzione, l'orario di fine della pausa pranzo non può precedere quello di inizio!", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             ' Both times are pinned to 1 Jan 2016 so only hour and minute matter. Any non-empty
@@ -243,6 +248,7 @@ Public Class GestioneFerie
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         ' Only the last column, the delete button, acts. The row's key comes from the hidden ID
         ' column.
+        If e.RowIndex < 0 Then Exit Sub
         If DataGridView1(e.ColumnIndex, e.RowIndex).ColumnIndex = DataGridView1.ColumnCount - 1 Then
             Select Case MsgBox("Sei sicuro di voler eliminare questo periodo di ferie?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
                 Case MsgBoxResult.Yes

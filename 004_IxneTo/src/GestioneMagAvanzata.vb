@@ -27,7 +27,7 @@ Public Class GestioneMagAvanzata
             funzioni_pubbliche.MsgBox("Il campo quantità da richiedere al fornitore non può essere vuoto o non essere un numero!", 48)
             Exit Sub
         Else
-            If CInt(QtaText.Text) <= 0 Then
+            If CDbl(QtaText.Text) <= 0 OrElse CDbl(QtaText.Text) > Integer.MaxValue OrElse CInt(QtaText.Text) <= 0 Then
                 funzioni_pubbliche.MsgBox("La quantità da richiedere al fornitore deve essere un numero maggiore di zero!", 48)
                 Exit Sub
             End If
@@ -36,10 +36,9 @@ Public Class GestioneMagAvanzata
         If IsNothing(_p) Then
             _p = New Prodotto
         End If
-        ' Option Compare Text makes this comparison ignore case, so a text differing from
-        ' moduloMagAvanzatoText only in case counts as unchanged and messMag keeps its previous
-        ' value.
-        If MailText.Text <> moduloMagAvanzatoText Then
+        ' The comparison with moduloMagAvanzatoText is case-sensitive; the default template text is
+        ' kept out of messMag only when the product has no message yet.
+        If Not String.Equals(MailText.Text, moduloMagAvanzatoText, StringComparison.Ordinal) OrElse _p.messMag <> "" Then
             _p.messMag = MailText.Text
         End If
         _p.qtaMag = QtaText.Text

@@ -256,9 +256,9 @@ Public Class GestioneRegali
             Dim appuntamento As New Appuntamento
             appuntamento.EliminaAppuntamentiCollegati(riga("idApp"), True)
             appuntamento.EliminaAppuntamento(riga("idApp"))
-            delAcq(idAcq)
         Next
         If dt.Rows.Count > 0 Then
+            delAcq(idAcq)
             For Each riga As DataRow In dt.Rows
                 regalo.delete(riga("ID"))
             Next

@@ -178,6 +178,14 @@ Partial Public Class GestioneTurni
             Return
         End If
 
+        ' Every day starts as full time, so a day with no row does not keep the previous operator's state.
+        Full1.Checked = True
+        Full2.Checked = True
+        Full3.Checked = True
+        Full4.Checked = True
+        Full5.Checked = True
+        Full6.Checked = True
+        Full7.Checked = True
         ' Days run from 1 to 7, and each day has its own set of controls
         ' (Full1/PartTime1Radio/Rip1 ... Full7/PartTime7Radio/Rip7). The final Else branch is
         ' reached only for day 7.

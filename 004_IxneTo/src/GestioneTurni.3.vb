@@ -545,6 +545,10 @@ Partial Public Class GestioneTurni
             Dim act As Object = MsgBox("Sei sicuro di voler eliminare questo turno?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
             If act = MsgBoxResult.Yes Then
                 Dim dataObjOnDelete = CDate(DataGridView1.Item("Data", e.RowIndex).Value)
+                dtFuoriTurno = New Turni().returndtUnaTantum(ComboBox1.SelectedValue)
+                For Each drF As DataRow In dtFuoriTurno.Select()
+                    If CDate(drF("dataUnaT")).Date = dataObjOnDelete.Date Then dtFuoriTurno.Rows.Remove(drF)
+                Next
                 ' Removing a one-off shift brings back the weekly shift on that date. So the
                 ' weekly shift for that weekday is checked against appointments first, and on a
                 ' conflict nothing is deleted.

@@ -103,11 +103,13 @@ Public Class GiacenzaCliente
         If ModuloAccesso.LockPremium.moduloGestioneVendutoProd And prodRadioButton.Checked Then
             Panel1.Visible = True
             DataGridView4.DataSource = VendutoProdotti(_clienteCaricato.ID)
-            ' Columns(1) is ID_Acq, the second column of the table built in VendutoProdotti.
-            DataGridView4.Columns(1).HeaderText = "ID incasso"
-            DataGridView4.Columns(1).FillWeight = 30
-            DataGridView4.Columns(0).FillWeight = 50
-            DataGridView4.Columns("Operatrice").FillWeight = 60
+            If DataGridView4.DataSource IsNot Nothing Then
+                ' Columns(1) is ID_Acq, the second column of the table built in VendutoProdotti.
+                DataGridView4.Columns(1).HeaderText = "ID incasso"
+                DataGridView4.Columns(1).FillWeight = 30
+                DataGridView4.Columns(0).FillWeight = 50
+                DataGridView4.Columns("Operatrice").FillWeight = 60
+            End If
         Else
             Panel1.Visible = False
             Dim trInt = trattComboBox.SelectedValue
@@ -761,6 +763,7 @@ Public Class GiacenzaCliente
             trattComboBox.Enabled = True
             CaricaInComboBox.CaricaTrattamentiInComboBoxFiltrati(trattComboBox, categoriaTrattComboBox.SelectedValue, False, True, False)
             _bloccaRefreshTrattCombo = False
+            DataGridView2_CellClick()
         End If
     End Sub
 

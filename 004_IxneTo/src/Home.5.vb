@@ -45,7 +45,7 @@ Partial Public Class Home
 
                 End If
             Next
-            Dim exc = New ExcelPackage
+            Using exc = New ExcelPackage
             Dim ws = exc.Workbook.Worksheets.Add("1")
             ' Dropping these two columns leaves the columns that the bold header range and the
             ' date format below address by position.
@@ -63,6 +63,7 @@ Partial Public Class Home
             Dim f = New FileInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "log_invii" & Now.ToShortDateString.Replace("\", "-").Replace("/", "-") & ".xlsx"))
             exc.SaveAs(f)
             Process.Start(f.FullName)
+            End Using
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try

@@ -494,12 +494,12 @@ Partial Public Class Impostazioni
     End Sub
 
     Private Sub ProvinciaText_Enter(sender As Object, e As EventArgs) Handles ProvinciaText.Enter
-        If ProvinciaText.Text = CentroUtente.Provincia Then ProvinciaText.Text = ""
+        If ProvinciaText.Text = If(LinguaSelezionata = LanguageEnum.it, CentroUtente.Provincia, CentroUtente.Paese) Then ProvinciaText.Text = ""
 
     End Sub
 
     Private Sub ProvinciaText_Leave(sender As Object, e As EventArgs) Handles ProvinciaText.Leave
-        If Trim(ProvinciaText.Text) = "" Then ProvinciaText.Text = CentroUtente.Provincia
+        If Trim(ProvinciaText.Text) = "" Then ProvinciaText.Text = If(LinguaSelezionata = LanguageEnum.it, CentroUtente.Provincia, CentroUtente.Paese)
 
     End Sub
 
@@ -549,11 +549,11 @@ Partial Public Class Impostazioni
     Private Sub SelImmagineButton_Click(sender As Object, e As EventArgs) Handles SelImmagineButton.Click
 
         Dim opf As New OpenFileDialog
-        opf.Filter = "Image file (*.png)(*.jpg)|*.bmp;*.jpg"
+        opf.Filter = "Image file (*.png)(*.jpg)|*.png;*.jpg;*.bmp"
         opf.ShowDialog()
         ' FileName is empty when the dialog is cancelled, so the current image is kept.
         If opf.FileName <> "" Then
-            PictureBox1.Image = Bitmap.FromFile(opf.FileName)
+            PictureBox1.Image = Bitmap.FromStream(New MemoryStream(File.ReadAllBytes(opf.FileName)))
         End If
     End Sub
 

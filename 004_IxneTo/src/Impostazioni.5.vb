@@ -238,8 +238,9 @@ Partial Public Class Impostazioni
 
     Private Sub BrosweButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrosweButton.Click
         Dim folderDialog As New FolderBrowserDialog
-        folderDialog.ShowDialog()
-        BackupDirText.Text = folderDialog.SelectedPath
+        If folderDialog.ShowDialog() = DialogResult.OK Then
+            BackupDirText.Text = folderDialog.SelectedPath
+        End If
     End Sub
 
     Private Sub RadioButton1_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackPathDefaultRadio.CheckedChanged

@@ -98,7 +98,7 @@ prossimo:
         Return dtAppoggio
     End Function
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles FattElePIVATextBox.KeyPress
-        If e.KeyChar >= "0" And e.KeyChar <= "9" Then
+        If (e.KeyChar >= "0" And e.KeyChar <= "9") Or e.KeyChar = Convert.ToChar(8) Then
             e.Handled = False
         Else
             e.Handled = True
@@ -156,6 +156,7 @@ prossimo:
         ProgressBar1.Value = 0
         PanelProgress.Visible = False
         Me.UseWaitCursor = False
+        If e.Error IsNot Nothing Then Stack.CatchError(e.Error, Nothing, "")
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged

@@ -150,7 +150,7 @@ Public Class ImpostazioniPunti
     Private Sub saldoButton_Click(sender As Object, e As EventArgs) Handles saldoButton.Click
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim package = New ExcelPackage()
+            Using package = New ExcelPackage()
             Dim workbook = package.Workbook
             Dim worksheet = workbook.Worksheets.Add("Page1")
 
@@ -198,6 +198,7 @@ Public Class ImpostazioniPunti
             Dim fi As New FileInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Saldo punti " & Today.ToShortDateString.Replace("\", ".").Replace("/", ".") & ".xlsx"))
             package.SaveAs(fi)
             Process.Start(fi.FullName)
+            End Using
         Catch ex As Exception
             CatchError(ex, Nothing, "")
         Finally

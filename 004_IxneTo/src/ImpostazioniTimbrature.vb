@@ -13,7 +13,7 @@ Public Class ImpostazioniTimbrature
         DataGridView1.AutoGenerateColumns = False
         ' The LEFT JOIN on Trattamento combined with "Trattamento.idUt IS NULL" keeps only users
         ' who have no Trattamento rows.
-        Dim sql = "SELECT Utenti.id, Utenti.Nome + ' ' + Utenti.Cognome AS Operatore, Utenti.pin " & vbCrLf &
+        Dim sql = "SELECT DISTINCT Utenti.id, Utenti.Nome + ' ' + Utenti.Cognome AS Operatore, Utenti.pin " & vbCrLf &
             "      FROM Utenti " & vbCrLf &
             "      LEFT OUTER JOIN Macchinario ON Macchinario.idUt = Utenti.ID " & vbCrLf &
             "      LEFT OUTER JOIN Trattamento ON Trattamento.idUt = Utenti.ID " & vbCrLf &
@@ -38,7 +38,7 @@ Public Class ImpostazioniTimbrature
 
             If newPin = String.Empty Then Return
 
-            If Not IsNumeric(newPin) OrElse newPin.Length > 3 Then
+            If Not newPin Like "###" Then
                 MsgBox("Formato PIN errato!", MsgBoxStyle.Exclamation)
             Else
                 ' The duplicate check runs before anything is written, so a refused PIN leaves the

@@ -108,7 +108,7 @@ Public Class InsCostoRicavo
                 sCassa -= importoUscita + importoEntrata
             End If
 
-        Else
+        ElseIf ComboBox2.SelectedValue <> -1 Then
             If Tipo = Movimento.PianoConti.Ricavo Then
                 sBanca += importoUscita + importoEntrata
             Else
@@ -140,15 +140,15 @@ Public Class InsCostoRicavo
         y.AddToDB()
         x.AggiornaSaldo(sc + TextBox1.Text.Replace(".", ","), ComboBox1.SelectedValue)
 
-        ' The sign follows InOut, not Tipo. A booking is not at index 0, so it takes the second
-        ' branch.
+        ' The sign follows InOut, not Tipo. A booking is not at index 0 and is skipped by the
+        ' second branch.
         If ComboBox2.SelectedIndex = 0 Then
             If InOut = Movimento.TipoMovimento.Entrata Then
                 x.AggiornaSaldo(x.ReturnSaldo(6) + TextBox1.Text.Replace(".", ","), 6)
             Else
                 x.AggiornaSaldo(x.ReturnSaldo(6) - TextBox1.Text.Replace(".", ","), 6)
             End If
-        Else
+        ElseIf ComboBox2.SelectedValue <> -1 Then
             If InOut = Movimento.TipoMovimento.Entrata Then
                 x.AggiornaSaldo(x.ReturnSaldo(7) + TextBox1.Text.Replace(".", ","), 7)
             Else

@@ -3,6 +3,7 @@ Imports System.Data.SqlServerCe
 Module InvioSMSCompleanni
 
     Dim dtskebby As DataTable
+    Dim ultimoInvioRiuscito As Boolean
     Public Sub InviaAuguriCompleanni()
         Try
             If ServizioCompleanni = False Then Exit Sub
@@ -36,9 +37,11 @@ Module InvioSMSCompleanni
                         ' If the check on the SMS count fails, nothing is sent and the date stays
                         ' unrecorded, so a later call tries the whole batch again.
                         If GatewaySMS.UniversalSend.smsUniversalFunction.universalCheck(nS) Then
+                            Dim inviati As String = ""
                             For Each r As DataRow In dt.Rows
                                 Dim c As New Cliente
                                 c.CaricaDati(r!ID)
+                                ultimoInvioRiuscito = False
                                 ' The client's own preference wins: 1 is SMS and 2 is e-mail. With
                                 ' 3, the global setting decides and sends only to a non-empty
                                 ' contact. Any other value gets nothing.
@@ -53,6 +56,7 @@ Module InvioSMSCompleanni
                                         If r("Email") <> "" Then InviaEmail(r)
                                     End If
                                 End If
+                                If ultimoInvioRiuscito Then inviati &= r("Nome") & " " & r("Cognome") & vbCrLf
                             Next
 
 
@@ -61,7 +65,7 @@ Module InvioSMSCompleanni
                             ' are not retried on the same day.
                             AggiornaDataInvioComp(New SqlCeConnection(Conn.ConnectionString))
 
-                            If dt.Rows.Count > 0 Then MsgBox("Sono stati inviati gli auguri di compleanno a:" & vbCrLf & lista, 64)
+                            If inviati <> "" Then MsgBox("Sono stati inviati gli auguri di compleanno a:" & vbCrLf & inviati, 64)
                         End If
 
                     End If
@@ -79,6 +83,7 @@ Module InvioSMSCompleanni
             ' filled in.
             Dim mex As String = MessaggioDefault.Replace("[Nome]", r("Nome")).Replace("[Cognome]", r("Cognome")).Replace("[Nome centro]", NomeCliente)
             Dim res As Boolean = GatewaySMS.UniversalSend.smsUniversalFunction.universalSendSms(mex, r("Telefono"))
+            ultimoInvioRiuscito = res
 
             ' Only successful sends reach the send log; failures go to the text log only.
             If res = True Then
@@ -98,6 +103,7 @@ Module InvioSMSCompleanni
     Private Sub InviaEmail(r As DataRow)
         Try
             _WebS.InviaMail(MailComp, r("Email"), oggettoCompleanni, MessaggioDefault.Replace("[Nome]", r("Nome")).Replace("[Cognome]", r("Cognome")).Replace("[Nome centro]", NomeCliente), SMTPServerComp, SMTPPortComp, SSLComp, MailComp, PassComp)
+            ultimoInvioRiuscito = True
             ' The log entry is written only if InviaMail did not throw.
             Dim l As New LogInvii(Today.Date, r("ID"), "Email", LogInvii.ModuloLogInvii.Compleanno, r("Email"))
             l.Add()
@@ -182,8 +188,8 @@ Module InvioSMSCompleanni
     Private Function countSMS(dt As DataTable) As Integer
         Dim TotSMS As Integer = 0
         For Each r As DataRow In dt.Rows
-            If IsDBNull(r!InvioDefault) And InvioDefault = 1 Then
-                TotSMS += 1
+            If IsDBNull(r!InvioDefault) Then
+                If InvioDefault = 1 Then TotSMS += 1
             ElseIf r!InvioDefault = 3 And InvioDefault = 1 Then
                 TotSMS += 1
             ElseIf r!InvioDefault = 1 Then

@@ -268,8 +268,8 @@ Module InvioSMSReminder
         Dim i As Integer = 0
         For Each r As DataRow In dt.Rows
 
-            If IsDBNull(r("InvioDefault")) And ModuloImpostazioni.InvioDefault = 1 Then
-                i += 1
+            If IsDBNull(r("InvioDefault")) Then
+                If ModuloImpostazioni.InvioDefault = 1 Then i += 1
 
             ElseIf r("InvioDefault") = 3 And ModuloImpostazioni.InvioDefault = 1 Then
                 i += 1
@@ -312,8 +312,8 @@ Module InvioSMSReminder
 
         For Each r As DataRow In dt.Rows
 
-            If IsDBNull(r("InvioDefault")) And ModuloImpostazioni.InvioDefault = 1 Then
-                i += 1
+            If IsDBNull(r("InvioDefault")) Then
+                If ModuloImpostazioni.InvioDefault = 1 Then i += 1
 
             ElseIf r("InvioDefault") = 3 And ModuloImpostazioni.InvioDefault = 1 Then
                 i += 1
@@ -338,8 +338,8 @@ Module InvioSMSReminder
         Dim i As Integer = 0
         For Each r As DataRow In dt.Rows
 
-            If IsDBNull(r("InvioDefault")) And ModuloImpostazioni.InvioDefault = 1 Then
-                i += 1
+            If IsDBNull(r("InvioDefault")) Then
+                If ModuloImpostazioni.InvioDefault = 1 Then i += 1
 
             ElseIf r("InvioDefault") = 3 And ModuloImpostazioni.InvioDefault = 1 Then
                 i += 1
@@ -475,8 +475,8 @@ Module InvioSMSReminder
                 Dim d As DateTime = r("Data")
                 dtapp.Rows(i)("DataReal") = New DateTime(d.Year, d.Month, d.Day, r("Ora"), Planner.BoolToMinInizio(r), 0)
 
-                ' Appointments that have already started are excluded, so a client with none left
-                ' is still processed, with empty lists.
+                ' Appointments that have already started are excluded, and a client with none left
+                ' is skipped.
                 If dtapp.Rows(i)("DataReal") >= Now Then
                     dtapp.Rows(i)("invia") = True
                 Else
@@ -553,6 +553,7 @@ Module InvioSMSReminder
 
                         End If
                     Next
+                    If listaApp = "" Then Continue For
                     Dim c As New Cliente
                     c.CaricaDati(r)
 

@@ -52,14 +52,16 @@ Public Class Macchinari
         Dim dtop As DataTable = utente.RestituisciDTOpMacch
 
         Dim macchinario As New Macchinario
-        Dim dt As DataTable = macchinario.ReturnDT("")
+        Dim dt As DataTable = macchinario.ReturnDT(TextBox1.Text)
         Dim dtx As DataTable = dt.Copy
 
         ' Se c'è la presenza degli operatori nella lista verranno caricati
         For Each row As DataRow In dtop.Rows
             ' Values are positional and must follow the column order of the table from ReturnDT,
             ' or Rows.Add fills the wrong columns.
-            dtx.Rows.Add(row.Item("ID"), row.Item("Nome") & " " & row.Item("Cognome"), False, 1, 0, "Senza supporto operatore")
+            If InStr(row.Item("Nome") & " " & row.Item("Cognome"), TextBox1.Text) > 0 Then
+                dtx.Rows.Add(row.Item("ID"), row.Item("Nome") & " " & row.Item("Cognome"), False, 1, 0, "Senza supporto operatore")
+            End If
         Next
 
         DataGridView1.DataSource = dtx

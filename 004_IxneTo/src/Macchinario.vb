@@ -50,6 +50,7 @@ Public Class Macchinario
             End If
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         Dim q As String
         ' New rows start with DEL 'False' so the listing queries show them. The generated ID is
@@ -287,7 +288,7 @@ Public Class Macchinario
 
         ' Object rather than Date so that Nothing can mark "no open range": IsNothing on a Date is
         ' never true, so the checks below would never reopen a range.
-        Dim dataInizio As Object = orarioInizio
+        Dim dataInizio As Object = DateAdd(DateInterval.Minute, dtIntervalli.Rows(0)("min") * 5, orarioInizio)
         ' The end runs one five-minute slot ahead of the last slot taken, so a closed range covers
         ' its whole final slot. For example, with a start of 9:00 and slots 0, 1 and 2, the result
         ' is one range from 9:00 to 9:15.
@@ -296,6 +297,7 @@ Public Class Macchinario
         ' expected next.
         Dim current As Integer = dtIntervalli.Rows(0)("min")
         For Each r As DataRow In dtIntervalli.Rows
+            current = r("min")
             ' If a row for the following slot exists, the range stays open. Otherwise it is closed
             ' at this row.
             Dim c = dtIntervalli.Select("min='" & current + 1 & "'")

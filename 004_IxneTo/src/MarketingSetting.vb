@@ -100,7 +100,7 @@ Public Class MarketingSetting
                         .MailDestinatario = Destinatario,
                         .OggettoMail = OggMail,
                         .TestoMail = Testo.Replace(vbCrLf, "<br>"),
-                        .FileAllegato = _allMarketing,
+                        .FileAllegato = Me.allegatoTextBox.Text.Trim(),
                         .SmtpPort = SMTPPortComp,
                         .SmtpServer = SMTPServerComp,
                         .SmtpUseSSL = SSLComp}
@@ -124,12 +124,16 @@ Public Class MarketingSetting
         Dim NumDa As String = InputBox("Inserisci il telefono del destinatario SMS:").Trim()
         If NumDa <> String.Empty AndAlso IsNumeric(NumDa) Then
             Try
-                Dim Testo As String = TestoMarketing.Replace("[Nome]", "Mario").Replace("[Cognome]", "Rossi").Replace("[Nome centro]", NomeCliente)
+                Dim Testo As String = TextBox1.Text.Replace("[Nome]", "Mario").Replace("[Cognome]", "Rossi").Replace("[Nome centro]", NomeCliente)
 
                 ' Slashes, backslashes, dots and dashes are removed from the number before it is
                 ' sent.
                 Dim esito As Boolean = GatewaySMS.UniversalSend.smsUniversalFunction.universalSendSms(Testo, Trim(Replace(NumDa, "\", "").Replace("/", "").Replace(".", "").Replace("-", "")))
-                MsgBox("Test eseguito con successo!", MsgBoxStyle.Information)
+                If esito Then
+                    MsgBox("Test eseguito con successo!", MsgBoxStyle.Information)
+                Else
+                    MsgBox("Invio SMS di test non riuscito!", MsgBoxStyle.Exclamation)
+                End If
             Catch ex As Exception
                 CatchError(ex, Nothing, "TEST INVIO SMS MARKETING")
             End Try

@@ -47,7 +47,7 @@ Public Class ModificaAppuntamento
             war4 = "First select the quarters needed!"
             war5 = "Warning: Schedules not available!"
 
-            dialog1 = "Treatment"
+            dialog1 = "Treatment "
             dialog2 = " has a duration of "
             dialog3 = " minutes. "
             dialog4 = "You have selected the quarters of an hour needed to complete the treatment, you want to proceed anyway?"
@@ -69,7 +69,7 @@ Public Class ModificaAppuntamento
             war4 = "Primero, elige los trimestres necesarios!"
             war5 = "Advertencia: Horarios no disponible!"
 
-            dialog1 = "Tratamiento"
+            dialog1 = "Tratamiento "
             dialog2 = " tiene una duración de "
             dialog3 = " minutos. "
             dialog4 = "Ha seleccionado los cuartos de hora necesaria para completar el tratamiento, que desea continuar de todos modos?"
@@ -91,7 +91,7 @@ Public Class ModificaAppuntamento
             war4 = "Sélectionnez d'abord les trimestres nécessaires!"
             war5 = "Avertissement: Les horaires ne sont pas disponibles!"
 
-            dialog1 = "Traitement"
+            dialog1 = "Traitement "
             dialog2 = " a une durée de "
             dialog3 = " minutes."
             dialog4 = "Vous avez choisi les quarts d'heure nécessaire pour compléter le traitement, vous voulez quand même continuer?"
@@ -235,8 +235,9 @@ Public Class ModificaAppuntamento
 
     Private Sub Panel1_Paint() Handles Panel1.DoubleClick
         Dim Colore As New ColorDialog
-        Colore.ShowDialog()
-        Panel1.BackColor = Colore.Color
+        If Colore.ShowDialog() = DialogResult.OK Then
+            Panel1.BackColor = Colore.Color
+        End If
     End Sub
 
     Private Sub AddClienteButton_Click(sender As System.Object, e As System.EventArgs) Handles AddClienteButton.Click
@@ -272,6 +273,8 @@ Public Class ModificaAppuntamento
             QuantiQuarti = 3
         ElseIf Trattamento.Durata <= 60 Then
             QuantiQuarti = 4
+        Else
+            QuantiQuarti = CInt(Math.Ceiling(Trattamento.Durata / 15))
         End If
     End Sub
 

@@ -177,9 +177,10 @@ Public Class Modifica_incasso
         ' only asks for confirmation.
         If ModuloAccesso.LockPremium.moduloFattureAttive Then
 
-            If nRicevutaText.Text <> "" And nRicevutaText.Text <> IncDaMod.nRicevuta Then
+            Dim nRicNum As Integer
+            If nRicevutaText.Text <> "" And nRicevutaText.Text <> IncDaMod.nRicevuta AndAlso Integer.TryParse(nRicevutaText.Text, nRicNum) Then
                 ' Duplicates are checked within the year of the newly chosen date.
-                If CBool(Acq.progrFattExist(CInt(nRicevutaText.Text), CDate(DateTimePicker1.Value).Year)) Then
+                If CBool(Acq.progrFattExist(nRicNum, CDate(DateTimePicker1.Value).Year)) Then
                     Interaction.MsgBox("Attenzione: N° Fattura già esistente.", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -218,7 +219,7 @@ Public Class Modifica_incasso
                     If TextBox2.Text <> nFatturaCaricato Then
                         Dim dtProvider As DataTable
                         Dim rowsProvider() As DataRow
-                        dtProvider = New Acq().returndtProg(IncDaMod.Data.Year)
+                        dtProvider = New Acq().returndtProg(CDate(DateTimePicker1.Value).Year)
                         If IsNumeric(TextBox2.Text) Then
                             If TextBox2.Text <> IncDaMod.nRicevuta Then
                                 rowsProvider = dtProvider.Select("num='" & CInt(TextBox2.Text) & "'")
@@ -314,9 +315,8 @@ Public Class Modifica_incasso
                         Dim newTotIVA As Decimal
                         Dim newTot As Decimal
 
-                        ' The typed gross is split with the general PercIVA, not with this
-                        ' payment's IVA.
-                        newTotIVA = Math.Round(CalcoliPercentuali.CalcolaIvaDaTotale(inputtot, ModuloImpostazioni.PercIVA), 3)
+                        ' The typed gross is split with this payment's IVA.
+                        newTotIVA = Math.Round(CalcoliPercentuali.CalcolaIvaDaTotale(inputtot, IncDaMod.IVA), 3)
                         newTot = Math.Round(inputtot - newTotIVA, 3)
 
                         IncassoAggiornato.Totale = newTot
@@ -383,7 +383,7 @@ Public Class Modifica_incasso
                     Dim newTotIVA As Decimal
                     Dim newTot As Decimal
 
-                    newTotIVA = Math.Round(CalcoliPercentuali.CalcolaIvaDaTotale(newTot1, ModuloImpostazioni.PercIVA), 3)
+                    newTotIVA = Math.Round(CalcoliPercentuali.CalcolaIvaDaTotale(newTot1, IncDaMod.IVA), 3)
                     newTot = Math.Round(newTot1 - newTotIVA, 3)
 
                     ' The new gross may not fall below what has already been paid. Raising the net

@@ -17,9 +17,16 @@ Module ModuloAccesso
     ''' the module initialises.
     ''' </summary>
     Dim stream As New StreamReader(Application.StartupPath & "\StringText.txt")
-    Friend StringConnectionTxt As String = stream.ReadLine
+    Friend StringConnectionTxt As String = LeggiPrimaRiga(stream)
     Friend Conn As New SqlCeConnection
     Public stoprunning As Boolean = False
+    Private Function LeggiPrimaRiga(reader As StreamReader) As String
+        Try
+            Return reader.ReadLine
+        Finally
+            reader.Close()
+        End Try
+    End Function
     '----------------------------------------------------------------------------------------------------
     Public Function RecuparaIdentity(NomeTab As String) As Integer
         Dim identityID As Integer = 0

@@ -69,7 +69,7 @@ Partial Public Class Movimenti
         ' With the module on but booking display off, pure booking rows are hidden. A row with a
         ' booking amount stays only if it also has an income or a cost.
         If LockPremium.moduloFrienPay And Not ModuloImpostazioni.pnPren Then
-            WhereStm += " AND (Movimento.Prenotazioni = 0 OR (Movimento.Prenotazioni > 0 AND (Entrata > 0 OR Uscita > 0))) "
+            WhereStm += " AND (Movimento.Prenotazioni = 0 OR (Movimento.Prenotazioni <> 0 AND (Entrata > 0 OR Uscita > 0))) "
         End If
 
         ' A non-numeric bound shows a message and exits, so the grid and balances keep their
@@ -133,16 +133,16 @@ Partial Public Class Movimenti
                     Dim nRicevuta1 As String = row1("nRicevuta").ToString
                     If IsNumeric(nRicevuta1) Then
                         If nRicMaxTextBox.Text <> String.Empty AndAlso nRicMinTextBox.Text = String.Empty Then
-                            If Not CInt(nRicevuta1) > Convert.ToInt32(nRicMaxTextBox.Text) Then
+                            If Not CInt(nRicevuta1) > CDbl(nRicMaxTextBox.Text) Then
                                 FilteredDt.ImportRow(row1)
                             End If
                         ElseIf nRicMaxTextBox.Text = String.Empty AndAlso nRicMinTextBox.Text <> String.Empty Then
-                            If Not CInt(nRicevuta1) < Convert.ToInt32(nRicMinTextBox.Text) Then
+                            If Not CInt(nRicevuta1) < CDbl(nRicMinTextBox.Text) Then
                                 FilteredDt.ImportRow(row1)
                             End If
                         Else
-                            If CInt(nRicevuta1) >= Convert.ToInt32(nRicMinTextBox.Text) AndAlso
-                            Not CInt(nRicevuta1) > Convert.ToInt32(nRicMaxTextBox.Text) Then
+                            If CInt(nRicevuta1) >= CDbl(nRicMinTextBox.Text) AndAlso
+                            Not CInt(nRicevuta1) > CDbl(nRicMaxTextBox.Text) Then
                                 FilteredDt.ImportRow(row1)
                             End If
                         End If

@@ -134,7 +134,7 @@ Partial Public Class Movimenti
                                     ' new provisional cash purchase dated today at its treatment
                                     ' price.
                                     Dim appCollegato As New Appuntamento
-                                    Dim dtAppuntamento As DataTable = appCollegato.AppuntamentoClienteDatoAcq(incasso.ID)
+                                    Dim dtAppuntamento As DataTable = dtAppAcq
                                     For Each drStornoTr As DataRow In New AcqTr().ReturnDtDatoAcq(incasso.ID, "").Rows
                                         Dim trattamentoAcq As New AcqTr
                                         trattamentoAcq.CaricaDati(drStornoTr("ID"))
@@ -264,7 +264,7 @@ Partial Public Class Movimenti
                         dortAcq.ImportRow(dr3)
                     Next
                     dortAcq.DefaultView.Sort = "Data ASC, ID ASC"
-                    For Each dr3 As DataRow In dortAcq.DefaultView.Table.Rows
+                    For Each dr3 As DataRow In dortAcq.Select("", dortAcq.DefaultView.Sort)
                         If IsDBNull(dr3("Stato")) Then
                             ' This is a running total over the parent's payment and its
                             ' instalments. For example, a total of 122 with 50 paid by the parent,
@@ -325,7 +325,7 @@ Partial Public Class Movimenti
     Private Function AcquistoPresenteInMov(_id As Object, mov As DataTable) As Boolean
         Dim trovato As Boolean = False
         For Each dr As DataRow In mov.Rows
-            If dr("idIncasso") = _id Then
+            If Not IsDBNull(dr("idIncasso")) AndAlso dr("idIncasso") = _id Then
                 trovato = True
                 Return trovato
             End If

@@ -281,6 +281,9 @@ Partial Public Class Movimenti
         ProgressBar1.Visible = False
         ImportazioneLabel.Visible = False
         Me.Enabled = True
+        If e.Error IsNot Nothing Then
+            MsgBox("Importazione acquisti non riuscita. Errore: " & e.Error.Message, MsgBoxStyle.Exclamation)
+        End If
         _loadf = True
         ' The user may close the screen while the import is running, so the grid reloads only if
         ' the form is still open.

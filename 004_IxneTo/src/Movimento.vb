@@ -385,7 +385,7 @@ Public Class Movimento
     ''' </summary>
     Function ReturnDTConEliminati(Optional filtro As String = "")
         Dim dt = New DataTable
-        Dim querystring As String = "SELECT Movimento.Tipo, Movimento.Data, PianoDeiConti.Testo AS Movimento2, Movimento.Movimento, Movimento.Operazione, Movimento.Entrata, Movimento.Uscita, Movimento.Saldo, Movimento.idIncasso, Movimento.ID, Movimento.CoB, 0 AS sBanca, 0 AS sCassa, 0 AS sTotale FROM Movimento INNER JOIN PianoDeiConti ON PianoDeiConti.ID = Movimento.Movimento WHERE Movimento.centro=@centro " & filtro
+        Dim querystring As String = "SELECT Movimento.Tipo, Movimento.Data, PianoDeiConti.Testo AS Movimento2, Movimento.Movimento, Movimento.Operazione, Movimento.Entrata, Movimento.Uscita, Movimento.Saldo, Movimento.idIncasso, Movimento.ID, Movimento.CoB, 0 AS sBanca, 0 AS sCassa, 0 AS sTotale FROM Movimento INNER JOIN PianoDeiConti ON PianoDeiConti.ID = Movimento.Movimento WHERE Movimento.centro=@centro "
         If filtro <> "" Then querystring = querystring & " AND Tipo=@tipo"
         querystring = querystring & " ORDER BY Movimento.Data ASC, Movimento.ID ASC"
         Dim cmd As New SqlCeCommand(querystring, New Data.SqlServerCe.SqlCeConnection(Conn.ConnectionString))

@@ -96,11 +96,12 @@ Public Class Notifica
             For Each y As DataRow In tAcl
                 Appsel.ImportRow(y)
             Next
+            Dim tPag As DataRow() = dtAcl.Select("DEL='" & False & "' AND ID_Cliente=" & r(0))
             For Each rr As DataRow In Appsel.Rows
-                For Each row As DataRow In tAcl
+                For Each row As DataRow In tPag
 
 
-                    If rr("ID").ToString = row("idAcq") Then
+                    If rr("ID").ToString = row("idAcq").ToString Then
                         rr("Versato") += row("Versato")
                         rr("Saldo") -= row("Versato")
                     End If
@@ -494,6 +495,11 @@ Public Class Notifica
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            ProgressBar1.Visible = False
+            MessageBox.Show(e.Error.Message)
+            Exit Sub
+        End If
         DataGridView1.SuspendLayout()
         ' Clearing the columns lets the grid generate them from _dtDaRestituire. All of them are
         ' hidden, and only the link column added below is shown.

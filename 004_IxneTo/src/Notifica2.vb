@@ -80,6 +80,12 @@ Public Class Notifica2
             For Each _Vendita In _dtVenditaPrima
                 Saldo = _Vendita.Item("Saldo")
                 idAcq = _Vendita.Item("ID")
+                idAcqVendita = 0
+                VerDataPrenotazione = Nothing
+                dataAppuntamento = Nothing
+                OraAppuntamento = 0
+                IDBlog = 0
+                idPromo = 0
                 Dim minInizio As String = "00"
                 ' Concatenating True into the string gives Provvisorio='True'.
                 For Each arow As DataRow In _dtApp.Select("Provvisorio='" & True & "' AND Cliente=" & _Vendita.Item("ID_Cliente"))
@@ -136,7 +142,7 @@ Public Class Notifica2
                 End If
 
                 ' Only appointments dated today or earlier are listed. idAcqVendita stays 0 until
-                ' an appointment of the client has matched a sale.
+                ' an appointment of the client has matched this sale.
                 If DateDiff(DateInterval.Day, Today(), dataAppuntamento) <= 0 And idAcqVendita > 0 Then
                     ' Cliente text example, for an appointment on 5 March at 10:30 with a balance
                     ' of 40: "05/03 10:30 - Surname Name ( Da saldare: SimboloValuta 40,00 )". The
@@ -428,6 +434,11 @@ Public Class Notifica2
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            ProgressBar1.Visible = False
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         DataGridView1.SuspendLayout()
         DataGridView1.Columns.Clear()
         ' Binding creates one column per DataTable column, named after it. All of them are hidden,

@@ -65,13 +65,13 @@ Public Class NotifyArea
                     ' Paint the default background first, then draw the icon; Handled stops the
                     ' default painting from covering it.
                     e.Paint(e.CellBounds, DataGridViewPaintParts.All)
-                    Dim newImage As Bitmap = My.Resources._1437659438_free_25
-                    Dim newIcon As Icon = Icon.FromHandle(newImage.GetHicon())
-                    ' Centres the icon, e.g. a 40-wide cell and a 16-wide image give an X offset
-                    ' of 12.
-                    e.Graphics.DrawIcon(newIcon,
-                      CInt((e.CellBounds.Width / 2) - (My.Resources._1437659438_free_25.Width / 2)) + e.CellBounds.X,
-                      CInt((e.CellBounds.Height / 2) - (My.Resources._1437659438_free_25.Height / 2)) + e.CellBounds.Y)
+                    Using newImage As Bitmap = My.Resources._1437659438_free_25
+                        ' Centres the icon, e.g. a 40-wide cell and a 16-wide image give an X offset
+                        ' of 12.
+                        e.Graphics.DrawImage(newImage,
+                          CInt((e.CellBounds.Width / 2) - (newImage.Width / 2)) + e.CellBounds.X,
+                          CInt((e.CellBounds.Height / 2) - (newImage.Height / 2)) + e.CellBounds.Y, newImage.Width, newImage.Height)
+                    End Using
                     e.Handled = True
                 End If
 

@@ -11,6 +11,7 @@ Partial Public Class NuovaFattura
 #Region "Generazione file Excel - BORSELLINO VIRTUALE"
 
     Friend Sub GeneraFatturaExcelBorsellino(cl As Cliente, idIncasso As Integer, _prezzo As Decimal, nFatt As Integer, _modpagamento As String, _idBollo As String, Optional ivalocale As Integer = 22)
+        Dim pk As ExcelPackage = Nothing
         Try
 
             ' A failure to create the folder is ignored here. The second check reports it and
@@ -51,7 +52,7 @@ Partial Public Class NuovaFattura
             ' would already contain this sheet name, and Add would fail on the duplicate.
             If File.Exists(fi.FullName) Then File.Delete(fi.FullName)
 
-            Dim pk As New ExcelPackage(fi)
+            pk = New ExcelPackage(fi)
 
             Dim worksheetName As String = "Fatt. " & _nFatt.ToString("00")
             If _facsimilefatture Then
@@ -267,9 +268,10 @@ Partial Public Class NuovaFattura
 
                 prossimarigaDaInserire += 1
 
-                ' Totals of 77.47 or more get the stamp-duty lines unless _marcaDaBolloaCarico is
-                ' set. For example, a total of 100 shows BOLLO 2.00 and TOT. GENERALE 102.00.
-                If Convert.ToDouble(vTotale) >= 77.47 Then
+                ' Under the flat-rate scheme, totals of 77.47 or more get the stamp-duty lines
+                ' unless _marcaDaBolloaCarico is set. For example, a total of 100 shows BOLLO 2.00
+                ' and TOT. GENERALE 102.00.
+                If _regimeForfettario AndAlso Convert.ToDouble(vTotale) >= 77.47 Then
 
                     If Not _marcaDaBolloaCarico Then
 
@@ -309,9 +311,8 @@ Partial Public Class NuovaFattura
 
                 .Cells(prossimarigaDaInserire, 4).Value = "TOT. DA PAGARE"
                 .Cells(prossimarigaDaInserire, 4).Style.Font.Bold = True
-                ' Only in the flat-rate regime does the amount due include the 2.00 stamp duty. In
-                ' the VAT branch this line shows vTotale alone, while TOT. GENERALE above already
-                ' shows vTotale + 2.
+                ' Only in the flat-rate regime does the amount due include the 2.00 stamp duty,
+                ' matching TOT. GENERALE above.
                 If _regimeForfettario AndAlso Convert.ToDouble(vTotale) >= 77.47 AndAlso Not _marcaDaBolloaCarico Then
                     .Cells(prossimarigaDaInserire, 5).Value = SimboloValuta & FormatNumber(vTotale + 2, 2)
                 Else
@@ -370,7 +371,7 @@ Partial Public Class NuovaFattura
                             ' sits under the C.F. The copy carries the C.F. cell's formatting to
                             ' the new cell before its value is replaced. The insert also moves the
                             ' table headers and totals down by one.
-                            .InsertRow(10, 1)
+                            .InsertRow(11, 1)
                             .Cells(10, 5).Copy(.Cells(11, 5))
                             .Cells(11, 5).Value = "P.IVA " & cl.PIVA
                         End If
@@ -432,6 +433,8 @@ Partial Public Class NuovaFattura
             ' Any failure in the steps above ends here. No file is saved unless SaveAs was already
             ' reached.
             Stack.CatchError(ex, Nothing, "")
+        Finally
+            If pk IsNot Nothing Then pk.Dispose()
         End Try
 
     End Sub

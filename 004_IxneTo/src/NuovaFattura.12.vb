@@ -26,6 +26,7 @@ Partial Public Class NuovaFattura
     Sub generaScontrinoNonFiscale()
         Dim fileTemp As String = Path.GetTempPath() & Guid.NewGuid().ToString() & ".txt"
         Dim sw As New StreamWriter(fileTemp)
+        Try
         sw.WriteLine(NomeCliente)
         sw.WriteLine("Via " & CentroUtente.Indirizzo & " " & CentroUtente.Civico)
         sw.WriteLine(CentroUtente.CAP & " " & CentroUtente.Città)
@@ -123,8 +124,8 @@ Partial Public Class NuovaFattura
             PrintDocument1.DefaultPageSettings.Margins = New Margins(1, 0, 1, 1)
         End If
         If _formatoStampaNonFiscale = "custom" Then
-            rawPaper.PaperName = "custom"
             rawPaper = New PaperSize()
+            rawPaper.PaperName = "custom"
             ' The custom width is divided by 0.254 to get hundredths of an inch, e.g. 80 gives
             ' 314.96, truncated to 314.
             rawPaper.Width = CInt(Fix(_larghezzaCustomScontrNonFiscale / 0.254))
@@ -134,6 +135,10 @@ Partial Public Class NuovaFattura
         PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize = rawPaper
         PrintDocument1.DefaultPageSettings.PaperSize = rawPaper
         PrintDocument1.Print()
+        Finally
+            sw.Close()
+            File.Delete(fileTemp)
+        End Try
     End Sub
 
     Function ReadFile(ByVal filetemp As String) As String
@@ -201,7 +206,7 @@ Partial Public Class NuovaFattura
         End With
         With header.CessionarioCommittente
             Dim cl As New Cliente
-            cl.CaricaDati(ClienteCombo.SelectedValue)
+            If RadioButton1.Checked Then cl.CaricaDati(ClienteCombo.SelectedValue) Else cl.CaricaDati(RecuparaIdentity("Cliente"))
             .DatiAnagrafici.Anagrafica.Nome = cl.Nome
             .DatiAnagrafici.Anagrafica.Cognome = cl.Cognome
             .Sede.Indirizzo = cl.Indirizzo
@@ -261,19 +266,20 @@ Partial Public Class NuovaFattura
             If _fattEleRegime = 2 Then
                 dettaglio.AliquotaIVA = 0
                 dettaglio.Natura = "N2.2"
+                imposta = 0
             End If
             Dim trovatoIva As Boolean = False
             ' Rows are grouped by VAT rate. Column 1 sums totaleRiga and column 2 sums imposta.
             ' Rounding happens once per rate at the summary, not per line.
             For Each _r As DataRow In dtRateazioni.Rows
-                If _r(0) = r.Cells("percivacol").Value Then
+                If _r(0) = dettaglio.AliquotaIVA Then
                     _r(1) += totaleRiga
                     _r(2) += imposta
                     trovatoIva = True
                 End If
             Next
             If trovatoIva = False Then
-                dtRateazioni.Rows.Add(r.Cells("percivacol").Value, totaleRiga, imposta)
+                dtRateazioni.Rows.Add(dettaglio.AliquotaIVA, totaleRiga, imposta)
             End If
             fattura.FatturaElettronicaBody(0).DatiBeniServizi.DettaglioLinee.Add(dettaglio)
         Next
@@ -283,6 +289,7 @@ Partial Public Class NuovaFattura
             db.AliquotaIVA = r(0)
             db.ImponibileImporto = Math.Round(r(1), 2)
             db.Imposta = Math.Round(r(2), 2)
+            If _fattEleRegime = 2 Then db.Natura = "N2.2"
             If _regimeForfettario Then
                 db.Natura = "N2.2"
                 db.RiferimentoNormativo = "Regime forfettario Art. 1 L. 190/2014"

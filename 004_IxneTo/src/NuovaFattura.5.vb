@@ -649,7 +649,7 @@ Partial Public Class NuovaFattura
                                         ' remove 6.
                                         Dim residuo As Decimal = p.Quantità - (dgvr.Cells("Quantità").FormattedValue * row!Qta)
                                         p.AggiornaQuantità(row!ID_Oggetto, residuo, False, False)
-                                        Dim movimento As New MovimentoMagazzino(DateTimePicker1.Value, False, _acquisto, dgvr.Cells("Quantità").FormattedValue, p, 0)
+                                        Dim movimento As New MovimentoMagazzino(DateTimePicker1.Value, False, _acquisto, dgvr.Cells("Quantità").FormattedValue * row!Qta, p, 0)
                                         movimento.AddToDB()
                                     End If
                                 Next
@@ -737,9 +737,11 @@ Partial Public Class NuovaFattura
 
                     'cancello l'acquisto
                     Dim acqinit As New Acquisto
-                    ' Only the first line found for Acq.ID is deleted. With no lines, Rows(0)
-                    ' throws into the Catch after the update above has already been written.
-                    acqinit.Delete(acqinit.ReturnDTAcquistiDatoAcq(Acq.ID).Rows(0)("ID"))
+                    ' Every line found for Acq.ID is deleted before the new lines are written
+                    ' below.
+                    For Each oldrow As DataRow In acqinit.ReturnDTAcquistiDatoAcq(Acq.ID).Rows
+                        acqinit.Delete(oldrow("ID"))
+                    Next
 
                 Else
                     'accorpo acquisto a precedente

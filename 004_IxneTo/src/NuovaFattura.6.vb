@@ -35,6 +35,7 @@ Partial Public Class NuovaFattura
         Catch ex As Exception
             CatchError(ex, Nothing, "")
         Finally
+            xlPackage.Dispose()
         End Try
 
     End Sub
@@ -44,7 +45,7 @@ Partial Public Class NuovaFattura
         'modifica dati mittente
         foglio.Cells(1, 1).Value = NomeCliente
         foglio.Cells(2, 1).Value = CentroUtente.Indirizzo & " " &
-            CentroUtente.Provincia & "(" &
+            CentroUtente.Città & "(" &
             CentroUtente.Provincia & ") - " &
             CentroUtente.CAP
         foglio.Cells(3, 1).Value = CentroUtente.Telefono1 & " / " &
@@ -359,6 +360,7 @@ Partial Public Class NuovaFattura
             Dim selOps As New selOp
             selOps.indexRow = e.RowIndex
             selOps.ShowDialog()
+            selOps.Dispose()
 
         End If
     End Sub
@@ -406,10 +408,12 @@ Partial Public Class NuovaFattura
 
     End Sub
     Private Sub DataGridView1_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles DataGridView1.UserDeletingRow
-        AggiornaTotali(False)
         ' The grid's only remaining row cannot be deleted.
         If DataGridView1.RowCount = 1 Then
             e.Cancel = True
         End If
+    End Sub
+    Private Sub DataGridView1_UserDeletedRow(sender As Object, e As DataGridViewRowEventArgs) Handles DataGridView1.UserDeletedRow
+        AggiornaTotali(False)
     End Sub
 End Class

@@ -322,12 +322,12 @@ Partial Public Class NuovaFattura
             MsgBox("Attenzione: Stampante non rilevata!", 48) : Exit Sub
         End If
 
-        ' An empty first row sends nothing at all.
-        If DataGridView1.Rows(0).Cells("Descrizione").FormattedValue = "" OrElse DataGridView1.Rows(0).Cells("PrezzoTot").FormattedValue = "" Then
-            Exit Sub
-        End If
-
         Try
+            ' An empty first row sends nothing at all.
+            If DataGridView1.Rows(0).Cells("Descrizione").FormattedValue = "" OrElse DataGridView1.Rows(0).Cells("PrezzoTot").FormattedValue = "" Then
+                Exit Sub
+            End If
+
             ' XOn/XOff flow control lets the printer pause the stream while it prints.
             SerialPort1.Handshake = Handshake.XOnXOff
             If SerialPort1.IsOpen = False Then
@@ -369,7 +369,7 @@ Partial Public Class NuovaFattura
                     ' The price goes out without its decimal comma, for example 12,50 as 1250. The
                     ' quoted description, the fixed quantity "1", "H" and the department follow
                     ' the printer's command layout.
-                    Dim linecmd As String = """" & row.Cells("Descrizione").FormattedValue & """" & desct & "*" & Replace(FormatNumber(row.Cells("PrezzoTot").Value, 2), ",", "") & "H" & reparto
+                    Dim linecmd As String = """" & row.Cells("Descrizione").FormattedValue & """" & desct & "*" & Replace(Replace(FormatNumber(row.Cells("PrezzoTot").Value, 2), ",", ""), ".", "") & "H" & reparto
                     If AccontoRadio.Checked Then
 
                         ' The dot is turned into a comma before CDec, so "24.50" and "24,50" both
@@ -406,7 +406,7 @@ Partial Public Class NuovaFattura
                         ' rows prints 30,00 on each, whatever their own prices.
                         If totaleTem <> sommaTotDGV Then
                             Dim nrLines As Integer = numRigheInGriglia()
-                            linecmd = """" & row.Cells("Descrizione").FormattedValue & """" & desct & "*" & Replace(FormatNumber(totaleTem / nrLines, 2), ",", "") & "H" & reparto
+                            linecmd = """" & row.Cells("Descrizione").FormattedValue & """" & desct & "*" & Replace(Replace(FormatNumber(totaleTem / nrLines, 2), ",", ""), ".", "") & "H" & reparto
                         End If
                     End If
                     SendAndLogSerialCmd(linecmd)

@@ -48,7 +48,7 @@ Partial Public Class NuovaFattura
                 IO.File.Delete(f.FullName)
             End If
 
-            Dim excelapp As New ExcelPackage(f)
+            Using excelapp As New ExcelPackage(f)
 
             Dim namews As String = "Fatt. " & nFat.ToString("00")
             If (ModuloImpostazioni._facsimilefatture) Then
@@ -400,7 +400,7 @@ Partial Public Class NuovaFattura
                             .Cells(10, 5).Value = "P.IVA " & cl.PIVA
                         Else
                             'se è inserito cf e pi, pi va inserita a x-1
-                            .InsertRow(10, 1)
+                            .InsertRow(11, 1)
                             .Cells(10, 5).Copy(.Cells(11, 5))
                             .Cells(11, 5).Value = "P.IVA " & cl.PIVA
                         End If
@@ -440,6 +440,7 @@ Partial Public Class NuovaFattura
             ' The number is recorded only after the save succeeds and never for a facsimile, so a
             ' failed save or a draft leaves the sequence unchanged.
             excelapp.SaveAs(f)
+            End Using
             If Not ModuloImpostazioni._facsimilefatture Then
                 acqfatt.inserisciProgFattura(nFat, DateTimePicker1.Value.Year, idIncasso)
             End If

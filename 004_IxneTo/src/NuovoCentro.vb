@@ -48,10 +48,9 @@ Public Class NuovoCentro
                 If dt.Rows(i).Item(3) = "idCentro" Then
                     dbCommand.Parameters.AddWithValue("@" & dt.Rows(i).Item(3), RecuparaIdentity("Centro"))
                 Else
-                    ' Column i here matches column i of the schema list, so the query must return
-                    ' columns in that order, and the current user's centre must already have a
-                    ' settings row.
-                    dbCommand.Parameters.AddWithValue("@" & dt.Rows(i).Item(3), dt_impostazioni.Rows(0).Item(i))
+                    ' The value is looked up by column name, and the current user's centre must
+                    ' already have a settings row.
+                    dbCommand.Parameters.AddWithValue("@" & dt.Rows(i).Item(3), dt_impostazioni.Rows(0).Item(CStr(dt.Rows(i).Item(3))))
                 End If
             End If
         Next

@@ -328,11 +328,13 @@ Partial Public Class NuovoCliente
 
     Private Sub selIMGButton_Click(sender As Object, e As EventArgs) Handles selIMGButton.Click
         Dim otd As New OpenFileDialog
-        otd.Filter = "Image file (*.png)(*.jpg)|*.bmp;*.jpg"
+        otd.Filter = "Image file (*.png)(*.jpg)|*.bmp;*.jpg;*.png"
         otd.ShowDialog()
         ' A cancelled dialog leaves FileName empty, and the current picture is kept.
         If Not otd.FileName = "" Then
-            PictureBox1.Image = Image.FromFile(otd.FileName)
+            Dim oldImage As Image = PictureBox1.Image
+            PictureBox1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(otd.FileName)))
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
 
     End Sub
@@ -365,7 +367,7 @@ Partial Public Class NuovoCliente
         insProd.ShowDialog()
     End Sub
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If e.ColumnIndex = DataGridView1.Columns("Elimina").Index Then
+        If e.ColumnIndex = DataGridView1.Columns("Elimina").Index AndAlso e.RowIndex >= 0 Then
             DataGridView1.Rows.RemoveAt(e.RowIndex)
         End If
     End Sub
@@ -377,8 +379,7 @@ Partial Public Class NuovoCliente
     End Sub
     Private Sub colorPanel_Click(sender As Object, e As EventArgs) Handles colorPanel.Click
         Dim cd As New ColorDialog
-        cd.ShowDialog()
-        colorPanel.BackColor = cd.Color
+        If cd.ShowDialog() = DialogResult.OK Then colorPanel.BackColor = cd.Color
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' Transparent stands for "no client colour".

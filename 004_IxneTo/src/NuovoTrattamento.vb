@@ -262,8 +262,9 @@ Public Class NuovoTrattamento
     ''' </summary>
     Private Sub ColorePanel_Paint() Handles ColorePanel.Click
         Dim colore As New ColorDialog
-        colore.ShowDialog()
-        ColorePanel.BackColor = colore.Color
+        If colore.ShowDialog() = DialogResult.OK Then
+            ColorePanel.BackColor = colore.Color
+        End If
     End Sub
 
     ''' <summary>

@@ -370,7 +370,7 @@ Public Class PianoDeiConti
         Dim righeAcquisti As DataRow() = _DtAcquistiPublic.Select("ID_Acq='" & idAcq & "'")
         If righeAcquisti.Length > 0 Then
             For Each riga As DataRow In righeAcquisti
-                If res = 0 Then res = riga("PercIva")
+                If riga Is righeAcquisti(0) Then res = riga("PercIva")
                 If Not riga("PercIva") = res Then
                     res = "Non scomputabile"
                     Exit For

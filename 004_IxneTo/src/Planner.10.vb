@@ -305,7 +305,8 @@ Partial Public Class Planner
         For Each r As DataRow In dt.Rows
             ' Text is appended once for each Acquisto row of the sale, so a sale with several rows
             ' builds up several lines.
-            For Each rr As DataRow In dtApp.Select("ID_Acq=" & r("ID"))
+            Dim righeAcq() As DataRow = dtApp.Select("ID_Acq=" & r("ID"))
+            For Each rr As DataRow In righeAcq
                 If rr("ID_Promo") = 0 AndAlso rr("Prodotto") = False Then
                     'Se è un trattamento non legato ad una promozione
                     Dim trts() As String = Split(rr("BLOG"), "-")
@@ -317,10 +318,10 @@ Partial Public Class Planner
                         Dim rrA() As DataRow = dtPublic._DtTrattPublic.Select("ID=" & ttt)
                         ' If the ID is not found, t stays a new Trattamento with no data loaded.
                         If rrA.Length > 0 Then t.CaricaDati(rrA(0), True)
-                        If Not IsDBNull(r("Acquisto")) Then r("Acquisto") = r("Acquisto") & vbCrLf
+                        If ctrlstring = 1 AndAlso Not IsDBNull(r("Acquisto")) Then r("Acquisto") = r("Acquisto") & vbCrLf
                         r("Acquisto") = r("Acquisto") & "• " & t.Nome
                         If ctrlstring < trts.Length Then
-                            r("Acquisto") = r("Acquisto") & vbCr
+                            r("Acquisto") = r("Acquisto") & vbCrLf
                         End If
                     Next
 
@@ -368,28 +369,29 @@ Partial Public Class Planner
                     r("Acquisto") = r("Acquisto") & My.Resources.situazionevendite_13 & " " & prmo.Nome
                 End If
 
-                ' Provisional sales get the appointment's promo name and date. DataApp is
-                ' overwritten with that appointment's date.
-                If r("Provvisorio") = True Then
-                    If IsNothing(dtPublic._dtAppPublic) Then dtPublic._dtAppPublic = New Appuntamento().AppuntamentiDT("")
-                    Dim rApp() As DataRow = dtPublic._dtAppPublic.Select("ID_Acq=" & r("ID"))
-                    If rApp.Length > 0 Then
-                        If Not IsDBNull(rApp(0)("idPromo")) Then
-                            If rApp(0)("idPromo") > 0 Then
-                                r("Acquisto") = r("Acquisto") & " " & My.Resources.situazionevendite_14
-                                If IsNothing(dtPublic._DtPromoPublic) Then dtPublic._DtPromoPublic = New Promo With {.Centro = CentroUtente}.VisualizzaPromoInDS("main").Tables(0)
-                                Dim rP() As DataRow = dtPublic._DtPromoPublic.Select("ID=" & rApp(0)("idPromo"))
-                                If rP.Length > 0 Then
-                                    r("Acquisto") = r("Acquisto") & ": " & rP(0)("Nome")
-                                End If
+            Next
+
+            ' Provisional sales get the appointment's promo name and date. DataApp is
+            ' overwritten with that appointment's date.
+            If r("Provvisorio") = True AndAlso righeAcq.Length > 0 Then
+                If IsNothing(dtPublic._dtAppPublic) Then dtPublic._dtAppPublic = New Appuntamento().AppuntamentiDT("")
+                Dim rApp() As DataRow = dtPublic._dtAppPublic.Select("ID_Acq=" & r("ID"))
+                If rApp.Length > 0 Then
+                    If Not IsDBNull(rApp(0)("idPromo")) Then
+                        If rApp(0)("idPromo") > 0 Then
+                            r("Acquisto") = r("Acquisto") & " " & My.Resources.situazionevendite_14
+                            If IsNothing(dtPublic._DtPromoPublic) Then dtPublic._DtPromoPublic = New Promo With {.Centro = CentroUtente}.VisualizzaPromoInDS("main").Tables(0)
+                            Dim rP() As DataRow = dtPublic._DtPromoPublic.Select("ID=" & rApp(0)("idPromo"))
+                            If rP.Length > 0 Then
+                                r("Acquisto") = r("Acquisto") & ": " & rP(0)("Nome")
                             End If
                         End If
-                        r("DataApp") = CDate(rApp(0)("Data"))
-                        r("Acquisto") = r("Acquisto") & " " & My.Resources.situazionevendite_15 & CDate(rApp(0)("Data")).ToShortDateString & ")"
                     End If
-                    r("Acquisto") = r("Acquisto") & txt
+                    r("DataApp") = CDate(rApp(0)("Data"))
+                    r("Acquisto") = r("Acquisto") & " " & My.Resources.situazionevendite_15 & CDate(rApp(0)("Data")).ToShortDateString & ")"
                 End If
-            Next
+                r("Acquisto") = r("Acquisto") & txt
+            End If
         Next
 
         Return dt

@@ -93,7 +93,8 @@ Partial Public Class Planner
             Try
                 'call the main method
                 exporter.Print()
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
 
         End If
@@ -120,8 +121,9 @@ Partial Public Class Planner
 
         ' CompleteRange exports every column, unlike the printout, which leaves out the last
         ' three.
-        Dim bmp As Bitmap = exporter.Export(Grid5, Grid5.CompleteRange)
-        bmp.Save(dialog.FileName, Imaging.ImageFormat.Png)
+        Using bmp As Bitmap = exporter.Export(Grid5, Grid5.CompleteRange)
+            bmp.Save(dialog.FileName, Imaging.ImageFormat.Png)
+        End Using
 
     End Sub
 

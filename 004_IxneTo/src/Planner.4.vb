@@ -166,9 +166,12 @@ Partial Public Class Planner
         If Not _real Then
             ' Without _real this is the start minute of the last booked slot, not the moment the
             ' appointment ends.
+            If r.Length <= 0 Then
+                Return ""
+            End If
             Return CInt(r(r.Length - 1)("Ora")).ToString("00") & ":" & BoolToMinFine(r(r.Length - 1))
         Else
-            ' Only the _real branch returns "" for an appointment with no slot rows.
+            ' Both branches return "" for an appointment with no slot rows.
             If r.Length <= 0 Then
                 Return ""
             End If

@@ -89,6 +89,8 @@ Partial Public Class Planner
                         Else
                             enDt = New DateTime(currentDay.Year, currentDay.Month, currentDay.Day, Ora, Min, 0)
                             enDt = DateAdd(DateInterval.Minute, Trattamento.Durata, enDt)
+                            nOra = Ora
+                            nMin = Min
                         End If
                         SpostaAppImmediato(newApp, currentDay.Year, currentDay.Month, currentDay.Day, nOra, nMin, enDt.Hour, enDt.Minute, currentDay, selectedCabIndex, 0)
                     Next
@@ -127,6 +129,7 @@ Partial Public Class Planner
                         Next
                         clickOnAppFromidApp = True
                     End If
+                    If IsNothing(dtPublic._dtAppPublic) Then dtPublic._dtAppPublic = New Appuntamento().AppuntamentiDT("")
                     Dim rows2 As DataRow() = dtPublic._dtAppPublic.Select("idAppMacc='" & AppuntamentoDaSpostare.idAppMacc & "'", "ID ASC")
 
                     Dim currentDayAndTimeStart As Date = New DateTime(currentDay.Year, currentDay.Month, currentDay.Day, Ora, Min, 0)
@@ -338,5 +341,6 @@ Partial Public Class Planner
         Dim LoadingF As New Loading
         ' ShowDialog keeps the caller waiting until the loading form closes.
         LoadingF.ShowDialog()
+        LoadingF.Dispose()
     End Sub
 End Class

@@ -453,15 +453,15 @@ Partial Public Class Planner
 
                     End If
 
-                    ' This closes the SuspendLayout above.
-                    .ResumeLayout()
-
-                    .Refresh()
-
                 Catch ex As Exception
                     CatchError(ex, Nothing, "")
 
                 Finally
+
+                    ' This closes the SuspendLayout above.
+                    .ResumeLayout()
+
+                    .Refresh()
 
                     ' The cursor is restored even when the pass ends in an error.
                     Cursor = Cursors.Default

@@ -225,7 +225,7 @@ Partial Public Class Planner
                                         CType(Grid1(i, cellaA.Column.Index - 2), ICellVirtual).View = CellaGiorno
                                         Grid1(i, cellaA.Column.Index - 2).Value = My.Resources.planner_50
                                         CType(Grid1(i, cellaA.Column.Index - 2), ICellVirtual).AddController(toolTip)
-                                        Grid1(i, cellaA.Column.Index - 2).ToolTipText = Grid1(0, cellaApertura.Column.Index - 2).Value & " " & My.Resources.planner_51
+                                        Grid1(i, cellaA.Column.Index - 2).ToolTipText = Grid1(0, cellaA.Column.Index - 2).Value & " " & My.Resources.planner_51
 
                                         Dim countMulti As Integer = 1
                                         For x = i + 1 To i + 4
@@ -238,7 +238,7 @@ Partial Public Class Planner
                                             countMulti += 1
                                         Next
 
-                                        Grid1(i, cellaApertura.Column.Index - 2).RowSpan = countMulti
+                                        Grid1(i, cellaA.Column.Index - 2).RowSpan = countMulti
 
                                     Next
                                 End If
@@ -401,7 +401,7 @@ Partial Public Class Planner
                                         CType(Grid1(i, cellaB.Column.Index - 2), ICellVirtual).View = CellaGiorno
                                         Grid1(i, cellaB.Column.Index - 2).Value = My.Resources.planner_50
                                         CType(Grid1(i, cellaB.Column.Index - 2), ICellVirtual).AddController(toolTip)
-                                        Grid1(i, cellaB.Column.Index - 2).ToolTipText = Grid1(0, cellaApertura.Column.Index - 2).Value & " " & My.Resources.planner_51
+                                        Grid1(i, cellaB.Column.Index - 2).ToolTipText = Grid1(0, cellaB.Column.Index - 2).Value & " " & My.Resources.planner_51
 
                                         Dim countMulti As Integer = 1
                                         For x = i + 1 To i + 4
@@ -412,7 +412,7 @@ Partial Public Class Planner
                                             countMulti += 1
                                         Next
 
-                                        Grid1(i, cellaApertura.Column.Index - 2).RowSpan = countMulti
+                                        Grid1(i, cellaB.Column.Index - 2).RowSpan = countMulti
 
                                     Next
                                 End If

@@ -77,14 +77,6 @@ Partial Public Class Planner
             If Not UtilityPlanner.ControlloIntersezioneConAltriApp(DateStart, BooleanApp, newidOp, trattamentoApp.ID, trattamentoApp.AssMacc, dtAppointment, trattamentoApp, CabinaCombo.SelectedValue, _AppDaSpostare.Cliente.ID, True, _AppDaSpostare.ID, Nothing, _AppDaSpostare.idAnimale) Then Exit Sub
         End If
 
-        ' Runs after the overlap check and before anything new is written. It removes the old
-        ' appointment together with its linked rows.
-        If Not IsNothing(_AppDaSpostare) Then
-            _AppDaSpostare.EliminaAppuntamentoECollegati(_AppDaSpostare.ID)
-            AppuntamentoDaSpostare = Nothing
-        End If
-
-
         ' Number of hours spanned, rounded up. For example, f = 14 gives 14 / 12 = 1.17, which
         ' becomes 2.
         Dim prima As Decimal = f / 12
@@ -132,6 +124,13 @@ Partial Public Class Planner
 
             ' If no minute of the first hour is set, nothing is inserted and planner_54 is shown.
             If Not (nuovoApp.Min1 = False And nuovoApp.Min2 = False And nuovoApp.Min3 = False And nuovoApp.Min4 = False And nuovoApp.Min5 = False And nuovoApp.Min6 = False And nuovoApp.Min7 = False And nuovoApp.Min8 = False And nuovoApp.Min9 = False And nuovoApp.Min10 = False And nuovoApp.Min11 = False And nuovoApp.Min12 = False) Then
+
+                ' Runs after the overlap, availability and minute checks and before anything new
+                ' is written. It removes the old appointment together with its linked rows.
+                If Not IsNothing(_AppDaSpostare) Then
+                    _AppDaSpostare.EliminaAppuntamentoECollegati(_AppDaSpostare.ID)
+                    AppuntamentoDaSpostare = Nothing
+                End If
 
                 nuovoApp.InserisciAppuntamento(True)
                 ' Reads the identity straight after the insert, so no other insert may come
@@ -271,7 +270,7 @@ Partial Public Class Planner
         ' Treats each interval as start-inclusive and end-exclusive, so touching intervals do not
         ' overlap. For example, 10:00–11:00 against 11:00–12:00 returns False, while 10:30–10:45
         ' inside 10:00–11:00 returns True through the third test.
-        If (AppDateStart >= _conf1 And AppDateStart < _conf2) Or (AppDateStop > _conf1 And AppDateStop <= _conf2) Or (_conf1 >= AppDateStart And _conf1 < AppDateStop) Or (_conf2 >= AppDateStart And _conf2 < AppDateStop) Then
+        If (AppDateStart >= _conf1 And AppDateStart < _conf2) Or (AppDateStop > _conf1 And AppDateStop <= _conf2) Or (_conf1 >= AppDateStart And _conf1 < AppDateStop) Or (_conf2 > AppDateStart And _conf2 < AppDateStop) Then
             Return True
         Else
             Return False

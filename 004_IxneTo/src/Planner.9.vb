@@ -24,6 +24,7 @@ Partial Public Class Planner
             Dim dRows() = dtPublic._dtAppPublic.Select("ID='" & Grid5.Item(Grid5.Selection.ActivePosition.Row, Grid5.Selection.ActivePosition.Column + 2).Value & "'")
             If dRows.Length = 0 Then Exit Sub
             Dim appuntamentodaspostare2 As New Appuntamento
+            appuntamentodaspostare2.CaricaDati(dRows(0))
             If ModuloAccesso.LockPremium.moduloPlusMacchinari = True AndAlso appuntamentodaspostare2.idAppMacc <> appuntamentodaspostare2.ID Then
                 appuntamentodaspostare2.CaricaDati(CInt(appuntamentodaspostare2.idAppMacc))
             Else
@@ -216,6 +217,7 @@ Partial Public Class Planner
             Me.Cursor = Cursors.Default
             MsgBox("Operazione effettuata con successo!", 64)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             CatchError(ex, Nothing, "")
         End Try
     End Sub

@@ -133,8 +133,7 @@ Public Class PopupMenu : Inherits SourceGrid.Cells.Controllers.ControllerBase
         Dim AppuntamentiAllaStessaOra = Planner.restituisciListaAppContigui(app, True)
 
         ' Placeholders are filled in before the character clean-up, so client names and the list
-        ' are cleaned too. The text goes into the URL without encoding: a "&" would end the text
-        ' parameter and a "%" would start an escape.
+        ' are cleaned too. The text is percent-encoded when it is put into the URL.
         Dim messaggio = ModuloImpostazioni.RemAppText.Replace("[Nome]", app.Cliente.Nome).Replace("[Cognome]", app.Cliente.Cognome). _
         Replace("[Nome centro]", ModuloImpostazioni.NomeCliente).Replace("[ListaApp]", AppuntamentiAllaStessaOra). _
         Replace("&", "e").Replace("\", "-").Replace("/", "-").Replace("%", "").Replace("""", "")
@@ -148,7 +147,7 @@ Public Class PopupMenu : Inherits SourceGrid.Cells.Controllers.ControllerBase
 
         If tel.Length = 10 Then tel = "39" & tel
 
-        Process.Start("https://api.whatsapp.com/send?phone=" & tel & "&text=" & messaggio)
+        Process.Start("https://api.whatsapp.com/send?phone=" & tel & "&text=" & Uri.EscapeDataString(messaggio))
 
     End Sub
 

@@ -201,7 +201,7 @@ Public Class AgendaTests
         LockPremium.PromemoriaAppuntamenti = True
         ModuloImpostazioni.RemAppText = "Ciao [Nome], ti aspettiamo [ListaApp]"
         p.MonthCalendar1_DateChanged()
-        Using browser As New Browser("https://api.whatsapp.com/send?phone=393331112222&text=Ciao Anna, ti aspettiamo " & giorno.ToLongDateString() & " alle ore 10:00 - Piega.")
+        Using browser As New Browser("https://api.whatsapp.com/send?phone=393331112222&text=" & Uri.EscapeDataString("Ciao Anna, ti aspettiamo " & giorno.ToLongDateString() & " alle ore 10:00 - Piega."))
             Voce("10:00", "Invia promemoria WhatsApp al cliente").PerformClick()
             Assert.True(browser.Aperto())
         End Using

@@ -87,6 +87,24 @@ Public Class PrenotazioneDialog
         ' Whole part plus cents: "12" and "50" give 12.50, but "5" in the cents box gives 12.05.
         Dim _importo = CDec(TotaleText.Text) + CDec(EuroText.Text) / 100
 
+        If CDec(TotaleText.Text) < 0 Or CDec(EuroText.Text) < 0 Or CDec(EuroText.Text) > 99 Then
+
+            _closepermission = False
+            If VerificaFormAperto("NuovaFattura") Then
+
+                NuovaFattura.importoPrenotazione = Nothing
+
+            ElseIf VerificaFormAperto("add_arr_dir") Then
+
+                add_arr_dir.importoPrenotazione = Nothing
+
+            End If
+            MsgBox("Il valore inserito non è valido", 48)
+            _closepermission = True
+            Exit Sub
+
+        End If
+
 
         ' The deposit must be strictly less than the total passed in.
         If _importo >= _totalePassato Then

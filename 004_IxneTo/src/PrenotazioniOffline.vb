@@ -127,7 +127,7 @@ Public Class PrenotazioniOffline
 
     Private Sub formShown() Handles Me.Shown
         'se tolgo tiene in memoria l'ultima scelta
-        formatta(False)
+        If DataGridView1.Columns.Contains("id") Then formatta(False)
     End Sub
 
     ''' <summary>

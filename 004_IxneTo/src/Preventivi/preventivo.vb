@@ -66,7 +66,7 @@ Public Class preventivo
             cmdElem.Parameters.AddWithValue("@id", _id)
             Dim dtElem = sqlEng.RestituisciDataTable(cmdElem)
 
-            ' With no line items, elementi is not reset and keeps whatever it held before.
+            ' With no line items, elementi is reset to Nothing, as on a new object.
             If dtElem.Rows.Count > 0 Then
                 ' VB array bounds are inclusive, so Rows.Count - 1 gives exactly one slot for each
                 ' row. For example, 3 rows give slots 0 to 2.
@@ -83,6 +83,8 @@ Public Class preventivo
                     i += 1
                 Next
                 Me.elementi = elem
+            Else
+                Me.elementi = Nothing
             End If
 
 

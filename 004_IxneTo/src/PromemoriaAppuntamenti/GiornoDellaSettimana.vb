@@ -39,6 +39,7 @@ Public Class GiornoDellaSettimana
         Return counter
     End Function
     Private Shared Function isAlmostOneDaySet()
+        If IsNothing(_giorniAbilitatiPromemoriaApp) Then Return False
         For Each item In _giorniAbilitatiPromemoriaApp
             If item.Abilitato = True Then Return True
         Next

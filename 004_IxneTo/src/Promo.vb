@@ -144,6 +144,7 @@ Public Class Promo
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
 
         Dim qry As String
@@ -482,7 +483,7 @@ GROUP BY PRomo.ID, Promo.Prezzo
         ' between Validità1 and Validità2. Both branches require the same centre, not deleted, a
         ' treatment link (Prodotto='False') and the given treatment ID. Style 105 formats the
         ' dates as dd-mm-yyyy.
-        qry = "Select Promo.ID, Promo.Nome, Promo.Descrizione, Promo.Validità1, Promo.Validità2,(Promo.Prezzo + (Promo.Prezzo*Impostazioni.IVA/100)) As Prezzo, Promo.Centro,Promo.DEL, Promo.SempreValida, Case SempreValida When 'True' THEN 'SI' ELSE 'NO' END AS Sempre, CASE SempreValida WHEN 'False' THEN 'Dal ' + CONVERT(NVARCHAR, Validità1, 105) + ' al ' + CONVERT(NVARCHAR,Validità2,105) ELSE '' END AS Inter, scontomax FROM Promo CROSS JOIN Impostazioni INNER JOIN Promo_Ogg ON Promo.ID = Promo_Ogg.ID_Promo WHERE (Promo.Centro = @Centro) AND (Promo.DEL = 'False') AND (Promo.SempreValida = 'True') AND (Promo_Ogg.Prodotto = 'False') AND (Promo_Ogg.ID_Oggetto = @el) OR (Promo.Centro = @Centro) AND (Promo.DEL = 'False') AND (Promo_Ogg.Prodotto = 'False') AND (Promo_Ogg.ID_Oggetto = @el) AND (GETDATE() BETWEEN Promo.Validità1 AND Promo.Validità2)"
+        qry = "Select Promo.ID, Promo.Nome, Promo.Descrizione, Promo.Validità1, Promo.Validità2,(Promo.Prezzo + (Promo.Prezzo*Impostazioni.IVA/100)) As Prezzo, Promo.Centro,Promo.DEL, Promo.SempreValida, Case SempreValida When 'True' THEN 'SI' ELSE 'NO' END AS Sempre, CASE SempreValida WHEN 'False' THEN 'Dal ' + CONVERT(NVARCHAR, Validità1, 105) + ' al ' + CONVERT(NVARCHAR,Validità2,105) ELSE '' END AS Inter, scontomax FROM Promo CROSS JOIN Impostazioni INNER JOIN Promo_Ogg ON Promo.ID = Promo_Ogg.ID_Promo WHERE (Promo.Centro = @Centro) AND (Promo.DEL = 'False') AND (Promo.SempreValida = 'True') AND (Promo_Ogg.Prodotto = 'False') AND (Promo_Ogg.ID_Oggetto = @el) OR (Promo.Centro = @Centro) AND (Promo.DEL = 'False') AND (Promo_Ogg.Prodotto = 'False') AND (Promo_Ogg.ID_Oggetto = @el) AND (Promo.Validità1 <= GETDATE() AND GETDATE() < DATEADD(day, 1, Promo.Validità2))"
         command = connection.CreateCommand
         command.CommandText = qry
         command.CommandType = CommandType.Text

@@ -108,7 +108,7 @@ left outer join Acq ON Acquisti.ID_Acq = Acq.ID "
 
                     If bgw.CancellationPending Then Return
 
-                    If dtAcqTr.Select("ID_Acq='" & dr("idIncasso") & "'").Length = 0 Then
+                    If IsDBNull(dr("idIncasso")) OrElse dtAcqTr.Select("ID_Acq='" & dr("idIncasso") & "'").Length = 0 Then
                         Dim mov As New Movimento
                         mov.Delete(CInt(dr("ID")), False)
                         i += 1

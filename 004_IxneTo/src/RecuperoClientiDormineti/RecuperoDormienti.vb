@@ -111,10 +111,10 @@ Module RecuperoDormienti
                         filteredDT.ImportRow(rCliente)
                     Else
                         Dim diff As Integer
-                        ' Counts year boundaries up to tomorrow. On 31 December a visit from
-                        ' earlier that same year already gives 1. A visit on 30 June checked on 29
+                        ' Counts whole years elapsed up to tomorrow. A visit on 30 June checked on 29
                         ' June of the next year gives 1.
                         diff = DateDiff(DateInterval.Year, maxAppData.Date, DateAdd(DateInterval.Day, 1, Today.Date))
+                        If DateAdd(DateInterval.Year, diff, maxAppData.Date) > DateAdd(DateInterval.Day, 1, Today.Date) Then diff -= 1
                         If diff >= numeroAnni Then
                             filteredDT.ImportRow(rCliente)
                         End If
@@ -140,6 +140,7 @@ Module RecuperoDormienti
                     Else
                         Dim diff As Integer
                         diff = DateDiff(DateInterval.Year, maxAcqData.Date, DateAdd(DateInterval.Day, 1, Today.Date))
+                        If DateAdd(DateInterval.Year, diff, maxAcqData.Date) > DateAdd(DateInterval.Day, 1, Today.Date) Then diff -= 1
                         If diff >= numeroAnni Then
                             filteredDT.ImportRow(rCliente)
                         End If

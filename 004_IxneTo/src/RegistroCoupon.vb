@@ -60,6 +60,7 @@ Public Class RegistroCoupon
             End If
         Catch ex As Exception
             CatchError(ex)
+            Exit Sub
         End Try
 
 

@@ -146,6 +146,7 @@ Public Class RegistroFatture
             ' The extension decides which associated program Process.Start uses to open the file.
             Dim Dir As String = IO.Path.GetTempFileName() & ".xlsx"
             Dim F As Byte() = RestituisciFile(DataGridView1.SelectedRows(0).Cells("ID").Value)
+            If F Is Nothing Then Exit Sub
             System.IO.File.WriteAllBytes(Dir, F)
             Process.Start(Dir)
         End If
@@ -181,7 +182,7 @@ Public Class RegistroFatture
 
     Private Sub DataGridView1_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting
         ' RowIndex -1 is the header row, which keeps its default painting.
-        If DataGridView1.Columns(e.ColumnIndex).Name = "Eyes" AndAlso e.RowIndex >= 0 Then
+        If e.ColumnIndex >= 0 AndAlso DataGridView1.Columns(e.ColumnIndex).Name = "Eyes" AndAlso e.RowIndex >= 0 Then
             e.Paint(e.CellBounds, DataGridViewPaintParts.All)
             Dim w As Integer = My.Resources.Eye.Width
             Dim h As Integer = My.Resources.Eye.Height

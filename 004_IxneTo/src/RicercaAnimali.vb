@@ -37,7 +37,7 @@ Public Class RicercaAnimali
             If ComboBox1.SelectedIndex > 0 Then
                 ' The owner condition is joined with OR, so the chosen owner's pets show even when
                 ' their name does not match; index 0 adds no owner condition.
-                str = " OR id_cliente='" & ComboBox1.SelectedIndex & "' "
+                str = " OR id_cliente='" & CStr(ComboBox1.SelectedValue) & "' "
             End If
             ' Apostrophes are doubled, so a name like O'Neil becomes 'O''Neil%' and cannot break
             ' the filter expression.

@@ -132,6 +132,7 @@ Public Class RicercaCliente
                     End If
                 Next
                 dt = dtfiltrato
+                dt.DefaultView.Sort = "Cognome ASC, Nome ASC"
             End If
             DataGridView1.DataSource = dt
             ' Columns 2, 3 and 4 are addressed by position, so they depend on the column order
@@ -578,7 +579,7 @@ Public Class RicercaCliente
         ws.PrinterSettings.FitToWidth = 1
         ' Row 3, the column headings, repeats at the top of every printed page. The address
         ' expands to the quoted sheet name followed by !$3:$3.
-        ws.PrinterSettings.RepeatRows = New OfficeOpenXml.ExcelAddress(String.Format("'{1}'!${0}:${0}", 3, ws.Name))
+        ws.PrinterSettings.RepeatRows = New OfficeOpenXml.ExcelAddress(String.Format("'{1}'!${0}:${0}", 3, ws.Name.Replace("'", "''")))
 
         ws.Cells(1, 1).Value = "SITUAZIONE CONTABILE"
 

@@ -70,6 +70,8 @@ Public Class RiepilogoAppuntamenti
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
 
+        If e.RowIndex < 0 Then Exit Sub
+
         'controllo che sia selezionata una sola riga
         If DataGridView1.SelectedRows.Count <> 1 Then
             _strCl = ""
@@ -608,12 +610,14 @@ Public Class RiepilogoAppuntamenti
 
                         Dim strdest As String = strDate & vbNewLine & vbNewLine & NomeCliente & vbNewLine & ModuloAccesso.CentroUtente.ReturnStringaCentro() & vbNewLine & "Tel.:" & ModuloAccesso.CentroUtente.Telefono1 & vbNewLine & vbNewLine & "Appuntamenti " & _strCl
 
-                        ' The header block is drawn ending exactly at MarginBounds.Top, so it sits
-                        ' in the top margin above the column titles.
-                        e.Graphics.DrawString(strdest, New Font(DataGridView2.Font, FontStyle.Bold), Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top - e.Graphics.MeasureString(strdest, New Font(DataGridView2.Font, FontStyle.Bold), e.MarginBounds.Width).Height)
+                        ' The header block is drawn ending at MarginBounds.Top, so it sits in the
+                        ' top margin above the column titles. If the margin is too small it starts
+                        ' at the page top and the column titles move below it.
+                        Dim headerBlockHeight As Single = e.Graphics.MeasureString(strdest, New Font(DataGridView2.Font, FontStyle.Bold), e.MarginBounds.Width).Height
+                        e.Graphics.DrawString(strdest, New Font(DataGridView2.Font, FontStyle.Bold), Brushes.Black, e.MarginBounds.Left, Math.Max(0.0F, e.MarginBounds.Top - headerBlockHeight))
 
                         ' Draw Columns
-                        topMargin = e.MarginBounds.Top
+                        topMargin = Math.Max(e.MarginBounds.Top, CInt(Math.Ceiling(headerBlockHeight)))
                         For Each GridCol As DataGridViewColumn In DataGridView2.Columns
                             If GridCol.Visible Then
                                 e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray), New Rectangle(CInt(arrColumnLefts(iCount)), topMargin, CInt(arrColumnWidths(iCount)), iHeaderHeight))

@@ -27,7 +27,7 @@ Public Class ScegliProdotto
 
             ' Doubling single quotes keeps the Select expression valid when the typed text
             ' contains an apostrophe. The match is a prefix match on Descrizione.
-            Dim rows As DataRow() = dt.Select("Descrizione LIKE '" & TextBox1.Text.Replace("'", "''") & "%'")
+            Dim rows As DataRow() = dt.Select("Descrizione LIKE '" & EscapeLike(TextBox1.Text) & "%'")
 
             ' Clone copies only the schema. Matches are imported into the copy, so dt stays
             ' unfiltered for the next keystroke.
@@ -50,7 +50,7 @@ Public Class ScegliProdotto
 
             ' With the scanner module, an exact barcode also matches, even though the codbarre
             ' column is hidden.
-            Dim rows As DataRow() = dt.Select("Descrizione LIKE '" & TextBox1.Text.Replace("'", "''") & "%' OR codbarre='" & TextBox1.Text.Replace("'", "''") & "'")
+            Dim rows As DataRow() = dt.Select("Descrizione LIKE '" & EscapeLike(TextBox1.Text) & "%' OR codbarre='" & TextBox1.Text.Replace("'", "''") & "'")
 
             Dim table As DataTable = dt.Clone
 
@@ -72,6 +72,21 @@ Public Class ScegliProdotto
     Public Sub formshwn() Handles MyBase.Shown
         TextBox1.Focus()
     End Sub
+
+    Private Function EscapeLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In s
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
 
     Sub Formatta()
         With DataGridView1

@@ -32,7 +32,7 @@ Public Class ScegliPromo
 
         ' Quotes are doubled so a name containing an apostrophe does not break the filter
         ' expression. The match is by prefix, so empty text keeps every row.
-        Dim filtro As DataRow() = dtw.Select("Nome LIKE '" + TextBox1.Text.Replace("'", "''") + "%'")
+        Dim filtro As DataRow() = dtw.Select("Nome LIKE '" + EscapeLike(TextBox1.Text) + "%'")
         Dim filtrato As DataTable = dtw.Clone
         For Each row As DataRow In filtro
             filtrato.ImportRow(row)
@@ -43,6 +43,20 @@ Public Class ScegliPromo
         FormatDGV()
 
     End Sub
+
+    Private Function EscapeLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In s
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            ElseIf c = "'"c Then
+                sb.Append("''")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
 
     ''' <summary>
     ''' These column names must match the query's column names and aliases; a missing one throws.
@@ -119,7 +133,7 @@ Public Class ScegliPromo
                     .Item("Prod", row).Value = False
                     .Item("Promo", row).Value = True
                     .Item("ID", row).Value = Me.DataGridView1.Item("ID", e.RowIndex).Value
-                    .Item("Ivato", row).Value = "di cui " & FormatNumber(CalcolaIvaDaTotale(.Item("Prezzo", row).Value, PercIVA), 2) & "€ di IVA al " & PercIVA & "%"
+                    .Item("Ivato", row).Value = "di cui " & FormatNumber(CalcolaIvaDaTotale(.Item("Prezzo", row).Value, PercIVA), 2) & SimboloValuta & " di IVA al " & PercIVA & "%"
                     ' totiva holds the net amount, which is the inclusive price minus its VAT
                     ' portion.
                     .Item("totiva", row).Value = .Item("Prezzo", row).Value - CalcolaIvaDaTotale(.Item("Prezzo", row).Value, PercIVA)

@@ -25,6 +25,7 @@ Public Class SchedaOperativaTrattamento
         Dim excelPackage As ExcelPackage
         excelPackage = New ExcelPackage(template)
 
+        Try
         Dim workbook As ExcelWorkbook
         workbook = excelPackage.Workbook
 
@@ -33,7 +34,6 @@ Public Class SchedaOperativaTrattamento
 
         modificadoc(worksheet)
 
-        Try
             ' One file per client name, so a new session for the same Nome and Cognome targets the
             ' same path.
             Dim newFile = New FileInfo(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + nomefile + Cliente.Nome + " " + Cliente.Cognome + ".xlsx")

@@ -478,7 +478,7 @@ Public Class SituazioneCliente
 
                     If riga("idApp") > 0 Then
 
-                        Dim dataEffPren As String = My.Resources.situazionevendite_06
+                        Dim dataEffPren As String = My.Resources.situazionecliente_06
                         Dim datatimeAPP As DateTime
                         Dim strApp As String = ""
                         Dim sortnum As Integer = 3
@@ -672,7 +672,7 @@ Public Class SituazioneCliente
 
             Dim note As String = String.Empty
 
-            If riga("idApp") > 0 Then
+            If riga("idApp") > 0 AndAlso dtApps.Length > 0 Then
                 Dim minuti As Integer = Planner.BoolToMinInizio(dtApps(0))
                 Dim dataApp As DateTime = dtApps(0)("Data")
                 Dim datatimeAPP As New DateTime(dataApp.Year, dataApp.Month, dataApp.Day, dtApps(0)("Ora"), minuti, 0)

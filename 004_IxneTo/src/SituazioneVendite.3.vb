@@ -100,7 +100,10 @@ Partial Public Class SituazioneVendite
         Dim objPR As Object = promoComboBox.SelectedValue
         If Not IsNumeric(objPR) Then objPR = 0
 
-        VisualizzaVendite(trattComboBox.SelectedValue, objPR, False)
+        Dim objProd As Object = prodComboBox.SelectedValue
+        If Not IsNumeric(objProd) Then objProd = 0
+
+        VisualizzaVendite(obj, objPR, False, objProd)
         DataGridView1.ClearSelection()
     End Sub
     Friend Sub VisualizzaVendite(Optional idTrFilter As Integer = 0, Optional idPrFIlter As Integer = 0, Optional noCliente As Boolean = False, Optional idProdFilter As Integer = 0)
@@ -130,7 +133,7 @@ Partial Public Class SituazioneVendite
                     Dim idimp As Integer = rw("ID")
                     ' Payment rows carry their purchase ID in idAcq, so the total is looked up for
                     ' the purchase.
-                    If rw("idAcq") <> "" Then idimp = rw("idAcq")
+                    If rw("idAcq").ToString <> "" Then idimp = rw("idAcq")
 
                     Dim totfake As Decimal = New Acq().returnSaldoFake(idimp)
                     rw("Totale") = totfake

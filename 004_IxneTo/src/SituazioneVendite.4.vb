@@ -17,7 +17,7 @@ Partial Public Class SituazioneVendite
         If LockPremium.moduloFrienPay = True And Not UtenteLoggato.CategoriaAccount = Utente.TipoDiAccount.Amministratore And UtenteLoggato.visFriendPay = False And visAllCheck.Checked = False Then
             For Each row As DataRow In dtAcquisti.Rows
                 Dim idAcq As Integer = row.Item("ID")
-                If row.Item("idAcq") <> "" Then
+                If row.Item("idAcq").ToString <> "" Then
                     idAcq = row.Item("idAcq")
                 End If
                 Dim saldoFake As Decimal
@@ -51,6 +51,7 @@ Partial Public Class SituazioneVendite
                 If dr.Item("Totale") = 0 Then
                     dr.Item("hide") = True
                     dr.Item("dad") = False
+                    dr.Item("idPromo") = ""
                     Continue For
                 End If
                 Dim versatoFake As Decimal = 0
@@ -62,7 +63,7 @@ Partial Public Class SituazioneVendite
                 ' linked payments of 30 and 10 gives Versato 60 and Saldo 40.
                 For Each dra As DataRow In dtAcquisti.Rows
                     If dra.Item("Pagamento") = "Prenotazioni" Then Continue For
-                    If dr.Item("ID").ToString = dra.Item("idAcq") Or dr.Item("ID") = dra.Item("ID") Then
+                    If dr.Item("ID").ToString = dra.Item("idAcq").ToString Or dr.Item("ID") = dra.Item("ID") Then
                         versatoFake = versatoFake + dra.Item("Versato")
                         saldoFake = saldoFake - dra.Item("Versato")
 
@@ -92,7 +93,7 @@ Partial Public Class SituazioneVendite
                 ' payments, including "Prenotazioni" rows. For example, Versato 20 and Saldo 80
                 ' with a linked payment of 30 becomes 50 and 50.
                 For Each drA As DataRow In dtAcquisti.Rows
-                    If dr.Item("ID").ToString = drA.Item("idAcq") Then
+                    If dr.Item("ID").ToString = drA.Item("idAcq").ToString Then
                         dr.Item("Versato") += drA.Item("Versato")
                         dr.Item("Saldo") -= drA.Item("Versato")
                     End If

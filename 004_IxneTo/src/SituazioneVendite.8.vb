@@ -199,7 +199,7 @@ Partial Public Class SituazioneVendite
     ''' it. Nothing is saved or opened while the immediate-invoice filter is selected.
     ''' </summary>
     Private Sub printButton_Click(sender As Object, e As EventArgs) Handles printButton.Click
-        Dim package As New ExcelPackage
+        Using package As New ExcelPackage
 
         Dim workbook = package.Workbook
         Dim ws1 = workbook.Worksheets.Add("1")
@@ -272,6 +272,7 @@ Partial Public Class SituazioneVendite
         Dim FI As New System.IO.FileInfo(System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), nomeFile))
         package.SaveAs(FI)
         Process.Start(FI.FullName)
+        End Using
     End Sub
 
     ''' <summary>

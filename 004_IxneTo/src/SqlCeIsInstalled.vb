@@ -11,6 +11,7 @@ Module SqlCeIsInstalled
         If key Is Nothing Then
             Return False ' SQL Server Compact 4.0 non installato
         Else
+            key.Close()
             Return True ' SQL Server Compact 4.0 installato
         End If
     End Function
@@ -21,7 +22,9 @@ Module SqlCeIsInstalled
         Dim client As New WebClient()
 
         ' Crea un nome temporaneo casuale per il file di installazione
-        Dim tempFile As String = Path.GetTempFileName() & ".exe"
+        Dim tempBase As String = Path.GetTempFileName()
+        File.Delete(tempBase)
+        Dim tempFile As String = tempBase & ".exe"
 
         If Environment.Is64BitOperatingSystem Then
             ' Scarica il runtime di SQL Server CE in versione x64

@@ -41,7 +41,7 @@ Public Class StampaAppuntamenti
         End If
 
 
-        Dim dtf As DataTable = LavoraDt(dt)
+        Dim dtf As DataTable = LavoraDt(dt, If(ComboBox1.Items.Count > 1 And ComboBox1.SelectedIndex > 0, CInt(ComboBox1.SelectedValue), 0))
         ' The columns are untyped, so they sort as text. With equal Data1, Colora DESC puts the
         ' "True" day header above the "False" appointments, because the header carries the Data1
         ' of the day's first appointment. "Per orario" (index 1) leaves the rows in source order.
@@ -103,8 +103,8 @@ Public Class StampaAppuntamenti
 
         Dim DataVL As Date = Nothing
 
-        ' On the grid path _idOp is always 0. The header then names the operator by
-        ' ComboBox1.Text, and data is loaded only when an ID is passed.
+        ' The grid passes the operator selected in the combo, or 0 for all operators. Nome starts
+        ' as ComboBox1.Text, and data is loaded only when an ID is passed.
         Dim operator1 As New Utente With {
             .ID = _idOp,
             .Nome = ComboBox1.Text
@@ -139,7 +139,7 @@ Public Class StampaAppuntamenti
                 ' row's, so the input must be grouped by date to get one header per day.
                 If Not DataVL = CDate(rowDaL.Item("Data")).Date Then
                     DataVL = CDate(rowDaL.Item("Data")).Date
-                    If ComboBox1.SelectedIndex > 0 OrElse _idOp > 0 Then
+                    If _idOp > 0 Then
                         dt1.Rows.Add("Appuntamenti in data " + DataVL.ToLongDateString() + " per l'operatore " + operator1.ToString(), Nothing, Nothing, Nothing, Nothing, True, rowDaL.Item("Data"))
                     Else
                         dt1.Rows.Add("Appuntamenti in data " + DataVL.ToLongDateString(), Nothing, Nothing, Nothing, Nothing, True, rowDaL.Item("Data"))
@@ -240,10 +240,12 @@ Public Class StampaAppuntamenti
 
                                         If dtA1.Rows.Count > 0 Then
                                             Dim drt1 = dtTrattamenti.Select("ID = " & dtA1.Rows(0)("Trattamento"))
-                                            If sms <> "" Then
-                                                sms = sms & " + "
+                                            If drt1.Length > 0 Then
+                                                If sms <> "" Then
+                                                    sms = sms & " + "
+                                                End If
+                                                sms &= drt1(0)("Nome") & " il " & CDate(dtA1.Rows(0)("Data")).ToShortDateString
                                             End If
-                                            sms &= drt1(0)("Nome") & " il " & CDate(dtA1.Rows(0)("Data")).ToShortDateString
                                         End If
                                     End If
                                 Next
@@ -426,14 +428,17 @@ Public Class StampaAppuntamenti
         print.RangeToPrint = New SourceGrid.Range(0, 0, Grid1.Rows.Count - 1, Grid1.Columns.Count - 1)
         print.PageHeaderText = "Stampato il " + Now.ToShortDateString + " alle " + Now.ToShortTimeString
         print.PageFooterText = ControlChars.Tab + "Pagina [PageNo] di [PageCount]"
-        print.DefaultPageSettings.PaperSource.RawKind = System.Drawing.Printing.PaperKind.A4
+        For Each ps As System.Drawing.Printing.PaperSize In print.PrinterSettings.PaperSizes
+            If ps.Kind = System.Drawing.Printing.PaperKind.A4 Then print.DefaultPageSettings.PaperSize = ps
+        Next
         print.DefaultPageSettings.Landscape = True
         dlg.UseEXDialog = True
         dlg.Document = print
         If (System.Windows.Forms.DialogResult.OK = dlg.ShowDialog()) Then
             Try
                 print.Print()
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub

@@ -136,7 +136,7 @@ Public Class FileCliente
             For Each dr As DataRow In sqlEng2.RestituisciDataTable(cmd).Rows
                 ' The consent document is listed only when it has both a file name and stored
                 ' content; otherwise the customer contributes no extra row.
-                If dr(1) <> String.Empty Then
+                If Not IsDBNull(dr(1)) AndAlso dr(1) <> String.Empty Then
 
                     If Not IsDBNull(dr(3)) Then
                         ' The values follow the column order of the first query (id, nomefile,

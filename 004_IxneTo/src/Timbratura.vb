@@ -244,7 +244,7 @@ Public Class Timbratura
                         Ws.Cells(rc_inc, 2).Value = "Ore totali:"
                         Ws.Cells(rc_inc, 2).Style.HorizontalAlignment = Style.ExcelHorizontalAlignment.Right
                         Ws.Cells(rc_inc, 2).Style.Font.Bold = True
-                        Ws.Cells(rc_inc, 3).Value = TotalSpan.ToString("hh\:mm")
+                        Ws.Cells(rc_inc, 3).Value = Math.Floor(TotalSpan.TotalHours).ToString("00") & ":" & TotalSpan.ToString("mm")
                         Ws.Cells(rc_inc, 3).Style.HorizontalAlignment = Style.ExcelHorizontalAlignment.Center
                         Ws.Cells(rc_inc, 3).Style.Font.Bold = True
                         Using rngTot As ExcelRange = Ws.Cells(rc_inc, 1, rc_inc, 3)

@@ -753,7 +753,8 @@ where Acq.DEL='False' AND AcqTr.idTr='" & ID & "'")
                 End If
             End If
 
-        Catch
+        Catch ex As Exception
+            CatchError(ex, Nothing, "")
             Return False
         End Try
         Return True

@@ -54,6 +54,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         Dim strsql As String = "INSERT INTO Turni(da,a,tipo,idUt,day,Rientro,unaTantum,dataUnaT) Values (@da,@a,@tipo,@idUt,@day,@r,@unaTantum,@dataUnaT)"
         ' The command comes from the connection, so it uses the same provider as the connection
@@ -230,6 +231,8 @@ Public Class Turni
                     tipo = TipoTurno.Riposo
                 End If
                 day = CInt(riga.Item("day"))
+                ut.ID = CInt(riga.Item("idUt"))
+                rientro = CBool(riga.Item("Rientro"))
                 unaTantum = CBool(riga.Item("unaTantum"))
                 ' A NULL dataUnaT leaves dataUnaTantum unchanged, which is the 1900-01-01 default
                 ' on a fresh instance.

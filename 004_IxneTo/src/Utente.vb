@@ -533,7 +533,7 @@ Public Class Utente
             dt = New dbInterface.dbInterface().RestituisciDataTable(comm, adapter)
             If dt.Rows.Count > 0 Then
                 Dim row As DataRow = dt.Rows(0)
-                If row("Pass").ToString <> Password Or row("Username").ToString <> Username Then
+                If Not String.Equals(row("Pass").ToString, Password, StringComparison.Ordinal) Or row("Username").ToString <> Username Then
                     Dim errore_credenziali As String = My.Resources.utenteClass_12
                     If Message Then
                         MsgBox(errore_credenziali, MsgBoxStyle.Exclamation)
@@ -588,6 +588,7 @@ Public Class Utente
             End If
         Catch ex As Exception
             Stack.CatchError(ex)
+            Return False
         End Try
         Return True
     End Function

@@ -193,7 +193,7 @@ Module UtilityPlanner
                     Dim pausaS As DateTime = CDate(x.Item("dal"))
                     Dim pausaE As DateTime = CDate(x.Item("al"))
                     ' An appointment may end exactly when the break starts.
-                    If AppDateStart >= pausaS AndAlso AppDateStart < pausaE OrElse dateend > pausaS AndAlso dateend <= pausaE OrElse pausaS >= AppDateStart AndAlso pausaS < dateend OrElse pausaE >= AppDateStart AndAlso pausaE < dateend Then
+                    If AppDateStart >= pausaS AndAlso AppDateStart < pausaE OrElse dateend > pausaS AndAlso dateend <= pausaE OrElse pausaS >= AppDateStart AndAlso pausaS < dateend OrElse pausaE > AppDateStart AndAlso pausaE < dateend Then
                         If message = True Then MsgBox(My.Resources.createapp_52, vbExclamation)
                         Return False
                     End If

@@ -132,7 +132,7 @@ Public Class ViewPlannerSett
                     dtStampa2.ImportRow(r)
 
 
-                    If z = 0 Then
+                    If dtStampa2.Rows.Count = 1 Then
 
                         ' A free slot from opening time is added only when the first visible
                         ' booking starts after OrarioApertura. OrarioApertura and OrarioChiusura
@@ -165,16 +165,6 @@ Public Class ViewPlannerSett
                         dtStampa2.Rows(dtStampa2.Rows.Count - 2)("dataFine") = convertRtoDateTime(r).ToShortTimeString
                         finePrecedente = convertRtoDateTime(r, False)
 
-                        ' The closing-time slot is added only in this branch. That needs the row
-                        ' at the last index of dtstampa to be visible and not also the first row;
-                        ' when the z = 0 branch handles that row, no closing slot is written.
-                        If convertRtoDateTime(r, False) < OrarioAppCh Then
-                            dtStampa2.Rows.InsertAt(dtStampa2.NewRow, dtStampa2.Rows.Count)
-
-                            dtStampa2.Rows(dtStampa2.Rows.Count - 1)("dataInizio") = convertRtoDateTime(r, False).ToShortTimeString
-                            dtStampa2.Rows(dtStampa2.Rows.Count - 1)("dataFine") = OrarioAppCh.ToShortTimeString
-                        End If
-
                     Else
 
                         If convertRtoDateTime(r) > finePrecedente Then
@@ -192,6 +182,17 @@ Public Class ViewPlannerSett
                     z += 1
                 End If
             Next
+
+            ' The closing-time slot follows the end of the last visible booking.
+            If dtStampa2.Rows.Count > 0 Then
+                Dim OrarioFineGiorno As New Date(_date.Year, _date.Month, _date.Day, OrarioChiusura, 0, 0)
+                If finePrecedente < OrarioFineGiorno Then
+                    dtStampa2.Rows.InsertAt(dtStampa2.NewRow, dtStampa2.Rows.Count)
+
+                    dtStampa2.Rows(dtStampa2.Rows.Count - 1)("dataInizio") = finePrecedente.ToShortTimeString
+                    dtStampa2.Rows(dtStampa2.Rows.Count - 1)("dataFine") = OrarioFineGiorno.ToShortTimeString
+                End If
+            End If
 
             ' The grid only grows. Across the days of one view, the row count follows the busiest
             ' day plus one for the header row, and shorter days leave their lower cells unset.
@@ -399,7 +400,7 @@ Public Class ViewPlannerSett
 
                             End If
 
-                            If r("Note") <> "" Then
+                            If Not IsDBNull(r("Note")) AndAlso r("Note") <> "" Then
                                 queryApp &= My.Resources.viewplannersett_07 & ": " & r("Note")
                             End If
 
@@ -525,8 +526,8 @@ Public Class ViewPlannerSett
         If Windows.Forms.DialogResult.OK = printDialog.ShowDialog() Then
             Try
                 printDocument.Print()
-            Catch
-
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub

@@ -77,31 +77,29 @@ Public Class VistaSettimanale
                 ' of it are booked.
                 If c.Item("Quarto1") = True Then
                     Dim riga As Integer = TrovaRow(c.Item("Ora"), 1, gg)
+                    DataGridView1.Rows(riga).Cells(gg).Tag = CellText
                     With DataGridView1
                         If c.Item("Annullato") = True Then
-                            .Rows(riga).DefaultCellStyle.ForeColor = Color.Red
+                            .Rows(riga).Cells(gg).Style.ForeColor = Color.Red
                         Else
-                            .Rows(riga).DefaultCellStyle.ForeColor = Color.Black
+                            .Rows(riga).Cells(gg).Style.ForeColor = Color.Black
                         End If
-                        ' ID is filled by any earlier appointment in this slot, including one on
-                        ' another day, so a shared slot turns bold. Font and ForeColor are
-                        ' row-wide, so the last appointment handled in a slot sets them for every
-                        ' day.
-                        If Not IsNothing(.Rows(riga).Cells("ID").Value) Then
-                            .Rows(riga).DefaultCellStyle.Font = New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Bold)
+                        ' The slot turns bold when this day's cell already holds an earlier
+                        ' appointment. Font and ForeColor are set on this day's cell only.
+                        If Not IsNothing(.Rows(riga).Cells(gg).Value) Then
+                            .Rows(riga).Cells(gg).Style.Font = New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Bold)
                         Else
-                            .Rows(riga).DefaultCellStyle.Font = New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Regular)
+                            .Rows(riga).Cells(gg).Style.Font = New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Regular)
                         End If
                         ' Row 0 has no previous row to compare against, so it always gets the full
                         ' text.
                         If riga > 0 Then
                             .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
-                            ' A slot whose previous row in the same day shows the same text, or
-                            ' "#", becomes "#" with its text colour set to the background. A
+                            ' A slot whose previous row in the same day holds the same appointment
+                            ' text becomes "#" with its text colour set to the background. A
                             ' multi-slot appointment then shows its text only once. Option Compare
                             ' Text makes this comparison case-insensitive.
-                            If .Rows(riga - 1).Cells(gg).Value <> CellText And
-                                .Rows(riga - 1).Cells(gg).Value <> "#" Then
+                            If .Rows(riga - 1).Cells(gg).Tag <> CellText Then
                                 .Rows(riga).Cells(gg).Value = CellText
                             Else
                                 .Rows(riga).Cells(gg).Value = "#"
@@ -118,11 +116,11 @@ Public Class VistaSettimanale
                 ' Carica le attività per il quarto 2
                 If c.Item("Quarto2") = True Then
                     Dim riga As Integer = TrovaRow(c.Item("Ora"), 2, gg)
+                    DataGridView1.Rows(riga).Cells(gg).Tag = CellText
                     With DataGridView1
                         If riga > 0 Then
                             .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
-                            If .Rows(riga - 1).Cells(gg).Value <> CellText And
-                                .Rows(riga - 1).Cells(gg).Value <> "#" Then
+                            If .Rows(riga - 1).Cells(gg).Tag <> CellText Then
                                 .Rows(riga).Cells(gg).Value = CellText
                             Else
                                 .Rows(riga).Cells(gg).Value = "#"
@@ -135,13 +133,13 @@ Public Class VistaSettimanale
                 ' Carica le attività per il quarto 3
                 If c.Item("Quarto3") = True Then
                     Dim riga As Integer = TrovaRow(c.Item("Ora"), 3, gg)
+                    DataGridView1.Rows(riga).Cells(gg).Tag = CellText
                     With DataGridView1
                         .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
                         .Rows(riga).Cells("ID").Value = c.Item("ID")
                         If riga > 0 Then
                             .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
-                            If .Rows(riga - 1).Cells(gg).Value <> CellText And
-                                .Rows(riga - 1).Cells(gg).Value <> "#" Then
+                            If .Rows(riga - 1).Cells(gg).Tag <> CellText Then
                                 .Rows(riga).Cells(gg).Value = CellText
                             Else
                                 .Rows(riga).Cells(gg).Value = "#"
@@ -154,13 +152,13 @@ Public Class VistaSettimanale
                 ' Carica le attività per il quarto 4
                 If c.Item("Quarto4") = True Then
                     Dim riga As Integer = TrovaRow(c.Item("Ora"), 4, gg)
+                    DataGridView1.Rows(riga).Cells(gg).Tag = CellText
                     With DataGridView1
                         .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
                         .Rows(riga).Cells("ID").Value = c.Item("ID")
                         If riga > 0 Then
                             .Rows(riga).Cells(gg).Style.BackColor = cnc.ConvertFromString(c.Item("Colore"))
-                            If .Rows(riga - 1).Cells(gg).Value <> CellText And
-                                .Rows(riga - 1).Cells(gg).Value <> "#" Then
+                            If .Rows(riga - 1).Cells(gg).Tag <> CellText Then
                                 .Rows(riga).Cells(gg).Value = CellText
                             Else
                                 .Rows(riga).Cells(gg).Value = "#"

@@ -36,7 +36,7 @@ Public Class Wizard2
         'verifica campi obbligatori
         If PlannerCheck.Checked = False And Trattamenti.Checked = False And ProdottiCheck.Checked = False And
             clientiCheck.Checked = False And RisorseCheck.Checked = False And PrimaNotaCheck.Checked = False And StrumentiCheck.Checked = False _
-            And fornitoriCheckBox.Checked = False And pagamentiCheckBox.Checked = False And gestVendutoCheckBox.Checked = False And gestIncCheckBox.Checked = False And PlannerCheck.Checked = False Then
+            And fornitoriCheckBox.Checked = False And pagamentiCheckBox.Checked = False And gestVendutoCheckBox.Checked = False And gestIncCheckBox.Checked = False And gestPrevCheckBox.Checked = False Then
             MsgBox(My.Resources.wizard_02, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -160,6 +160,7 @@ Public Class Wizard2
             gestVendutoCheckBox.Checked = True
             gestIncCheckBox.Checked = True
             gestPrevCheckBox.Checked = True
+            fornitoriCheckBox.Checked = True
             '--------------------------------------------------
         End If
 

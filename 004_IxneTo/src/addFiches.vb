@@ -77,7 +77,7 @@ Public Class addFiches
                 ' Both ID and idpromo must match, because the same treatment ID can appear as a
                 ' plain row (idpromo 0) and again under each package that contains it. Exit For
                 ' ticks only the first matching grid row for each default entry.
-                If _row.Item("idtr") = row.Cells("ID").Value AndAlso
+                If Not _edit AndAlso _row.Item("idtr") = row.Cells("ID").Value AndAlso
                         _row.Item("idpr") = row.Cells("idpromo").Value Then
                     row.Cells("Check").Value = True
                     Exit For
@@ -466,7 +466,8 @@ Public Class addFiches
         If DialogResult.OK = printDialog.ShowDialog Then
             Try
                 printDoc1.Print()
-            Catch
+            Catch ex As Exception
+                Stack.CatchError(ex, Nothing, "")
             End Try
         End If
 

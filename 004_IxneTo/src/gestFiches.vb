@@ -48,7 +48,7 @@ Public Class gestFiches
         End If
         If colonna = "MOD" Then
             Dim frm As New addFiches With {._edit = True, ._idDaMod = id}
-            ' The slip's lines are ticked once addFiches has ticked its default ones.
+            ' The slip's lines are ticked once addFiches has filled its quantities.
             AddHandler frm.Shown, Sub() frm.loadInForm()
             ApriForm(frm, Home)
         ElseIf colonna = "INC" Then

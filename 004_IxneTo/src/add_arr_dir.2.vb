@@ -350,20 +350,24 @@ Partial Public Class add_arr_dir
         ' checked row. A sale of consumables alone skips to the consumable booking below.
         If almenoUnElementoCheckato(DataGridView1) Or almenoUnElementoCheckato(DataGridView3) Then
 
-            If Not IsNumeric(TotaleText.Text) Or Not IsNumeric(EuroText.Text) Then
+            If Not IsNumeric(TotaleText.Text) Or (EuroText.Text <> "" AndAlso Not IsNumeric(EuroText.Text)) Then
                 MsgBox(My.Resources.nuovafattura_25, vbExclamation + vbOKOnly)
+                Cursor = Cursors.Default
                 Exit Sub
             End If
 
             If TotaleText.Text = "" Then
                 MsgBox(My.Resources.nuovafattura_25, vbExclamation + vbOKOnly)
+                Cursor = Cursors.Default
                 Exit Sub
             End If
 
             If EuroText.Text = "" Then EuroText.Text = 0
+            If AccontoText.Text = "" Then AccontoText.Text = 0
 
             If PagamentoCombo.SelectedItem = "Prenotazioni" And importoPrenotazione > 0 Then
                 MsgBox("Non è possibile usare la prenotazione parziale se come tipo di pagamento si è selezionato la prenotazione totale", vbExclamation)
+                Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -376,6 +380,7 @@ Partial Public Class add_arr_dir
                 ' The deposit has dots replaced by commas before CDec, so "10.5" and "10,5" are
                 ' read the same under a comma-decimal culture.
                 MsgBox(My.Resources.nuovafattura_08, vbExclamation + vbOKOnly)
+                Cursor = Cursors.Default
                 Exit Sub
             ElseIf SaldatoRadio.Checked = False AndAlso CDec(AccontoText.Text.Replace(".", ",")) = totFattura Then
                 ' A deposit equal to the total is treated as full payment.

@@ -100,6 +100,7 @@ Partial Public Class add_arr_dir
             Dim DataAdd1 As DateTime = DateAdd(DateInterval.Minute, arrotondamentoMin, datainizio)
             ' DateAdd carries the rounding over the hour, so the hour is taken from the result.
             app.Ora = DataAdd1.Hour
+            oraApp = DataAdd1.Hour
             minApp = DataAdd1.Minute
         End If
 
@@ -180,6 +181,7 @@ Partial Public Class add_arr_dir
             dtPublic._DtAcqPublic = Nothing
             dtPublic._DtAcquistiPublic = Nothing
             dtPublic._dtAcqTrPublic = Nothing
+            Return True
 
         End If
 

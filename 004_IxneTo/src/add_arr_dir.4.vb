@@ -126,6 +126,7 @@ Partial Public Class add_arr_dir
                 Dim mov As New MovimentoMagazzino(Today, False, My.Resources.nuovafattura_20, rigadaScalare("qta"), prodotto, 0)
                 mov.AddToDB()
             Next
+            Me.Cursor = Cursors.Default
         End If
     End Sub
     ''' <summary>

@@ -6,9 +6,9 @@ Partial Class add_arr_dir
     Public Function CreaAcq(idCl As Integer) As Integer
         Dim tot_appo As Decimal
         ' The second box is added at one hundredth of its value, so 50 and 25 give 50.25. Both
-        ' texts are converted implicitly using the current culture, and an empty or non-numeric
-        ' box throws InvalidCastException.
-        tot_appo = Math.Round(TotaleText.Text + (EuroText.Text * 0.01), 2)
+        ' texts are converted implicitly using the current culture. An empty second box counts as
+        ' 0, and an empty first box or a non-numeric box throws InvalidCastException.
+        tot_appo = Math.Round(TotaleText.Text + (If(EuroText.Text.Trim = "", "0", EuroText.Text) * 0.01), 2)
 
         Dim imponibileDuo As Decimal = Math.Round(CalcolaIvaDaTotale(tot_appo, PercIVA), 3)
 
@@ -521,9 +521,11 @@ Partial Class add_arr_dir
             Cursor = Cursors.WaitCursor
             Movimenti.ProgressBar1.Visible = True
             Movimenti.ImportazioneLabel.Visible = True
-            ' RunWorkerAsync returns at once, so the wait cursor shows only briefly. It throws
-            ' InvalidOperationException if the worker is already busy.
-            Movimenti.BackgroundWorker1.RunWorkerAsync()
+            ' RunWorkerAsync returns at once, so the wait cursor shows only briefly. It is started
+            ' only when the worker is not already busy.
+            If Not Movimenti.BackgroundWorker1.IsBusy Then
+                Movimenti.BackgroundWorker1.RunWorkerAsync()
+            End If
             Cursor = Cursors.Default
         End If
 

@@ -96,6 +96,12 @@ Partial Public Class add_arr_dir
             dataSet.Tables(0).Rows.InsertAt(defRow, 0)
         Catch ex As Exception
             CatchError(ex, my_Command, "")
+            If dataSet.Tables.Count = 0 Then
+                Dim emptyTable As DataTable = dataSet.Tables.Add()
+                emptyTable.Columns.Add("ID", GetType(Integer))
+                emptyTable.Columns.Add("NAME", GetType(String))
+                emptyTable.Rows.Add(0, "Seleziona...")
+            End If
         Finally
             If my_Command.Connection.State = ConnectionState.Open Then my_Command.Connection.Close()
         End Try

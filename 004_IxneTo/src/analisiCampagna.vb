@@ -200,7 +200,7 @@ Public Class analisiCampagna
                         headerRange.Style.Fill.BackgroundColor.SetColor(Color.FromArgb(79, 129, 189))
                         headerRange.Style.Font.Color.SetColor(Color.White)
                     End Using
-                    Using bodyRange As ExcelRange = ws.Cells(2, 2, DataGridView2.RowCount + 2, ccntr)
+                    Using bodyRange As ExcelRange = ws.Cells(2, 1, DataGridView2.RowCount + 1, ccntr)
                         bodyRange.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                         bodyRange.Style.VerticalAlignment = ExcelVerticalAlignment.Center
                     End Using

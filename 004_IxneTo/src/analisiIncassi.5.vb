@@ -160,12 +160,14 @@ Partial Public Class analisiIncassi
             End If
 
 
-            ' The row index advances only for rows actually written. Skipped appointments leave
-            ' empty rows at the end, because the grid was sized for every filtered row.
+            ' The row index advances only for rows actually written. The grid is trimmed after
+            ' the loop, so skipped appointments leave no empty rows.
             indexRow += 1
 skiprosa:
 
         Next
+
+        Grid2.Redim(indexRow, 9)
 
         cellBase = New SourceGrid.Cells.Views.Cell
         cellBase.BackColor = Color.LightBlue
@@ -187,8 +189,8 @@ skiprosa:
         CType(Grid2(0, 0), SourceGrid.Cells.ColumnHeader).Sort(True)
 
         For i = 1 To Grid2.RowsCount - 1
-            ' Rows with no client ID are not coloured. This covers the unused trailing rows and
-            ' appointments whose client was not found.
+            ' Rows with no client ID are not coloured. This covers appointments whose client was
+            ' not found.
             If IsNothing(Grid2(i, Grid2.Columns.Count - 1)) Then
                 GoTo fineRos
             End If

@@ -90,7 +90,7 @@ Partial Public Class analisiIncassi
                         If seTrue = False Then
                             ' Proportional share of the amount taken. Example: 80 taken on a gross
                             ' total of 100 gives an item priced 50 gross a share of 40.
-                            totc = totIncOp * prIva / prTot
+                            If prTot <> 0 Then totc = totIncOp * prIva / prTot
                         Else
                             ' Shares are kept to three decimals here, and the row total is rounded
                             ' to two only when the row is added.
@@ -154,7 +154,7 @@ Partial Public Class analisiIncassi
                             If drTratt.Length > 0 Then
                                 Dim totc As Decimal = 0
                                 If seTrue = False Then
-                                    totc = totIncOp * prIva / prTot
+                                    If prTot <> 0 Then totc = totIncOp * prIva / prTot
                                 Else
                                     totc = Math.Round(dr1("Prezzo") * (1 + (dr1("PercIva") / 100)), 3)
                                 End If
@@ -183,7 +183,7 @@ Partial Public Class analisiIncassi
                             If drProd.Length > 0 Then
                                 Dim totc As Decimal = 0
                                 If seTrue = False Then
-                                    totc = totIncOp * prIva / prTot
+                                    If prTot <> 0 Then totc = totIncOp * prIva / prTot
                                 Else
                                     totc = Math.Round(dr1("Prezzo") * (1 + (dr1("PercIva") / 100)), 3)
                                 End If

@@ -27,7 +27,7 @@ Public Class consulta_arrivi_diretti
         ' ID, so each appointment yields at most one grid row.
         Dim selRow() As DataRow = dtApp.Select("idApp=ID AND (idAppMacc=0 OR idAppMacc=ID)")
         ' Row 0 is the header, so selected rows start at 1. Rows skipped below are never filled
-        ' and stay empty at the end; the styling loop passes over them.
+        ' and are trimmed from the end after the loop.
         Grid2.Redim(selRow.Count + 1, 8)
 
         Dim COLHEADER As New SourceGrid.Cells.Views.Cell
@@ -139,6 +139,7 @@ Public Class consulta_arrivi_diretti
             End If
             currentrowgrid += 1
         Next
+        Grid2.Redim(currentrowgrid, 8)
         Dim gridview As New Cells.Views.Cell
         gridview.BackColor = Color.LightBlue
         gridview.ForeColor = Color.Black

@@ -46,6 +46,9 @@ Public Class dbInterface
         End Try
 
         ' Only the first result set is returned; any further tables filled are dropped.
+        If ds.Tables.Count = 0 Then
+            Return New DataTable
+        End If
         Return ds.Tables(0)
     End Function
 

@@ -72,7 +72,7 @@ Public Class fiches
         If soloAperte <> True Then : filterApertura = "" : End If
         Dim cmd As SqlCeCommand = New SqlCeCommand("select fiches.id, fiches.n, fiches.idCliente, fiches.dataAggiunta, cliente.Cognome + ' ' + cliente.Nome AS Cliente, fiches.idAcq from fiches inner join Cliente ON fiches.idCliente=Cliente.ID where idCentro=@idcentro " & filterApertura & " " & filterdata & " ORDER BY fiches.dataAggiunta DESC, fiches.id DESC", New SqlCeConnection(Conn.ConnectionString))
         cmd.Parameters.AddWithValue("@idcentro", UtenteLoggato.CodiceCentro)
-        If Not IsNothing(filterdata) Then
+        If Not IsNothing(data) Then
             cmd.Parameters.AddWithValue("@p1", CDate(data).Year)
             cmd.Parameters.AddWithValue("@p2", CDate(data).Month)
             cmd.Parameters.AddWithValue("@p3", CDate(data).Day)

@@ -27,8 +27,10 @@ Public Class firma
             End If
 
             Using g As Graphics = Graphics.FromImage(PictureBox1.Image)
-                g.DrawLine(New Pen(Color.Black, 4), lastPoint, e.Location)
                 g.SmoothingMode = SmoothingMode.AntiAlias
+                Using p As New Pen(Color.Black, 4)
+                    g.DrawLine(p, lastPoint, e.Location)
+                End Using
             End Using
             PictureBox1.Invalidate()
             lastPoint = e.Location
@@ -49,6 +51,9 @@ Public Class firma
     End Sub
 
     Private Sub confermaButton_Click(sender As Object, e As EventArgs) Handles confermaButton.Click
+        If PictureBox1.Image Is Nothing Then
+            Return
+        End If
         Dim _form As ConsensoInformato = formStart
         Dim tmpImage As Bitmap = _form.PictureBox1.Image
         ' A signed image from disk is replaced by a fresh template, so the old signature is not
@@ -56,10 +61,11 @@ Public Class firma
         If Not _form.caricatoDefault Then
             tmpImage = _form.scriviJpg()
         End If
-        Dim gr As Graphics = Graphics.FromImage(tmpImage)
-        ' The signature goes in two places, stretched to 528 by 100 pixels.
-        gr.DrawImage(PictureBox1.Image, 549, 1970, 528, 100)
-        gr.DrawImage(PictureBox1.Image, 549, 3271, 528, 100)
+        Using gr As Graphics = Graphics.FromImage(tmpImage)
+            ' The signature goes in two places, stretched to 528 by 100 pixels.
+            gr.DrawImage(PictureBox1.Image, 549, 1970, 528, 100)
+            gr.DrawImage(PictureBox1.Image, 549, 3271, 528, 100)
+        End Using
 
         _form.storeOnDB(tmpImage)
         _form = Nothing

@@ -5,7 +5,7 @@ Public Class graficoCampagna
         Dim dt As DataTable = New campagna().returnDTnoDEL
         Dim i As Integer = 0
         For Each row As DataRow In dt.Rows
-            Me.Chart1.Series.Add(row("Nome"))
+            Me.Chart1.Series.Add("Campagna" & i).LegendText = row("Nome").ToString()
             ' The series index i lines up with the series added just above only because Series was
             ' cleared first; each campaign becomes its own one-point series, so the legend lists
             ' the campaign names.

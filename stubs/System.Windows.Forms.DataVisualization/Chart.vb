@@ -51,7 +51,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Next
                     If legenda > 0 Then
                         g.FillRectangle(pennello, Width - legenda, 10 + n * (Font.Height + 4), 10, 10)
-                        g.DrawString(Series(n).Name, Font, Brushes.Black, Width - legenda + 14, 8 + n * (Font.Height + 4))
+                        g.DrawString(If(Series(n).LegendText = "", Series(n).Name, Series(n).LegendText), Font, Brushes.Black, Width - legenda + 14, 8 + n * (Font.Height + 4))
                     End If
                 End Using
             Next
@@ -101,6 +101,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class Series
         Public Property Name As String
+        Public Property LegendText As String = ""
         Public ReadOnly Property Points As New DataPointCollection
 
         Public Sub New(name As String)

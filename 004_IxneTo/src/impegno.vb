@@ -76,10 +76,10 @@ Public Class impegno
     End Function
 
     Public Function returnImpegnifinoAdOggi() As DataTable
-        Dim cmd As New SqlCeCommand("select id, data, impegno, eseguito from impegni where eseguito='False' and data <= @d and centro=@centro order by data DESC ", New SqlCeConnection(Conn.ConnectionString))
-        ' Today.Date is today at 00:00. An item dated today at 09:30 is later than the bound and
-        ' is left out.
-        cmd.Parameters.AddWithValue("@d", Today.Date)
+        Dim cmd As New SqlCeCommand("select id, data, impegno, eseguito from impegni where eseguito='False' and data < @d and centro=@centro order by data DESC ", New SqlCeConnection(Conn.ConnectionString))
+        ' Today.Date.AddDays(1) is tomorrow at 00:00. An item dated today at 09:30 is earlier than
+        ' the bound and is included.
+        cmd.Parameters.AddWithValue("@d", Today.Date.AddDays(1))
         cmd.Parameters.AddWithValue("@centro", UtenteLoggato.CodiceCentro)
         Dim dt As DataTable = sqlEngine.ConvertSqlCeToInterfaceDataTable(cmd)
         Return dt

@@ -166,7 +166,11 @@ StampaSaldoPuntiScontrinoFiscale=@StampaSaldoPuntiScontrinoFiscale ", New SqlCeC
         BackgroundWorker1.ReportProgress(100)
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        MsgBox("Chiusura incassi terminata con successo!", MsgBoxStyle.Information)
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+        Else
+            MsgBox("Chiusura incassi terminata con successo!", MsgBoxStyle.Information)
+        End If
         ProgressBar1.Visible = False
         percLabel.Visible = False
     End Sub

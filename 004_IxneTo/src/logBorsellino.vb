@@ -50,6 +50,7 @@ Public Class logBorsellino
             End If
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
+            Return
         End Try
 
         Dim qString As String = "INSERT INTO logBorsellino (tipo, amount, testo, idBorsellino,centro) VALUES (@tipo,@amount,@testo,@idBor,@centro)"

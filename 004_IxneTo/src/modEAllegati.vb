@@ -58,7 +58,7 @@ Public Class modEAllegati
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If IsNothing(e) Then Exit Sub
-        If IsNothing(e.RowIndex) Then Exit Sub
+        If e.RowIndex < 0 Then Exit Sub
 
         If e.ColumnIndex = DataGridView1.Columns("del").Index Then
             'elimina

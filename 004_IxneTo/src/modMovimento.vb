@@ -49,7 +49,9 @@ Public Class modMovimento
                     Else
                         m.SimpleEdit(idDaModificare, DateTimePicker1.Value.Date, 0, 0, PC, importo)
                     End If
-
+                Else
+                    MsgBox("Impossibile modificare l'importo di questo movimento!", MsgBoxStyle.Exclamation)
+                    Exit Sub
                 End If
             End If
             MsgBox("Operazione effettuata con successo!", MsgBoxStyle.Information)

@@ -104,4 +104,19 @@ Public Class AgendaRicorrentiTests
         End Using
         Assert.Equal({giorno.ToString("yyyy-MM-dd"), giorno.AddDays(2).ToString("yyyy-MM-dd")}, Appuntamenti().Select(Function(a) a.Substring(0, 10)))
     End Sub
+
+    ''' <summary>
+    ''' A day moved to another time in the list is booked at that time, not at the form's.
+    ''' </summary>
+    <Fact>
+    Public Sub UnGiornoSpostatoDiOraVienePresoAllOraNuova()
+        Dim f = Genera(1, DayOfWeek.Monday)
+        Dim riga = f.DataGridView1.Rows(0)
+        riga.Cells("ora1").Value = 11
+        riga.Cells("ora2").Value = 11
+        Using m As New Messaggi(DialogResult.OK)
+            f.inserisciButton.PerformClick()
+        End Using
+        Assert.Equal({giorno.ToString("yyyy-MM-dd") & String.Join(" ", "", 11, op, cliente, piega)}, Appuntamenti())
+    End Sub
 End Class

@@ -229,11 +229,9 @@ Module InvioSMSReminder
         Dim i As Integer = 0
         Dim j As Integer = 0
         For Each r As DataRow In dt.Rows
-            If IsDBNull(r("InvioDefault")) And ModuloImpostazioni.InvioDefault = 1 Then
-                i += 1
-
-            ElseIf IsDBNull(r("InvioDefault")) And ModuloImpostazioni.InvioDefault = 2 Then
-                j += 1
+            If IsDBNull(r("InvioDefault")) Then
+                If ModuloImpostazioni.InvioDefault = 1 Then i += 1
+                If ModuloImpostazioni.InvioDefault = 2 Then j += 1
 
             ElseIf r("InvioDefault") = 3 And ModuloImpostazioni.InvioDefault = 1 Then
                 i += 1

@@ -246,6 +246,23 @@ Public Class PrimaNotaTests
         Assert.Equal("Saldo cassa: 50,00€" & vbLf & "Saldo banca: 100,00€", Saldi(f))
     End Sub
 
+    ''' <summary>With FriendPay, a revenue booked on "Prenotazioni" leaves the bank's balances as they were.</summary>
+    <Fact>
+    Public Sub UnaPrenotazioneNonToccaLaBanca()
+        ModuloAccesso.LockPremium.moduloFrienPay = True
+        Try
+            Dim f = ApriMovimenti()
+            Using m As New Messaggi(DialogResult.OK)
+                Registra(f, f.Button1, 8, -1, "30", "Acconto")
+                Assert.Contains("Operazione avvenuta con successo!", m.Testi)
+            End Using
+            Assert.Equal(0D, New Movimento().ReturnSaldo(7))
+            Assert.Equal(0D, CDec(New SQLQuery().RestituisciDataTable("SELECT sBanca FROM Movimento").Rows.Cast(Of DataRow).Single()("sBanca")))
+        Finally
+            ModuloAccesso.LockPremium.moduloFrienPay = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CostiEGirocontiOltreIlSaldoDelContoSonoRifiutati()
         Call New Movimento().InsertPianoConti("Affitto", Movimento.PianoConti.Costo)

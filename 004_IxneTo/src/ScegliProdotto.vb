@@ -161,7 +161,7 @@ Public Class ScegliProdotto
 
                     ' Prezzo includes VAT. For example, a price of 122 at 22% shows 22 of VAT, and
                     ' totiva stores 100.
-                    .Item("Ivato", Row).Value = "di cui " & FormatNumber(CalcoliPercentuali.CalcolaIvaDaTotale(.Item("Prezzo", Row).Value, DataGridView1.Item("aliquota", e.RowIndex).Value), 2) & "€ di IVA al " & DataGridView1.Item("aliquota", e.RowIndex).Value & "%"
+                    .Item("Ivato", Row).Value = "di cui " & FormatNumber(CalcoliPercentuali.CalcolaIvaDaTotale(.Item("Prezzo", Row).Value, DataGridView1.Item("aliquota", e.RowIndex).Value), 2) & SimboloValuta & " di IVA al " & DataGridView1.Item("aliquota", e.RowIndex).Value & "%"
                     .Item("totiva", Row).Value = .Item("Prezzo", Row).Value - CalcoliPercentuali.CalcolaIvaDaTotale(.Item("Prezzo", Row).Value, DataGridView1.Item("aliquota", e.RowIndex).Value)
                     .Item("percivacol", Row).Value = DataGridView1.Item("aliquota", e.RowIndex).Value
 

@@ -101,6 +101,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         ' Only these columns change; any other column keeps its stored value.
         Dim strsql As String = "UPDATE Turni SET da= @dal,a=@al,tipo=@tipo,idUt=@ut,day=@day, unaTantum=@unaTantum WHERE ID=@id"
@@ -141,6 +142,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         Dim strsql As String = "DELETE FROM Turni WHERE ID=@id"
         cmd = connessione.CreateCommand
@@ -171,6 +173,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         ' Only recurring return shifts of this user are removed. One-off rows are kept even when
         ' Rientro is set, and the flags are compared against the 'True' and 'False' literals.
@@ -204,6 +207,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Exit Sub
         End Try
         Dim strsql As String = "select * from Turni WHERE ID=@id"
         cmd = connessione.CreateCommand
@@ -266,6 +270,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Return table
         End Try
         ' Rows come back sorted by day, so callers can walk a user's week in order.
         Dim strsql As String = "select Turni.* from Turni WHERE idUt=@idut ORDER BY day ASC"
@@ -300,6 +305,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Return table
         End Try
         ' This returns every shift of every user, grouped by user and then by day.
         Dim strsql As String = "select Turni.* from Turni ORDER BY idUt ASC, day ASC"
@@ -335,6 +341,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Return table
         End Try
         ' Only one-off shifts of this user are returned. Recurring rows are left out whatever
         ' their Rientro value.
@@ -371,6 +378,7 @@ Public Class Turni
             End If
         Catch ex As Exception
             CatchError(ex, Nothing, "")
+            Return table
         End Try
         ' dataUnaT is matched by equality, so any time part in dataUT must equal the stored one
         ' for the row to be found.

@@ -72,4 +72,10 @@ Public Class LoginTests
             End Using
         Next
     End Sub
+
+    <Fact>
+    Public Sub PasswordConMaiuscoleDiverseNonFaEntrare()
+        Assert.False(ModuloAccesso.UtenteLoggato.Login("admin", "ADMIN", False))
+        Assert.Equal(0, ModuloAccesso.UtenteLoggato.ID)
+    End Sub
 End Class

@@ -202,6 +202,21 @@ Public Class PersonaleTurniTests
     End Sub
 
     <Fact>
+    Public Sub OreTotaliDelReportTimbratureOltreLeVentiquattro()
+        For giorno = 1 To 3
+            Call New Timbratura With {.Operatore = New Utente With {.ID = giulia}, .StartTime = Today.AddDays(-giorno).AddHours(9), .EndTime = Today.AddDays(-giorno).AddHours(18)}.Save()
+        Next
+        Dim file = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".xlsx")
+        Using m As New Messaggi(DialogResult.No), salva = Schermi.SalvaCome(file)
+            Timbratura.ExportReport(New Utente With {.ID = giulia}, Today.AddDays(-3), Today.AddDays(-1))
+        End Using
+        Using x As New ExcelPackage(New FileInfo(file))
+            Assert.Equal("27:00", CStr(x.Workbook.Worksheets(1).Cells(7, 3).Value))
+        End Using
+        IO.File.Delete(file)
+    End Sub
+
+    <Fact>
     Public Sub ReportPresenzeConTurniEFerie()
         ModuloAccesso.LockPremium.moduloReportisticaPresenze = True
         ModuloAccesso.LockPremium.ModuloTurni = True

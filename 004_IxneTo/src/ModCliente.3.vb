@@ -406,8 +406,7 @@ Partial Public Class ModCliente
 
     Private Sub colorPanel_Click(sender As Object, e As EventArgs) Handles colorPanel.Click
         Dim cd As New ColorDialog
-        cd.ShowDialog()
-        colorPanel.BackColor = cd.Color
+        If cd.ShowDialog() = DialogResult.OK Then colorPanel.BackColor = cd.Color
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

@@ -422,8 +422,7 @@ Public Class ModificaTrattamento
     ''' </summary>
     Private Sub ColorePanel_Paint() Handles ColorePanel.Click
         Dim cl As New ColorDialog
-        cl.ShowDialog()
-        Me.ColorePanel.BackColor = cl.Color
+        If cl.ShowDialog() = DialogResult.OK Then Me.ColorePanel.BackColor = cl.Color
     End Sub
 
     ''' <summary>

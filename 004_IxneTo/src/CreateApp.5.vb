@@ -112,7 +112,7 @@ Partial Public Class CreateApp
                             If row("Pagamento") = "Prenotazioni" Then
                                 Continue For
                             End If
-                            If rowp("ID").ToString = row("idAcq") OrElse rowp("ID") = row("ID") Then
+                            If rowp("ID").ToString = row("idAcq").ToString OrElse rowp("ID") = row("ID") Then
                                 iVers += row("Versato")
                                 iSald -= row("Versato")
                             End If
@@ -129,7 +129,7 @@ Partial Public Class CreateApp
                     For Each row As DataRow In dt.Rows
                         ' ID is compared as text because idAcq holds the parent ID as a string;
                         ' child payments are added to the parent's own Versato.
-                        If rowp("ID").ToString = row("idAcq") Then
+                        If rowp("ID").ToString = row("idAcq").ToString Then
                             rowp("Versato") += row("Versato")
                             rowp("Saldo") -= row("Versato")
                         End If

@@ -84,6 +84,23 @@ Public Class CorrezioniVenditeTests
     End Sub
 
     <Fact>
+    Public Sub UnIncassoConLaSuaIvaSiSalvaSenzaCambiareIlTotale()
+        Dim cl = Correzioni.NuovoCliente("Anna", "Rossi")
+        ' A sale at 10% VAT, while the general rate is another: 100 net, 110 gross.
+        Call New Acq(Today, 100D, 0, 110D, True, New Cliente With {.ID = cl}, "Contanti", "", 10D, "1").AddToDb(True)
+        Dim incasso As New Acq
+        incasso.LoadFromID(ModuloAccesso.RecuparaIdentity("Acq"))
+        Using m As New Messaggi(DialogResult.Yes), f As New Modifica_incasso
+            f.Show()
+            f.IncDaMod = incasso
+            f.LoadInfoinForm()
+            f.Button1.PerformClick()
+        End Using
+        incasso.LoadFromID(incasso.ID)
+        Assert.Equal(100D, incasso.Totale)
+    End Sub
+
+    <Fact>
     Public Sub IlPrezzoFissoDiUnTrattamentoSiSalvaPerIlCliente()
         Dim cl = Correzioni.NuovoCliente("Anna", "Rossi")
         Dim piega = Correzioni.NuovoTrattamento("Piega")

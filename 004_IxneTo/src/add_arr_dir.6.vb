@@ -193,9 +193,9 @@ Partial Public Class add_arr_dir
                     importoFatturato = Math.Round(CDec(AccontoText.Text.Replace(".", ",")), 2)
                 End If
 
-                ' The comma is removed from the two-decimal amount, so with a comma separator
-                ' 12.50 is sent as "1250".
-                Dim strTotal As String = """" & strScontrino & """1*" & Replace(FormatNumber(importoFatturato, 2), ",", "") & "H4R"
+                ' The comma and the dot are removed from the two-decimal amount, so 12.50 is sent
+                ' as "1250" and 1250.00 as "125000".
+                Dim strTotal As String = """" & strScontrino & """1*" & Replace(Replace(FormatNumber(importoFatturato, 2), ",", ""), ".", "") & "H4R"
 
                 'Write a string to the serial port
                 SerialPort1.WriteLine(strTotal)

@@ -358,9 +358,9 @@ Partial Public Class ModCliente
 
     Private Sub selIMGButton_Click(sender As Object, e As EventArgs) Handles selIMGButton.Click
         Dim otd As New OpenFileDialog
-        otd.Filter = "Image file (*.png)(*.jpg)|*.bmp;*.jpg"
+        otd.Filter = "Image file (*.png)(*.jpg)|*.bmp;*.jpg;*.png"
         otd.ShowDialog()
-        If Not otd.FileName = "" Then PictureBox1.Image = Image.FromFile(otd.FileName)
+        If Not otd.FileName = "" Then PictureBox1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(otd.FileName)))
     End Sub
 
     Private Sub GiornoText_TextChanged(sender As Object, e As EventArgs) Handles GiornoText.TextChanged, MeseText.TextChanged, AnnoText.TextChanged

@@ -116,36 +116,35 @@ Partial Public Class SituazioneVendite
                     riga("Acquisto") = riga("Acquisto") & My.Resources.situazionevendite_13 & " " & prmt.Nome & " - €" & FormatNumber(tot, 2) & Chr(13) & Chr(10)
                 End If
 
-                ' This check sits inside the item loop. For a provisional purchase, the
-                ' appointment text and toadd are appended once per Acquisti row, and not at all
-                ' when it has none.
-                If riga("Provvisorio") = True Then
-                    'provvisorio
-                    If IsNothing(dtPublic._dtAppPublic) Then dtPublic._dtAppPublic = New Appuntamento().AppuntamentiDT("")
-                    Dim righeapp() As DataRow = dtPublic._dtAppPublic.Select("ID_Acq=" & riga("ID"))
-                    If righeapp.Length > 0 Then
-                        If Not IsDBNull(righeapp(0)("idPromo")) Then
-                            If righeapp(0)("idPromo") > 0 Then
-                                riga("Acquisto") = riga("Acquisto") & " " & My.Resources.situazionevendite_14
-
-                                If IsNothing(dtPublic._DtPromoPublic) Then dtPublic._DtPromoPublic = New Promo With {.Centro = ModuloAccesso.CentroUtente}.VisualizzaPromoInDS("main").Tables(0)
-
-                                Dim righeTratt() As DataRow = dtPublic._DtPromoPublic.Select("ID=" & righeapp(0)("idPromo"))
-
-                                If righeTratt.Length > 0 Then
-                                    riga("Acquisto") = riga("Acquisto") & ": " & righeTratt(0)("Nome")
-                                End If
-
-                            End If
-                        End If
-                        ' Only the first appointment found for the purchase sets DataApp.
-                        riga("DataApp") = CDate(righeapp(0)("Data"))
-                        riga("Acquisto") = riga("Acquisto") & " " & My.Resources.situazionevendite_15 & CDate(righeapp(0)("Data")).ToShortDateString & ")"
-                    End If
-                    riga("Acquisto") = riga("Acquisto") & toadd
-                End If
-
             Next
+
+            ' For a provisional purchase with items, the appointment text and toadd are
+            ' appended once.
+            If riga("Provvisorio") = True AndAlso righeacq.Length > 0 Then
+                'provvisorio
+                If IsNothing(dtPublic._dtAppPublic) Then dtPublic._dtAppPublic = New Appuntamento().AppuntamentiDT("")
+                Dim righeapp() As DataRow = dtPublic._dtAppPublic.Select("ID_Acq=" & riga("ID"))
+                If righeapp.Length > 0 Then
+                    If Not IsDBNull(righeapp(0)("idPromo")) Then
+                        If righeapp(0)("idPromo") > 0 Then
+                            riga("Acquisto") = riga("Acquisto") & " " & My.Resources.situazionevendite_14
+
+                            If IsNothing(dtPublic._DtPromoPublic) Then dtPublic._DtPromoPublic = New Promo With {.Centro = ModuloAccesso.CentroUtente}.VisualizzaPromoInDS("main").Tables(0)
+
+                            Dim righeTratt() As DataRow = dtPublic._DtPromoPublic.Select("ID=" & righeapp(0)("idPromo"))
+
+                            If righeTratt.Length > 0 Then
+                                riga("Acquisto") = riga("Acquisto") & ": " & righeTratt(0)("Nome")
+                            End If
+
+                        End If
+                    End If
+                    ' Only the first appointment found for the purchase sets DataApp.
+                    riga("DataApp") = CDate(righeapp(0)("Data"))
+                    riga("Acquisto") = riga("Acquisto") & " " & My.Resources.situazionevendite_15 & CDate(righeapp(0)("Data")).ToShortDateString & ")"
+                End If
+                riga("Acquisto") = riga("Acquisto") & toadd
+            End If
 
             ' This runs once per purchase, after all its items. A DBNull in storno cannot be
             ' converted to Boolean here.

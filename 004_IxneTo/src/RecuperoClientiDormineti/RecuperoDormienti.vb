@@ -41,9 +41,10 @@ Module RecuperoDormienti
                         filteredDT.ImportRow(rCliente)
                     Else
                         Dim diff As Long
-                        ' Counts month boundaries crossed, not elapsed time. A last visit on 31
-                        ' January checked on 1 March gives 2.
+                        ' Counts whole months elapsed. A last visit on 31 January checked on 1 March
+                        ' gives 1.
                         diff = DateDiff(DateInterval.Month, maxAppData.Date, Today.Date)
+                        If DateAdd(DateInterval.Month, diff, maxAppData.Date) > Today.Date Then diff -= 1
                         If diff >= numeroMesi Then
                             filteredDT.ImportRow(rCliente)
                         End If
@@ -71,6 +72,7 @@ Module RecuperoDormienti
                     Else
                         Dim diff As Long
                         diff = DateDiff(DateInterval.Month, maxAcqData.Date, Today.Date)
+                        If DateAdd(DateInterval.Month, diff, maxAcqData.Date) > Today.Date Then diff -= 1
                         If diff >= numeroMesi Then
                             filteredDT.ImportRow(rCliente)
                         End If

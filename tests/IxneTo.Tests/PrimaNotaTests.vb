@@ -387,6 +387,18 @@ Public Class PrimaNotaTests
     End Sub
 
     <Fact>
+    Public Sub LaLiquidazioneIvaNonScomputaUnaVenditaAdAliquoteDiverse()
+        Call New Acq(oggi, 50D, 0, 61D, True, New Cliente With {.ID = cliente}, "Contanti", "", 22D, "").AddToDb(True)
+        Dim id = ModuloAccesso.RecuparaIdentity("Acq")
+        Call New Acquisto(CStr(piega), oggi, New Promo With {.ID = 0}, False, id, 10D) With {.iva = 0D}.AddToDb(True)
+        Call New Acquisto(CStr(piega), oggi, New Promo With {.ID = 0}, False, id, 51D) With {.iva = 22D}.AddToDb(True)
+        ApriMovimenti().Button4.PerformClick()
+        Dim riga = Progetto.Forms.PianoDeiConti.generaLiquidazioneIvaDT(oggi, oggi).Rows(0)
+        Assert.Equal("Non scomputabile", riga("Perc_IVA"))
+        Assert.True(IsDBNull(riga("IVA")))
+    End Sub
+
+    <Fact>
     Public Sub IlLibroRiportaITotaliDelGiornoEDelMese()
         Vendita(oggi, "Contanti")
         Vendita(oggi, "Bancomat")

@@ -1274,9 +1274,8 @@ Partial Public Class NuovaFattura
                 Me.Cursor = Cursors.WaitCursor
                 Movimenti.ProgressBar1.Visible = True
                 Movimenti.ImportazioneLabel.Visible = True
-                ' RunWorkerAsync throws InvalidOperationException if the worker is already busy.
-                ' The Catch would then take over before the form closes.
-                Movimenti.BackgroundWorker1.RunWorkerAsync()
+                ' A worker already busy is left to finish its own import.
+                If Not Movimenti.BackgroundWorker1.IsBusy Then Movimenti.BackgroundWorker1.RunWorkerAsync()
                 Me.Cursor = Cursors.Default
             End If
 

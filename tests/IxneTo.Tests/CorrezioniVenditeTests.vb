@@ -185,6 +185,28 @@ Public Class CorrezioniVenditeTests
         vendita.LoadFromID(ModuloAccesso.RecuparaIdentity("Acq"))
         Assert.Equal({70D, 20D}, {vendita.Versato, vendita.AmiciziaValue})
     End Sub
+
+    <Fact>
+    Public Sub UnaVenditaInAccontoConLeCaselleVuoteSiRegistra()
+        Dim cl = Correzioni.NuovoCliente("Anna", "Rossi")
+        Dim tr = Correzioni.NuovoTrattamento("Massaggio", 73.77D)
+        Call New Utente("Giulia", "Prova", New Date(1990, 1, 1), "F", "", "", "", "", "", "", "", "Giulia", "x", "", Utente.TipoDiAccount.OperatoreSenzaAccesso, "1").AggiungiUtenteDB(False)
+        ' A walk-in sale on deposit, with the cents and the deposit left empty.
+        Progetto.Forms.Home.ArriviDirettiButton.PerformClick()
+        Dim v = Progetto.Forms.add_arr_dir
+        v.ComboBox1.SelectedValue = cl
+        v.ComboBox2.SelectedValue = tr & "-0"
+        v.ComboBox3.SelectedValue = ModuloAccesso.RecuparaIdentity("Utenti")
+        v.Button3.PerformClick()
+        v.EuroText.Text = ""
+        v.AccontoRadio.Checked = True
+        Using New Messaggi()
+            v.Button2.PerformClick()
+        End Using
+        Dim vendita As New Acq
+        vendita.LoadFromID(ModuloAccesso.RecuparaIdentity("Acq"))
+        Assert.Equal({cl, 0}, {vendita.Cliente.ID, CInt(vendita.Versato)})
+    End Sub
 End Class
 
 ''' <summary>

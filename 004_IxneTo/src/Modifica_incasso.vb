@@ -180,7 +180,7 @@ Public Class Modifica_incasso
             Dim nRicNum As Integer
             If nRicevutaText.Text <> "" And nRicevutaText.Text <> IncDaMod.nRicevuta AndAlso Integer.TryParse(nRicevutaText.Text, nRicNum) Then
                 ' Duplicates are checked within the year of the newly chosen date.
-                If CBool(Acq.progrFattExist(nRicNum, CDate(DateTimePicker1.Value).Year)) Then
+                If CBool(Acq.progrFattExist(nRicNum, DateTimePicker1.Value.Year)) Then
                     Interaction.MsgBox("Attenzione: N° Fattura già esistente.", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -188,7 +188,7 @@ Public Class Modifica_incasso
 
         Else
             If nRicevutaText.Text <> "" And nRicevutaText.Text <> IncDaMod.nRicevuta Then
-                If New Acq().VerificaEsistenzaRicevuta(nRicevutaText.Text, CDate(DateTimePicker1.Value).Year.ToString) Then
+                If New Acq().VerificaEsistenzaRicevuta(nRicevutaText.Text, DateTimePicker1.Value.Year.ToString) Then
                     Dim ris = MsgBox(My.Resources.modificaincasso_01, MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
                     If ris <> MsgBoxResult.Yes Then
                         Exit Sub
@@ -219,7 +219,7 @@ Public Class Modifica_incasso
                     If TextBox2.Text <> nFatturaCaricato Then
                         Dim dtProvider As DataTable
                         Dim rowsProvider() As DataRow
-                        dtProvider = New Acq().returndtProg(CDate(DateTimePicker1.Value).Year)
+                        dtProvider = New Acq().returndtProg(DateTimePicker1.Value.Year)
                         If IsNumeric(TextBox2.Text) Then
                             If TextBox2.Text <> IncDaMod.nRicevuta Then
                                 rowsProvider = dtProvider.Select("num='" & CInt(TextBox2.Text) & "'")
@@ -431,7 +431,7 @@ Public Class Modifica_incasso
                         If rowsProvider.Length > 0 Then
                             Dim numRow As Integer = rowsProvider(0)("id")
                             Dim bobb As New Acq
-                            bobb.editProgFattura(CInt(TextBox2.Text), CDate(DateTimePicker1.Value).Year, numRow)
+                            bobb.editProgFattura(CInt(TextBox2.Text), DateTimePicker1.Value.Year, numRow)
                         End If
                     End If
                 End If

@@ -34,7 +34,7 @@ Public Class AddOperatoreRapido
         Dim ut As New Utente
         ut.Nome = NomeText.Text
         ut.Cognome = CognomeText.Text
-        ut.DataNascita = CDate(DateTimePicker1.Value)
+        ut.DataNascita = DateTimePicker1.Value
         ut.Sesso = sesso
         ut.Cellulare = CellulareText.Text
         ut.Telefono = TelefonoText.Text

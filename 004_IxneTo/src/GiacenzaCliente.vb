@@ -542,7 +542,7 @@ Public Class GiacenzaCliente
                 Dim GridRow As DataGridViewRow = DataGridView1.Rows(iRow)
 
                 ' Add a little margin for cell border.
-                iCellHeight = GridRow.Height + CInt(5)
+                iCellHeight = GridRow.Height + 5
 
                 ' Index of the printed column.
                 Dim iCount As Int32 = 0

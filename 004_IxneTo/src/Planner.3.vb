@@ -329,7 +329,7 @@ Partial Public Class Planner
                     ' and including the row that matches, so the span can cover it. A missing cell
                     ' also stops the loop. For example, a match two rows below the start clears
                     ' both rows and gives spanRow = 3.
-                    If Not CStr(Grid3.Item(cella.Row.Index, cella.Column.Index + 1).Value.ToString).StartsWith(ultima) Then
+                    If Not Grid3.Item(cella.Row.Index, cella.Column.Index + 1).Value.ToString.StartsWith(ultima) Then
                         Dim AppOraNascosto = cella.Row.Index
                         Do
                             AppOraNascosto += 1

@@ -31,7 +31,7 @@ Public Class addBorsellinoProBono
                     .inOut = proBono.tipoMovimento.Uscita
                     ' Stored negative for an outgoing movement: 50 becomes -50; the wallet takes
                     ' Math.Abs back to 50.
-                    .value = CDec(CDec(Me.importoText.Text.Replace(".", ",")) * -1)
+                    .value = CDec(Me.importoText.Text.Replace(".", ",")) * -1
                     .data = Now.Date
                     .note = "Creazione borsellino pro-bono - " & Me.ComboBox1.Text & " - Valore: €" & FormatNumber(CDec(Me.importoText.Text.Replace(".", ",")), 2)
                     .addToDB()

@@ -39,7 +39,7 @@ Friend Module Mani
     Friend Function Righe(file As String) As List(Of String())
         Using p As New ExcelPackage(New FileInfo(file))
             Dim ws = p.Workbook.Worksheets(1)
-            Return Enumerable.Range(1, ws.Dimension.End.Row).Select(Function(r) Enumerable.Range(1, ws.Dimension.End.Column).Select(Function(c) CStr(If(ws.Cells(r, c).Value, "").ToString())).ToArray()).ToList()
+            Return Enumerable.Range(1, ws.Dimension.End.Row).Select(Function(r) Enumerable.Range(1, ws.Dimension.End.Column).Select(Function(c) If(ws.Cells(r, c).Value, "").ToString()).ToArray()).ToList()
         End Using
     End Function
 End Module

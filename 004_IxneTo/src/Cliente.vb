@@ -1767,7 +1767,6 @@ Cognome + ' ' + Nome AS Cliente, FLOOR(DATEDIFF(DAY, DataNascita, GETDATE()) / 3
         Finally
 
         End Try
-        result = result
         Return result
     End Function
 
@@ -1791,7 +1790,6 @@ Cognome + ' ' + Nome AS Cliente, FLOOR(DATEDIFF(DAY, DataNascita, GETDATE()) / 3
             Next
         End If
 
-        result = result
         Return result
     End Function
 

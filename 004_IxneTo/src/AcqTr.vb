@@ -516,7 +516,6 @@ Public Class AcqTr
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try
-        returnIDAcquisto = returnIDAcquisto
     End Function
 
 End Class

@@ -382,7 +382,6 @@ Partial Public Class NuovaFattura
                 Console.WriteLine(rit)
             End If
         Next
-        rit = rit
         Return rit
     End Function
     Private Sub DateTimePicker1_ValueChanged() Handles DateTimePicker1.ValueChanged

@@ -91,7 +91,6 @@ Public Class LogInvii
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try
-        risultato = risultato
 
         Return (risultato)
     End Function
@@ -126,7 +125,6 @@ Public Class LogInvii
         Catch ex As Exception
             Stack.CatchError(ex, Nothing, "")
         End Try
-        risultato = risultato
 
         Return (risultato)
     End Function

@@ -63,7 +63,7 @@ Public Class CollegamentiTests
         Call New CategoriaTrattamento("Capelli", ModuloAccesso.CentroUtente).Add()
         Call New Trattamento("Piega", CStr(ModuloAccesso.RecuparaIdentity("CategoriaTrattamento")), 30, 50D, 1, ModuloAccesso.CentroUtente, False, 0, New Macchinario).AddNewTrattamento(False)
         Dim tratt = ModuloAccesso.RecuparaIdentity("Trattamento")
-        ' Booked today at 10:00 from the planner's "+", as in an earlier session.
+        ' Booked today at 10:00 from the planner's "+".
         Dim p = Progetto.Forms.Planner
         p.Show()
         p.DateTimePicker1.Value = Today

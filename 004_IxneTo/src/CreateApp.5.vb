@@ -39,7 +39,7 @@ Partial Public Class CreateApp
         Dim bb As New BorsellinoVirtuale
         If bb.exist(ClienteCombo.SelectedValue) Then
             ' ChrW(160) is a non-breaking space, so the last two words never wrap apart.
-            TextBox1.Text = CStr("Per questo cliente è presente un borsellino" & ChrW(160) & "virtuale")
+            TextBox1.Text = "Per questo cliente è presente un borsellino" & ChrW(160) & "virtuale"
         Else
             TextBox1.Text = ""
         End If

@@ -6,7 +6,7 @@ Public Class NuovoProdotto
 
     Private _fLoad As Boolean = False
     Friend messMag As String = ""
-    Friend qtaMag As String = CInt(0)
+    Friend qtaMag As String = 0
     Private Sub loadF() Handles MyBase.Shown
         _fLoad = True
     End Sub

@@ -56,7 +56,7 @@ Public Class SchemaTests
     ''' <summary>Statements that SQL Server Compact refuses too: the code's own faults, left as they are.</summary>
     Private Shared ReadOnly Noti As String() = {
         "Totale-Versato AS Saldo FROM Acquisti",                         ' Acquisto.vb: Acquisti has no Totale (unused function)
-        "WHERE DataInserimento IS NULL and idCentro"}                    ' Impostazioni.5.vb: Cliente has no idCentro (never run)
+        "WHERE DataInserimento IS NULL and idCentro"}                    ' Impostazioni.AttivazioneETest.vb: Cliente has no idCentro (never run)
 
     ''' <summary>A value of the type the parameter's name suggests.</summary>
     Private Shared Function Campione(nome As String) As Object

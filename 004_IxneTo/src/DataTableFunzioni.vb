@@ -18,4 +18,22 @@ Module DataTableFunzioni
         NewTable.AcceptChanges()
         Return NewTable
     End Function
+    ''' <summary>
+    ''' The text for a LIKE pattern of DataTable.Select, matched literally: [, ], * and % go in
+    ''' brackets, quotes are doubled.
+    ''' </summary>
+    Friend Function EscapeLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In s
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
 End Module

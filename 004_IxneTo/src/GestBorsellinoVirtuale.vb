@@ -100,8 +100,8 @@ Public Class GestBorsellinoVirtuale
             If BorsellinoAzzCheck.Checked Then
                 saldoZero = ""
             End If
-            Dim rows As DataRow() = _dtSource.Select("Cognome Like '" + System.Text.RegularExpressions.Regex.Replace(CognomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%'" _
-                                                + " AND Nome LIKE '" + System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%'" + saldoZero)
+            Dim rows As DataRow() = _dtSource.Select("Cognome Like '" + EscapeLike(CognomeText.Text) + "%'" _
+                                                + " AND Nome LIKE '" + EscapeLike(NomeText.Text) + "%'" + saldoZero)
             Dim dt As DataTable = _dtSource.Clone
             For Each r As DataRow In rows
                 dt.ImportRow(r)

@@ -200,7 +200,7 @@ Public Class GestioneRegali
                 statoString = ""
             End If
             Dim dtFiltrato As New DataTable
-            Dim righeFiltrate() As DataRow = _dtFinestra.Select("nomeCliente LIKE '" & System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%' AND cognomeCliente LIKE '" & System.Text.RegularExpressions.Regex.Replace(CognomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%' AND Stato LIKE '" & statoString & "%'")
+            Dim righeFiltrate() As DataRow = _dtFinestra.Select("nomeCliente LIKE '" & EscapeLike(NomeText.Text) & "%' AND cognomeCliente LIKE '" & EscapeLike(CognomeText.Text) & "%' AND Stato LIKE '" & statoString & "%'")
             ' Clone copies only the schema. The imported rows form a separate table, so
             ' _dtFinestra is never altered by filtering.
             dtFiltrato = _dtFinestra.Clone

@@ -41,7 +41,7 @@ Public Class RicercaAnimali
             End If
             ' Apostrophes are doubled, so a name like O'Neil becomes 'O''Neil%' and cannot break
             ' the filter expression.
-            Dim rows() As DataRow = dtanimal.Select("nome like '" & System.Text.RegularExpressions.Regex.Replace(Trim(CognomeText.Text), "[\[\]*%]", "[$0]").Replace("'", "''") & "%'" & str)
+            Dim rows() As DataRow = dtanimal.Select("nome like '" & EscapeLike(Trim(CognomeText.Text)) & "%'" & str)
             ' Clone copies only the columns, so the filtered table keeps the names that
             ' formattadgv looks up.
             Dim dt As DataTable = dtanimal.Clone()

@@ -102,7 +102,7 @@ Public Class RicercaCliente
         ' Each field is a prefix match (trailing %). Quotes are doubled so a name with an
         ' apostrophe does not break the filter expression. The phone text is matched against
         ' either phone column.
-        Dim str = "(Nome LIKE '" + System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%') AND (Cognome LIKE '" + System.Text.RegularExpressions.Regex.Replace(CognomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%') AND (Telefono LIKE '" + System.Text.RegularExpressions.Regex.Replace(TelefonoText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%' OR Telefono2 LIKE '" + System.Text.RegularExpressions.Regex.Replace(TelefonoText.Text, "[\[\]*%]", "[$0]").Replace("'", "''") + "%')"
+        Dim str = "(Nome LIKE '" + EscapeLike(NomeText.Text) + "%') AND (Cognome LIKE '" + EscapeLike(CognomeText.Text) + "%') AND (Telefono LIKE '" + EscapeLike(TelefonoText.Text) + "%' OR Telefono2 LIKE '" + EscapeLike(TelefonoText.Text) + "%')"
 
         Try
             Dim dt As DataTable = dtCliente.Clone

@@ -14,7 +14,7 @@ Public Class RicercaOperatrice
         Try
             DataGridView1.Columns.Clear()
             Dim dtUtenti As DataTable = New Utente().RestituisciDTWithIDUt()
-            Dim testo As String = System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''")
+            Dim testo As String = EscapeLike(NomeText.Text)
             Dim dt As DataTable = dtUtenti.Clone
             For Each r As DataRow In dtUtenti.Select("Cognome LIKE '%" & testo & "%' OR Nome LIKE '%" & testo & "%'")
                 dt.ImportRow(r)

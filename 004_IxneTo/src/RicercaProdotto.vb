@@ -15,7 +15,7 @@ Public Class RicercaProdotto
             If IsNothing(_dtProd) Then _dtProd = New Prodotto With {.Centro = CentroUtente}.RestituisciDataSetPerFilter.Tables(0)
             ' The button columns are added again after each binding, so they are cleared first.
             DataGridView1.Columns.Clear()
-            Dim testo As String = System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''")
+            Dim testo As String = EscapeLike(NomeText.Text)
             Dim filtro As String = "(Descrizione LIKE '%" & testo & "%'"
             If _dtProd.Columns.Contains("Codice") Then filtro &= " OR Codice LIKE '%" & testo & "%'"
             If _dtProd.Columns.Contains("codbarre") Then filtro &= " OR codbarre LIKE '%" & testo & "%'"

@@ -73,21 +73,6 @@ Public Class ScegliProdotto
         TextBox1.Focus()
     End Sub
 
-    Private Function EscapeLike(ByVal s As String) As String
-        Dim sb As New System.Text.StringBuilder()
-        For Each c As Char In s
-            Select Case c
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(c).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(c)
-            End Select
-        Next
-        Return sb.ToString()
-    End Function
-
     Sub Formatta()
         With DataGridView1
             .Columns("ID").Visible = False

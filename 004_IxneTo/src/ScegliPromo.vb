@@ -44,20 +44,6 @@ Public Class ScegliPromo
 
     End Sub
 
-    Private Function EscapeLike(ByVal s As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In s
-            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
-                sb.Append("[").Append(c).Append("]")
-            ElseIf c = "'"c Then
-                sb.Append("''")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString
-    End Function
-
     ''' <summary>
     ''' These column names must match the query's column names and aliases; a missing one throws.
     ''' </summary>

@@ -206,7 +206,7 @@ Partial Public Class SituazioneVendite
             Dim newdtimmediate As DataTable = dtImmediate.Clone
             ' Matches the combo text inside the purchase name, or the treatment ID. Quotes are
             ' doubled so the text cannot break the filter expression.
-            Dim rows = dtImmediate.Select("Acquisto like '%" & System.Text.RegularExpressions.Regex.Replace(trattComboBox.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%' or Trattamento='" & idTrFilter & "'")
+            Dim rows = dtImmediate.Select("Acquisto like '%" & EscapeLike(trattComboBox.Text) & "%' or Trattamento='" & idTrFilter & "'")
             For Each dRow As DataRow In rows
                 newdtimmediate.ImportRow(dRow)
             Next
@@ -215,7 +215,7 @@ Partial Public Class SituazioneVendite
 
         If idPrFilter > 0 Then
             Dim newdtimmediate As DataTable = dtImmediate.Clone
-            Dim rows = dtImmediate.Select("Acquisto like '%" & System.Text.RegularExpressions.Regex.Replace(promoComboBox.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%'")
+            Dim rows = dtImmediate.Select("Acquisto like '%" & EscapeLike(promoComboBox.Text) & "%'")
             For Each dRow As DataRow In rows
                 newdtimmediate.ImportRow(dRow)
             Next

@@ -289,7 +289,7 @@ Partial Public Class SituazioneVendite
                 Dim newDTM As DataTable = dt2.Clone
                 ' Matches the shown name in Acquisto or the ID in Trattamento. Quotes are doubled
                 ' for the Select expression.
-                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & System.Text.RegularExpressions.Regex.Replace(trattComboBox.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%' or Trattamento='" & idTrFilter & "'")
+                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & EscapeLike(trattComboBox.Text) & "%' or Trattamento='" & idTrFilter & "'")
                 For Each rw As DataRow In rrSo
                     newDTM.ImportRow(rw)
                 Next
@@ -298,7 +298,7 @@ Partial Public Class SituazioneVendite
 
             If idPrFIlter > 0 Then
                 Dim newDTM As DataTable = dt2.Clone
-                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & System.Text.RegularExpressions.Regex.Replace(promoComboBox.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%'")
+                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & EscapeLike(promoComboBox.Text) & "%'")
                 For Each rw As DataRow In rrSo
                     newDTM.ImportRow(rw)
                 Next
@@ -306,7 +306,7 @@ Partial Public Class SituazioneVendite
             End If
             If idProdFilter > 0 Then
                 Dim newDTM As DataTable = dt2.Clone
-                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & System.Text.RegularExpressions.Regex.Replace(prodComboBox.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%'")
+                Dim rrSo() As DataRow = dt2.Select("Acquisto like '%" & EscapeLike(prodComboBox.Text) & "%'")
                 For Each rw As DataRow In rrSo
                     newDTM.ImportRow(rw)
                 Next

@@ -289,7 +289,7 @@ Partial Public Class SituazioneVendite
             DataGridView2.Columns.Clear()
             ' Single quotes are doubled so a name like O'Neil stays inside the filter literal. The
             ' trailing % makes each box a prefix match, so empty boxes match every row.
-            Dim realtr As DataRow() = _dtDaNot.Select("Nome LIKE '" & Trim(System.Text.RegularExpressions.Regex.Replace(NomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''")) & "%' AND Cognome LIKE '" & Trim(System.Text.RegularExpressions.Regex.Replace(CognomeText.Text, "[\[\]*%]", "[$0]").Replace("'", "''")) & "%'")
+            Dim realtr As DataRow() = _dtDaNot.Select("Nome LIKE '" & Trim(EscapeLike(NomeText.Text)) & "%' AND Cognome LIKE '" & Trim(EscapeLike(CognomeText.Text)) & "%'")
             ' Clone copies only the schema of _dtAll. The rows come from _dtDaNot, so both tables
             ' must have the same columns.
             Dim copiaAnomDt As DataTable = _dtAll.Clone

@@ -17,7 +17,7 @@ Public Class VisualizzaPromo
     Friend Sub Cerca() Handles TextBox1.TextChanged
         Dim dt As DataTable = New Promo With {.Centro = CentroUtente}.VisualizzaPromoInDS("main").Tables(0)
         Dim lista As DataTable = dt.Clone
-        For Each r As DataRow In dt.Select("Nome LIKE '" & System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%'", "Nome")
+        For Each r As DataRow In dt.Select("Nome LIKE '" & EscapeLike(TextBox1.Text) & "%'", "Nome")
             lista.ImportRow(r)
         Next
         lista.Columns.Add("PrezzoIvato", GetType(Decimal))

@@ -48,7 +48,7 @@ Public Class ListaTrattamenti
                 End If
             End If
 
-            Dim rows As DataRow() = dtTr.Select("Nome LIKE '" & System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, "[\[\]*%]", "[$0]").Replace("'", "''") & "%' AND LANG=" & MultiLangModule.LinguaSelezionata & " AND Version=" & IxneTo.Update.SW.Destination & filtro)
+            Dim rows As DataRow() = dtTr.Select("Nome LIKE '" & EscapeLike(TextBox1.Text) & "%' AND LANG=" & MultiLangModule.LinguaSelezionata & " AND Version=" & IxneTo.Update.SW.Destination & filtro)
 
             Dim dtFiltro = dtTr.Clone
 

@@ -23,7 +23,7 @@ Public Class visMovimentiMagazzino
             ' fixed strings.
             operChk = " AND Operazione = '" & ComboBox1.Text & "'"
         End If
-        Dim rows() As DataRow = dt.Select("Causale like '%" & escLike(TextBox1.Text) & "%' AND DDT like '%" & escLike(ddtTextBox.Text) & "%' AND Prodotto like '%" & escLike(TextBox2.Text) & "%' AND codBarre like '%" & escLike(TextBox3.Text) & "%'" & operChk)
+        Dim rows() As DataRow = dt.Select("Causale like '%" & EscapeLike(TextBox1.Text) & "%' AND DDT like '%" & EscapeLike(ddtTextBox.Text) & "%' AND Prodotto like '%" & EscapeLike(TextBox2.Text) & "%' AND codBarre like '%" & EscapeLike(TextBox3.Text) & "%'" & operChk)
         For Each riga As DataRow In rows
             dtg.ImportRow(riga)
         Next
@@ -44,20 +44,6 @@ Public Class visMovimentiMagazzino
         DataGridView1.Columns.Add(modCol)
         DataGridView1.Columns.Add(delCol)
     End Sub
-
-    Private Function escLike(s As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In s
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("[").Append(c).Append("]")
-            ElseIf c = "'"c Then
-                sb.Append("''")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString
-    End Function
 
     ''' <summary>
     ''' SelectionChangeCommitted fires only on user changes, so setting SelectedIndex in Load

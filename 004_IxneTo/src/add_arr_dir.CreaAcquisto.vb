@@ -466,9 +466,9 @@ Partial Class add_arr_dir
                     Dim prezzo = rw("prezzo") * rw("qta")
                     If tot_appo <> Math.Round(tot, 2) Then
                         ' When the amount paid differs from the sum of the list prices, each row
-                        ' gets a share in proportion to its price. For example, prices 30 and 20
-                        ' (tot 50) with importoCassa 40 give 24 and 16.
-                        prezzo = (rw("prezzo") * importoCassa) / tot
+                        ' gets a share in proportion to its price times its quantity. For example,
+                        ' prices 30 and 20 (tot 50) with importoCassa 40 give 24 and 16.
+                        prezzo = (prezzo * importoCassa) / tot
                     End If
                     If rw("idpromo") = 0 Then
                         If rw("prod") = True Then

@@ -264,28 +264,32 @@ Public Class PersonaleTurniTests
         End Using
         f.Close()
 
-        ' A walk-in sale of the treatment by Giulia, paid in full (61 with VAT).
-        Progetto.Forms.Home.ArriviDirettiButton.PerformClick()
-        Dim v = Progetto.Forms.add_arr_dir
-        Application.DoEvents()
-        v.ComboBox1.SelectedValue = cl
-        v.ComboBox2.SelectedValue = tr & "-0"
-        v.ComboBox3.SelectedValue = giulia
-        Using New Messaggi()
-            v.Button3.PerformClick()
-            v.Button2.PerformClick()
-        End Using
+        ' Two walk-in sales of the treatment by Giulia: one paid in full (61 with VAT), then two
+        ' at half price, 61 with VAT in all.
+        For Each metà In {False, True}
+            Progetto.Forms.Home.ArriviDirettiButton.PerformClick()
+            Dim v = Progetto.Forms.add_arr_dir
+            Application.DoEvents()
+            v.ComboBox1.SelectedValue = cl
+            v.ComboBox2.SelectedValue = tr & "-0"
+            v.ComboBox3.SelectedValue = giulia
+            Using New Messaggi()
+                v.Button3.PerformClick()
+                If metà Then v.DataGridView1.Rows(0).Cells("qta").Value = 2 : v.DataGridView1.Rows(0).Cells("Sconto").Value = 50
+                v.Button2.PerformClick()
+            End Using
+        Next
 
         Progetto.Forms.Home.IncentiviOperatoriButton.PerformClick()
         f = Progetto.Forms.IncentiviOperatori
         Dim riga = Function() f.riepilogoDataGridView.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = giulia)
-        Assert.Equal(6.1D, Math.Round(CDec(riga().Cells("Incentivo").Value), 2))
+        Assert.Equal(12.2D, Math.Round(CDec(riga().Cells("Incentivo").Value), 2))
         Using New Messaggi()
             Schermi.Clic(f.riepilogoDataGridView, "Liquida", riga().Index)
         End Using
         Assert.Equal(0D, CDec(riga().Cells("Incentivo").Value))
         Dim liquidazione = f.LiquidazioniDataGridView.Rows.Cast(Of DataGridViewRow).Single()
-        Assert.Equal(6.1D, Math.Round(CDec(liquidazione.Cells("totale").Value), 2))
+        Assert.Equal(12.2D, Math.Round(CDec(liquidazione.Cells("totale").Value), 2))
         Dim dettaglio As String = Nothing
         Using Schermi.AllApertura(Of MatAcqInc)(Sub(d)
                                                    dettaglio = CStr(d.LiquidazioniDataGridView.Rows(0).Cells("Acquisto").Value)

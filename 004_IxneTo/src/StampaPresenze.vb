@@ -128,8 +128,8 @@ Public Class StampaPresenze
     End Function
 
     Private Function scriviPermesso(ByVal idUt As Integer, ByVal giorno As Date, ByVal dtDay As DataTable, ByVal idTrattamento As Integer) As String
-        ' Keeps only rows whose idApp equals their own ID.
-        Dim tutteApp() As DataRow = dtDay.Select("Trattamento='" & idTrattamento & "' and idApp=ID")
+        ' Keeps only the operator's rows whose idApp equals their own ID.
+        Dim tutteApp() As DataRow = dtDay.Select("Trattamento='" & idTrattamento & "' and Operatrice='" & idUt & "' and idApp=ID")
         Dim txt As String = ""
         For Each row In tutteApp
             ' For example, Ora 9 becomes "09:". Several entries on one day are joined with line

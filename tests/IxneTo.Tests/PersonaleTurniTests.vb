@@ -221,6 +221,9 @@ Public Class PersonaleTurniTests
         ModuloAccesso.LockPremium.moduloReportisticaPresenze = True
         ModuloAccesso.LockPremium.ModuloTurni = True
         ModuloAccesso.LockPremium.ModuloPausaPranzo = True
+        ' The admin's service permit on Monday is not Giulia's.
+        Appuntamento(lunedi, 10, ModuloAccesso.UtenteLoggato.ID, "")
+        ModuloAccesso.idPermessoServizio = ModuloAccesso.RecuparaIdentity("Trattamento")
         For giorno = 1 To 7
             Dim t As New Turni With {.ut = New Utente With {.ID = giulia}, .day = giorno, .dal = Ore(9, 0), .al = Ore(13, 0)}
             t.tipo = If(giorno = 1, Turni.TipoTurno.PartTime, If(giorno = 7, Turni.TipoTurno.Riposo, Turni.TipoTurno.FullTime))
@@ -241,6 +244,7 @@ Public Class PersonaleTurniTests
         Dim righe = p.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Ferie").Value) & " " & CStr(r.Cells("Orario").Value)).ToArray()
         Assert.Equal(7, righe.Length)
         Assert.Equal("NO " & Ore(9, 0).ToShortTimeString() & "-" & Ore(13, 0).ToShortTimeString(), righe(0))
+        Assert.Equal("NO", CStr(p.DataGridView1.Rows(0).Cells("Permesso").Value))
         Assert.Equal("SI NO", righe(1))
         Assert.Equal("NO 08:00-20:00", righe(2))
         Assert.Equal("NO RIPOSO", righe(3))

@@ -494,7 +494,7 @@ Public Class ListaTrattamenti
         Dim startOrario = ModuloImpostazioni.OrarioApertura
         Dim endOrario = ModuloImpostazioni.OrarioChiusura
 
-        For i As Integer = startOrario To endOrario
+        For i As Integer = startOrario To endOrario - 1
             Dim fasciaOraria = i.ToString("00") & ":00-" & (i + 1).ToString("00") & ":00"
             queryfo &= "insert into WebPlan_FasciaOraria(fascia,piva) values ('" + fasciaOraria + "','" + ModuloImpostazioni.PIVA + "');" & vbCrLf
         Next

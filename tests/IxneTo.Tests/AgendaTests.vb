@@ -485,7 +485,7 @@ Public Class AgendaTests
         Assert.Equal({"Colore 45 " & colore, "Piega 30 " & piega}, pubblicati)
         Dim fasce = servizio.Archivio("SELECT fascia FROM WebPlan_FasciaOraria WHERE piva='01234567890'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList()
         Assert.Equal("08:00-09:00", fasce.First())
-        Assert.Contains("19:00-20:00", fasce)
+        Assert.Equal("19:00-20:00", fasce.Last())
         Assert.Equal("Capelli", servizio.Archivio("SELECT nome FROM WebPlan_CategorieTrattamento WHERE piva='01234567890'").Rows(0)(0))
     End Sub
 

@@ -246,7 +246,7 @@ Public Class FatturaAcquisto
     Private Sub modificadoc(foglio As ExcelWorksheet)
 
         foglio.Cells(1, 1).Value = NomeCliente
-        foglio.Cells(2, 1).Value = CentroUtente.Indirizzo & " " & CentroUtente.Provincia & "(" & CentroUtente.Provincia & ") - " & CentroUtente.CAP
+        foglio.Cells(2, 1).Value = CentroUtente.Indirizzo & " " & CentroUtente.Città & "(" & CentroUtente.Provincia & ") - " & CentroUtente.CAP
         foglio.Cells(3, 1).Value = CentroUtente.Telefono1 & " / " & CentroUtente.Email
         foglio.Cells(4, 1).Value = PIVA
         ' The text boxes are found by their shape names in the template. Renaming a shape there

@@ -160,10 +160,9 @@ Partial Public Class Movimenti
 
             e.Graphics.DrawString(SaldiLabel.Text,
                          New Font(DataGrid1.Font, FontStyle.Bold), Brushes.Black,
-                         e.MarginBounds.Left, e.MarginBounds.Bottom - e.Graphics.MeasureString(SaldiLabel.Text,
-                         New Font(DataGrid1.Font, FontStyle.Bold), e.MarginBounds.Width).Height - 13)
-            ' The totals line from SaldiLabel is drawn at the bottom of every page, not only the
-            ' last one.
+                         e.MarginBounds.Left, e.MarginBounds.Bottom + 13)
+            ' The totals line from SaldiLabel is drawn below the bottom margin of every page, not
+            ' only the last one, as the title is drawn above the top margin.
             If bMorePagesToPrint Then
                 e.HasMorePages = True
             Else

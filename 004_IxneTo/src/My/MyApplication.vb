@@ -20,7 +20,7 @@ Namespace My
             If e.CommandLine.Count > 0 Then
                 Dim fileToopen As String = e.CommandLine(0)
                 If fileToopen.Contains("-serveralt:") Then
-                    alternativeDatabase = fileToopen.Split(":"c)(1)
+                    alternativeDatabase = fileToopen.Split({":"c}, 2)(1)
                 End If
             End If
 
